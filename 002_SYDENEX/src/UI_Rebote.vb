@@ -1,0 +1,161 @@
+Imports System.ComponentModel
+
+''' <summary>
+''' Timer that, on every Tick, moves one control diagonally by 2 px per axis and turns it back at
+''' the edges of another. With Interval 20 ms that is 100 px per second on each axis.
+''' </summary>
+Public Class UI_Rebote
+    Inherits System.Windows.Forms.Timer
+
+    Private control_0 As System.Windows.Forms.Control
+    Dim ObjetoRebote As System.Windows.Forms.Control
+    Dim ContainerControl_0 As System.Windows.Forms.ContainerControl
+
+    <Browsable(True), Category("Controls UI Properties")> _
+    Public Property AddControl() As System.Windows.Forms.Control
+        Get
+            Return Me.control_0
+        End Get
+        Set(ByVal value As System.Windows.Forms.Control)
+            Me.control_0 = value
+        End Set
+    End Property
+
+    <Browsable(True), Category("Controls UI Properties")> _
+    Public Property AddControlAmimation() As System.Windows.Forms.Control
+        Get
+            Return Me.ObjetoRebote
+        End Get
+        Set(ByVal value As System.Windows.Forms.Control)
+            Me.ObjetoRebote = value
+        End Set
+    End Property
+
+    Private Property ParentControl() As System.Windows.Forms.ContainerControl
+        Get
+            Return Me.ContainerControl_0
+        End Get
+        Set(ByVal value As System.Windows.Forms.ContainerControl)
+            Me.ContainerControl_0 = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The handler is added once per instance. AddControl and AddControlAmimation must both be set
+    ''' before the timer is enabled, since be uses them on every tick.
+    ''' </summary>
+    Sub New()
+        AddHandler MyBase.Tick, AddressOf be
+    End Sub
+
+    Public Overrides Property Site() As System.ComponentModel.ISite
+        Get
+            Return MyBase.Site
+        End Get
+        Set(ByVal value As System.ComponentModel.ISite)
+            MyBase.Site = value
+            If value Is Nothing Then
+                Return
+            End If
+            Dim designerHost As System.ComponentModel.Design.IDesignerHost = TryCast(value.GetService(GetType(System.ComponentModel.Design.IDesignerHost)), System.ComponentModel.Design.IDesignerHost)
+            If designerHost IsNot Nothing Then
+                Dim baseComponent As System.ComponentModel.IComponent = designerHost.RootComponent
+                Dim containerControl As System.Windows.Forms.ContainerControl = TryCast(baseComponent, System.Windows.Forms.ContainerControl)
+                If containerControl IsNot Nothing Then
+                    Me.ParentControl = TryCast(baseComponent, System.Windows.Forms.ContainerControl)
+                    Call DFG.InitialiceComponent()
+                End If
+            End If
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' rt selects the motion: 0 down-right, 1 up-right, 2 and 4 up-left, 3 down-left. direccion
+    ''' always matches the rt it was set with, so each inner check runs.
+    ''' </summary>
+    Dim rt As Integer = 0
+    Dim direccion As String = "↘"
+
+    ''' <summary>
+    ''' Each tick moves first and tests afterwards, so the control can pass an edge by up to 2 px
+    ''' before turning. The edges are 0 and control_0's size, which bound the path only when the
+    ''' moving control is a child of control_0.
+    ''' </summary>
+    Private Sub be()
+        If rt = 0 Then
+            ObjetoRebote.Left += 2
+            ObjetoRebote.Top += 2
+            If direccion = "↘" Then
+                ' If the bottom and right edges are reached on the same tick, the bottom test
+                ' wins. State 1 then turns left on the next tick.
+                If ObjetoRebote.Top >= control_0.Height - ObjetoRebote.Height Then
+                    rt = 1
+                    direccion = "↗"
+                Else
+                    If ObjetoRebote.Left >= control_0.Width - ObjetoRebote.Width Then
+                        rt = 3
+                        direccion = "↙"
+                    End If
+                End If
+            End If
+        ElseIf rt = 1 Then
+            ObjetoRebote.Left += 2
+            ObjetoRebote.Top -= 2
+            If direccion = "↗" Then
+                If ObjetoRebote.Left >= control_0.Width - ObjetoRebote.Width Then
+                    rt = 2
+                    direccion = "↖"
+                Else
+                    If ObjetoRebote.Top <= 0 Then
+                        rt = 0
+                        direccion = "↘"
+                    End If
+                End If
+            End If
+        ElseIf rt = 2 Then
+            ObjetoRebote.Left -= 2
+            ObjetoRebote.Top -= 2
+            If direccion = "↖" Then
+                If ObjetoRebote.Top <= 0 Then
+                    rt = 3
+                    direccion = "↙"
+                Else
+                    If ObjetoRebote.Left <= 0 Then
+                        rt = 1
+                        direccion = "↗"
+                    End If
+                End If
+            End If
+        ElseIf rt = 3 Then
+            ObjetoRebote.Left -= 2
+            ObjetoRebote.Top += 2
+            If direccion = "↙" Then
+                If ObjetoRebote.Left <= 0 Then
+                    rt = 0
+                    direccion = "↘"
+                Else
+                    If ObjetoRebote.Top >= control_0.Height - ObjetoRebote.Height Then
+                        ' State 4 moves like state 2 but checks the left edge before the top.
+                        rt = 4
+                        direccion = "↖"
+                    End If
+                End If
+            End If
+        ElseIf rt = 4 Then
+            ObjetoRebote.Left -= 2
+            ObjetoRebote.Top -= 2
+            If direccion = "↖" Then
+                If ObjetoRebote.Left <= 0 Then
+                    rt = 1
+                    direccion = "↗"
+                Else
+                    If ObjetoRebote.Top <= 0 Then
+                        rt = 3
+                        direccion = "↙"
+                    End If
+                End If
+            End If
+        End If
+    End Sub
+
+End Class

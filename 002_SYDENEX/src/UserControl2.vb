@@ -1,0 +1,3 @@
+Partial Class UserControl2
+
+End Class
