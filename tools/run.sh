@@ -1,0 +1,47 @@
+#!/usr/bin/env bash
+# One entry point for the project under Mono (see README.md).
+#   tools/run.sh test     install what is missing, start the services, build, run every test
+#   tools/run.sh start    the same services, then the program (Recepción de Documentos)
+#   tools/run.sh example  the SYDENEX example form
+set -euo pipefail
+cd "$(dirname "$0")/.."
+ROOT=$PWD
+export LANG=es_CO.UTF-8 LC_ALL=es_CO.UTF-8 MONO_IOMAP=all DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_NOLOGO=1 DOTNET_CLI_UI_LANGUAGE=en
+
+PACKAGES="mono-devel xvfb xauth"
+
+install_packages() {
+  local missing=""
+  for p in $PACKAGES; do dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"; done
+  if [ -n "$missing" ]; then
+    apt-get update -q
+    DEBIAN_FRONTEND=noninteractive apt-get install -y -q $missing
+  fi
+}
+
+# Every Windows machine has this key and DFG walks it without a null check; Mono's registry lacks it.
+registry() {
+  mkdir -p /etc/mono/registry/LocalMachine/software/microsoft/windows/currentversion/uninstall
+}
+
+prepare() {
+  install_packages
+  registry
+}
+
+case "${1:-test}" in
+  test)
+    prepare
+    dotnet build RecepcionDocumentos.sln
+    xvfb-run -a dotnet test RecepcionDocumentos.sln --no-build
+    ;;
+  start)
+    prepare
+    echo "The program is not in the build yet." >&2; exit 1
+    ;;
+  example)
+    prepare
+    echo "The SYDENEX example is not in the build yet." >&2; exit 1
+    ;;
+  *) echo "usage: $0 test|start|example" >&2; exit 2 ;;
+esac
