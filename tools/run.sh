@@ -24,6 +24,11 @@ registry() {
   mkdir -p /etc/mono/registry/LocalMachine/software/microsoft/windows/currentversion/uninstall
 }
 
+# Windows's command shell is not here: its stand-in (stubs/shell/cmd) logs what it is asked to run.
+shell_standin() {
+  export PATH="$ROOT/stubs/shell:$PATH"
+}
+
 prepare() {
   install_packages
   registry
@@ -32,15 +37,18 @@ prepare() {
 case "${1:-test}" in
   test)
     prepare
+    shell_standin
     dotnet build RecepcionDocumentos.sln
     xvfb-run -a dotnet test RecepcionDocumentos.sln --no-build
     ;;
   start)
     prepare
+    shell_standin
     echo "The program is not in the build yet." >&2; exit 1
     ;;
   example)
     prepare
+    shell_standin
     echo "The SYDENEX example is not in the build yet." >&2; exit 1
     ;;
   *) echo "usage: $0 test|start|example" >&2; exit 2 ;;
