@@ -9,6 +9,7 @@ ROOT=$PWD
 export LANG=es_CO.UTF-8 LC_ALL=es_CO.UTF-8 MONO_IOMAP=all DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_NOLOGO=1 DOTNET_CLI_UI_LANGUAGE=en
 
 PACKAGES="mono-devel xvfb xauth"
+PACKAGES="$PACKAGES fonts-roboto-unhinted"  # SYDENEX's Roboto: Mono's libgdiplus draws only installed fonts
 
 install_packages() {
   local missing=""

@@ -87,7 +87,7 @@ Public Class UI_ButtonMaterial
         End Get
         Set(ByVal value As Color)
             Elipse_Color = value
-            InitialiseComponent()
+            InitialiceComponent()
             Invalidate()
         End Set
     End Property

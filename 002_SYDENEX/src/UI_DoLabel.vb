@@ -18,6 +18,7 @@ Public Class UI_DoLabel : Inherits Control
 #Region " Declarations "
     Dim _Value2 As String = "LABEL", _Value1 As String = "UI_", _Color As Color = Color.DodgerBlue, _ShadowColor As Color = Color.Black, _Offset As Double = 1.0R
     Dim B1 As SolidBrush, B2 As SolidBrush, S1 As SolidBrush
+    Dim G As Graphics
     Dim PT1, PT2 As PointF
     Dim SZ1, SZ2 As SizeF
 #End Region

@@ -42,7 +42,7 @@ Public Class UI_LabelTransparent
                 MyBase.BackColor = Color.Transparent
                 If Parent IsNot Nothing Then
                     Using bmp As New Bitmap(Parent.Width, Parent.Height)
-                        Parent.Controls.Cast(Of Control).Where(Function(c) Parent.Controls.GetChildIndex(c) > Parent.Controls.GetChildIndex(Me)).Where(Function(c) c.Bounds.IntersectsWith([Bounds])).OrderByDescending(Function(c) Parent.Controls.GetChildIndex(c)).ToList().ForEach(Function(c) c.DrawToBitmap(bmp, c.Bounds))
+                        Parent.Controls.Cast(Of Control).Where(Function(c) Parent.Controls.GetChildIndex(c) > Parent.Controls.GetChildIndex(Me)).Where(Function(c) c.Bounds.IntersectsWith([Bounds])).OrderByDescending(Function(c) Parent.Controls.GetChildIndex(c)).ToList().ForEach(Sub(c) c.DrawToBitmap(bmp, c.Bounds))
                         e.Graphics.DrawImage(bmp, -Left, -Top)
                         Using brush = New SolidBrush(Color.FromArgb(Me.Opacity, TransparentBackColor))
                             e.Graphics.FillRectangle(brush, ClientRectangle)

@@ -344,7 +344,7 @@ Public Class UI_RadioTextBox
             TB.BackColor = _BaseColour
             TB.ForeColor = _TextColour
             ' The same path is filled and stroked, so the border follows the edge of the fill.
-            GraphicPath = DrawHelpers.AddEllipse(rect, _Radio)
+            GraphicPath = UI_DrawHelper.AddEllipse(rect, _Radio)
             .FillPath(New SolidBrush(_BaseColour), GraphicPath)
             If _BorderColourTrue Then
                 .DrawPath(New Pen(New SolidBrush(_BorderColour), _BorderSize), GraphicPath)

@@ -26,7 +26,7 @@ Public Class UI_ResizeControl
         Set(ByVal value As Control)
             _targetControl = value
 
-            Helpers.InitialiceComponent()
+            Helpers.InitialiceComponentt()
         End Set
     End Property
     Private _useGradientBackground As Boolean = False
@@ -96,7 +96,7 @@ Public Class UI_ResizeControl
                                 ' with a higher index and intersecting bounds. Ordering by
                                 ' descending index draws the farthest back first, so nearer
                                 ' ones end up on top.
-                                Parent.Controls.Cast(Of Control).Where(Function(child) Parent.Controls.GetChildIndex(child) > Parent.Controls.GetChildIndex(Me)).Where(Function(child) child.Bounds.IntersectsWith(Bounds)).OrderByDescending(Function(child) Parent.Controls.GetChildIndex(child)).ToList().ForEach(Function(child) child.DrawToBitmap(bmp, child.Bounds))
+                                Parent.Controls.Cast(Of Control).Where(Function(child) Parent.Controls.GetChildIndex(child) > Parent.Controls.GetChildIndex(Me)).Where(Function(child) child.Bounds.IntersectsWith(Bounds)).OrderByDescending(Function(child) Parent.Controls.GetChildIndex(child)).ToList().ForEach(Sub(child) child.DrawToBitmap(bmp, child.Bounds))
                                 ' The bitmap is in parent coordinates, and the -Left, -Top
                                 ' offset maps it to client space. With Left=100 and Top=50,
                                 ' parent point (100,50) lands at client (0,0).
@@ -119,7 +119,7 @@ Public Class UI_ResizeControl
                                 If Parent IsNot Nothing Then
                                     Try
                                         Using bmp As New Bitmap(Parent.Width, Parent.Height)
-                                            Parent.Controls.Cast(Of Control).Where(Function(child) Parent.Controls.GetChildIndex(child) > Parent.Controls.GetChildIndex(Me)).Where(Function(child) child.Bounds.IntersectsWith(Bounds)).OrderByDescending(Function(child) Parent.Controls.GetChildIndex(child)).ToList().ForEach(Function(child) child.DrawToBitmap(bmp, child.Bounds))
+                                            Parent.Controls.Cast(Of Control).Where(Function(child) Parent.Controls.GetChildIndex(child) > Parent.Controls.GetChildIndex(Me)).Where(Function(child) child.Bounds.IntersectsWith(Bounds)).OrderByDescending(Function(child) Parent.Controls.GetChildIndex(child)).ToList().ForEach(Sub(child) child.DrawToBitmap(bmp, child.Bounds))
                                             e.Graphics.DrawImage(bmp, -Left, -Top)
                                             Using brush = New SolidBrush(Color.FromArgb(0, BackColor))
                                                 e.Graphics.FillRectangle(brush, ClientRectangle)
