@@ -24,6 +24,14 @@ registry() {
   mkdir -p /etc/mono/registry/LocalMachine/software/microsoft/windows/currentversion/uninstall
 }
 
+# The Windows DLL calls of SYDENEX go to a native stand-in (stubs/native/winapi.c). The SYDENEX build
+# compiles it with gcc against libgdiplus and copies it, with the dllmap in SYDENEX.dll.config, next to
+# every SYDENEX.dll it puts out, where Mono looks for it.
+native_stub() {
+  dpkg -s gcc libgdiplus >/dev/null 2>&1 ||
+    { apt-get update -q; DEBIAN_FRONTEND=noninteractive apt-get install -y -q gcc libgdiplus; }
+}
+
 prepare() {
   install_packages
   registry
@@ -32,15 +40,18 @@ prepare() {
 case "${1:-test}" in
   test)
     prepare
+    native_stub
     dotnet build RecepcionDocumentos.sln
     xvfb-run -a dotnet test RecepcionDocumentos.sln --no-build
     ;;
   start)
     prepare
+    native_stub
     echo "The program is not in the build yet." >&2; exit 1
     ;;
   example)
     prepare
+    native_stub
     echo "The SYDENEX example is not in the build yet." >&2; exit 1
     ;;
   *) echo "usage: $0 test|start|example" >&2; exit 2 ;;
