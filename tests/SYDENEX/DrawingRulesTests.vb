@@ -47,7 +47,7 @@ Public Class DrawingRulesTests
     End Sub
 
     <Fact>
-    Public Sub Dwm_shadow_calls_do_not_throw_without_dwmapi()
+    Public Sub Dwm_shadow_calls_do_not_throw()
         ' Noti calls these from CreateParams and WndProc, where an exception would stop the toast.
         Assert.Null(Record.Exception(Sub()
                                          Dim aero = SYDENEX.Accion.CheckAeroEnabled()
