@@ -47,6 +47,17 @@ Public Class DrawingRulesTests
     End Sub
 
     <Fact>
+    Public Sub Resources_load_under_the_names_the_code_asks_for()
+        ' INICIO's banner, the Roboto files for FontManager and the forms' designer images.
+        Assert.Equal(New Size(597, 200), SYDENEX.My.Resources.Resources.banner.Size)
+        Assert.Equal(New Byte() {0, 1, 0, 0}, SYDENEX.My.Resources.Resources.Roboto_Regular.Take(4).ToArray())   ' a TrueType file
+        Dim asm = GetType(SYDENEX.UI_Banner).Assembly
+        For Each forma In {"INICIO", "Noti"}
+            Assert.IsAssignableFrom(Of Image)(New Resources.ResourceManager("SYDENEX." & forma, asm).GetObject("UI_ButtonWindows1.BackgroundImage"))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub Dwm_shadow_calls_do_not_throw()
         ' Noti calls these from CreateParams and WndProc, where an exception would stop the toast.
         Assert.Null(Record.Exception(Sub()
