@@ -18,6 +18,25 @@ Friend Module Raton
         Return bmp
     End Function
 
+    ''' <summary>
+    ''' Draws the control and, over it, its visible children from the back one to the front one,
+    ''' as the screen shows them (Mono's DrawToBitmap draws the control alone).
+    ''' </summary>
+    Friend Function DibujarConHijos(ByVal c As Control) As Bitmap
+        Dim bmp = Dibujar(c)
+        Using g = Graphics.FromImage(bmp)
+            For i = c.Controls.Count - 1 To 0 Step -1
+                Dim h = c.Controls(i)
+                If h.Visible AndAlso h.Width > 0 AndAlso h.Height > 0 Then
+                    Using hb = DibujarConHijos(h)
+                        g.DrawImageUnscaled(hb, h.Location)
+                    End Using
+                End If
+            Next
+        End Using
+        Return bmp
+    End Function
+
     Friend Sub Igual(ByVal esperado As Color, ByVal visto As Color)
         Assert.Equal(esperado.ToArgb(), visto.ToArgb())
     End Sub
