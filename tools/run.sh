@@ -9,6 +9,7 @@ ROOT=$PWD
 export LANG=es_CO.UTF-8 LC_ALL=es_CO.UTF-8 MONO_IOMAP=all DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_NOLOGO=1 DOTNET_CLI_UI_LANGUAGE=en
 
 PACKAGES="mono-devel xvfb xauth"
+PACKAGES="$PACKAGES fonts-roboto-unhinted"  # SYDENEX's Roboto: Mono's libgdiplus draws only installed fonts
 
 install_packages() {
   local missing=""
@@ -24,6 +25,14 @@ registry() {
   mkdir -p /etc/mono/registry/LocalMachine/software/microsoft/windows/currentversion/uninstall
 }
 
+# The Windows DLL calls of SYDENEX go to a native stand-in (stubs/native/winapi.c). The SYDENEX build
+# compiles it with gcc against libgdiplus and copies it, with the dllmap in SYDENEX.dll.config, next to
+# every SYDENEX.dll it puts out, where Mono looks for it.
+native_stub() {
+  dpkg -s gcc libgdiplus >/dev/null 2>&1 ||
+    { apt-get update -q; DEBIAN_FRONTEND=noninteractive apt-get install -y -q gcc libgdiplus; }
+}
+
 # Windows's command shell is not here: its stand-in (stubs/shell/cmd) logs what it is asked to run.
 shell_standin() {
   export PATH="$ROOT/stubs/shell:$PATH"
@@ -37,17 +46,20 @@ prepare() {
 case "${1:-test}" in
   test)
     prepare
+    native_stub
     shell_standin
     dotnet build RecepcionDocumentos.sln
     xvfb-run -a dotnet test RecepcionDocumentos.sln --no-build
     ;;
   start)
     prepare
+    native_stub
     shell_standin
     echo "The program is not in the build yet." >&2; exit 1
     ;;
   example)
     prepare
+    native_stub
     shell_standin
     echo "The SYDENEX example is not in the build yet." >&2; exit 1
     ;;

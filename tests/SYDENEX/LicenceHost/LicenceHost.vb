@@ -31,7 +31,6 @@ Module LicenceHost
         Say("font", Microsoft.Win32.Registry.GetValue(Key, "Font", ""))
         If args(0) = "new" Then DriveInicio(Application.OpenForms.OfType(Of SYDENEX.INICIO)().First())
         Say("said", String.Join("|", Said))
-        If Environment.GetEnvironmentVariable("HOLD") IsNot Nothing Then Pump(5000) 'ZZTMP
         Environment.Exit(0)
     End Sub
 
