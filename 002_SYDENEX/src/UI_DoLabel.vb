@@ -48,7 +48,7 @@ Public Class UI_DoLabel : Inherits Control
     ''' Hidden from the designer; the caption comes from Text_1 and Text_2.
     ''' </summary>
     <Browsable(False), Category("Controls UI Properties"), Description("First part of the text")>
-    Public Overrides Property Text() As String
+    Public Overrides Property Text() As String = ""
     <Browsable(True), Category("Controls UI Properties"), Description("First part of the text")>
     Public Property ShadowTextColor() As Color
         Get

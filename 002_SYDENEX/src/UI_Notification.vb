@@ -241,9 +241,9 @@ Description("Interval at which the notification is closed, the value cannot be g
         End Set
     End Property
     ''' <summary>
-    ''' Holds the close interval in milliseconds once CloseInterval has been set.
+    ''' Holds the close interval in milliseconds: 5 seconds until CloseInterval is set.
     ''' </summary>
-    Dim GH As Integer = 5
+    Dim GH As Integer = 5000
     <Browsable(True),
     Category("Controls UI Properties"),
 Description("Changes the image")>

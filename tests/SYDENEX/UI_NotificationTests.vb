@@ -1,0 +1,31 @@
+Public Class UI_NotificationTests
+    Private Shared Sub Esperar(ByVal ms As Integer)
+        Dim hasta = Now.AddMilliseconds(ms)
+        Do While Now < hasta
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
+
+    <Fact>
+    Public Sub EnabledNoti_slides_Noti_in_with_its_title_text_and_picture()
+        Using foto As New Bitmap(16, 16), n As New SYDENEX.UI_Notification With {
+                .TitleText = "Radicado", .Text = "Documento recibido", .Image = foto, .SoundEnabled = False}
+            n.EnabledNoti = True
+            Esperar(500)
+            Dim noti = Application.OpenForms.OfType(Of SYDENEX.Noti)().Single()
+            Try
+                Dim fin = Screen.PrimaryScreen.WorkingArea.Width - (noti.Width - 2)
+                Assert.True(noti.Left > fin, "starts off to the right")
+                Assert.Equal("Radicado", noti.Label1.Text)
+                Assert.Equal("Documento recibido", noti.Label2.Text)
+                Assert.Same(foto, noti.UI_CustomPictureBox1.Image)
+                Esperar(1300)
+                Assert.True(noti.Visible, "still shown after the slide")
+                Assert.Equal(fin, noti.Left)
+            Finally
+                noti.Close()
+            End Try
+        End Using
+    End Sub
+End Class
