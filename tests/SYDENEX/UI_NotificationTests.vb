@@ -12,8 +12,13 @@ Public Class UI_NotificationTests
         Using foto As New Bitmap(16, 16), n As New SYDENEX.UI_Notification With {
                 .TitleText = "Radicado", .Text = "Documento recibido", .Image = foto, .SoundEnabled = False}
             n.EnabledNoti = True
-            Esperar(500)
-            Dim noti = Application.OpenForms.OfType(Of SYDENEX.Noti)().Single()
+            Dim noti As SYDENEX.Noti = Nothing
+            For i = 1 To 200
+                Esperar(10)
+                noti = Application.OpenForms.OfType(Of SYDENEX.Noti)().SingleOrDefault()
+                If noti IsNot Nothing Then Exit For
+            Next
+            Assert.NotNull(noti)
             Try
                 Dim fin = Screen.PrimaryScreen.WorkingArea.Width - (noti.Width - 2)
                 Assert.True(noti.Left > fin, "starts off to the right")
