@@ -27,24 +27,22 @@ Public Class TecladoBasicoTests
         End While
     End Sub
 
-    ' Opens the keyboard as UI_TecladoBasico.BotonClic does.
-    Private Shared Function Abrir(objetivo As Control, numerico As Boolean, Optional colour As Integer = 0, Optional automatico As Boolean = False) As SYDENEX.TecladoBasico
-        Dim f As New SYDENEX.TecladoBasico
-        Parte(f, "Panel4").Visible = numerico
-        Parte(f, "FlowLayoutPanel1").Visible = Not numerico
-        f.Colour = colour
-        f._timerColour = automatico
-        f.Control = objetivo
-        f._IntervalShow = 5
-        f.Show()
-        Return f
+    ' The launcher button a program puts on its form; its click opens the keyboard window.
+    Private Shared Function Abrir(objetivo As Control, tipo As SYDENEX.UI_TecladoBasico.Tec,
+                                  Optional modo As SYDENEX.UI_TecladoBasico.SEE = SYDENEX.UI_TecladoBasico.SEE.Claro,
+                                  Optional activo As SYDENEX.UI_TecladoBasico.ColourActive = SYDENEX.UI_TecladoBasico.ColourActive.None,
+                                  Optional foco As SYDENEX.UI_TecladoBasico._Focused = SYDENEX.UI_TecladoBasico._Focused.Inactive) As SYDENEX.TecladoBasico
+        Using boton As New SYDENEX.UI_TecladoBasico With {.AddControl = objetivo, .TypeKeyBoard = tipo, .Mode = modo, .ModeActive = activo, .FocusedActive = foco}
+            boton.BotonClic()
+        End Using
+        Return Application.OpenForms.OfType(Of SYDENEX.TecladoBasico)().Single()
     End Function
 
     <Fact>
     Public Sub Letters_type_into_the_target_with_capitals_and_backspace_and_enter_hides_the_window()
         Using host As New Form, tb As New TextBox
             host.Controls.Add(tb)
-            Using f = Abrir(tb, False)
+            Using f = Abrir(tb, SYDENEX.UI_TecladoBasico.Tec.KeyBoard)
                 Assert.True(Parte(f, "FlowLayoutPanel1").Visible)
                 Assert.False(Parte(f, "Panel4").Visible)
                 Pulsar(f, "Mayús", "H", "Mayús", "o", "l", "a", "x", "←")
@@ -58,7 +56,7 @@ Public Class TecladoBasicoTests
 
     <Fact>
     Public Sub Numeric_mode_calculates_and_sends_the_result_to_the_target()
-        Using tb As New TextBox, f = Abrir(tb, True)
+        Using tb As New TextBox, f = Abrir(tb, SYDENEX.UI_TecladoBasico.Tec.Numeric)
             Assert.True(Parte(f, "Panel4").Visible)
             Assert.False(Parte(f, "FlowLayoutPanel1").Visible)
             Pulsar(f, "1", "2", "+", "3", "0", "=")
@@ -70,7 +68,7 @@ Public Class TecladoBasicoTests
 
     <Fact>
     Public Sub Calculator_divides_by_zero_as_Double_chains_operations_and_Borrar_clears_it()
-        Using tb As New TextBox, f = Abrir(tb, True)
+        Using tb As New TextBox, f = Abrir(tb, SYDENEX.UI_TecladoBasico.Tec.Numeric)
             ' Double arithmetic: no error, the display and the target show infinity.
             Pulsar(f, "5", "÷", "0", "=")
             Assert.Equal(Double.PositiveInfinity.ToString(), Parte(f, "TXTResultado").Text)
@@ -97,12 +95,12 @@ Public Class TecladoBasicoTests
     <Fact>
     Public Sub Colour_picks_dark_and_the_timer_follows_the_system_mode()
         Const CLAVE = "HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Themes\Personalize"
-        Using f = Abrir(Nothing, False, 1)
+        Using f = Abrir(Nothing, SYDENEX.UI_TecladoBasico.Tec.KeyBoard, SYDENEX.UI_TecladoBasico.SEE.Oscuro)
             Assert.Equal(Color.FromArgb(32, 32, 32).ToArgb(), Fondo(f).ToArgb())
         End Using
         Try
             Microsoft.Win32.Registry.SetValue(CLAVE, "AppsUseLightTheme", 0)
-            Using f = Abrir(Nothing, False, 0, True)
+            Using f = Abrir(Nothing, SYDENEX.UI_TecladoBasico.Tec.KeyBoard, activo:=SYDENEX.UI_TecladoBasico.ColourActive.Automatic)
                 Assert.Equal(Color.FromArgb(32, 32, 32).ToArgb(), Fondo(f).ToArgb())
                 Microsoft.Win32.Registry.SetValue(CLAVE, "AppsUseLightTheme", 1)
                 Esperar(Function() f.BackColor <> Color.FromArgb(32, 32, 32))
@@ -115,8 +113,7 @@ Public Class TecladoBasicoTests
 
     <Fact>
     Public Sub With_Focus_the_window_closes_when_it_loses_focus()
-        Using tb As New TextBox, f = Abrir(tb, False)
-            f._Focus = True
+        Using tb As New TextBox, f = Abrir(tb, SYDENEX.UI_TecladoBasico.Tec.KeyBoard, foco:=SYDENEX.UI_TecladoBasico._Focused.Active)
             ' Xvfb has no window manager to move the focus, so the form is told as Windows would tell it.
             GetType(Form).GetMethod("OnDeactivate", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
             Assert.True(f.IsDisposed)
