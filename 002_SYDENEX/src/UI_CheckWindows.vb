@@ -195,7 +195,6 @@ Public Class UI_CheckWindows
     End Sub
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         MyBase.OnPaint(e)
-        Me.Font = New Font("Microsoft Sans Serif", 10.5!)
         Dim grap = e.Graphics
         grap.CompositingQuality = CompositingQuality.HighQuality
         grap.InterpolationMode = InterpolationMode.HighQualityBilinear
