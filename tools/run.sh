@@ -38,6 +38,12 @@ shell_standin() {
   export PATH="$ROOT/stubs/shell:$PATH"
 }
 
+# The SYDENEX example: one form with each public control of the library (002_SYDENEX/example).
+sydenex_example() {
+  dotnet build 002_SYDENEX/example/SYDENEXExample.vbproj
+  mono 002_SYDENEX/example/bin/Debug/net48/SYDENEXExample.exe
+}
+
 prepare() {
   install_packages
   registry
@@ -61,7 +67,7 @@ case "${1:-test}" in
     prepare
     native_stub
     shell_standin
-    echo "The SYDENEX example is not in the build yet." >&2; exit 1
+    sydenex_example
     ;;
   *) echo "usage: $0 test|start|example" >&2; exit 2 ;;
 esac

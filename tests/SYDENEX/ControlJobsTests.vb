@@ -1,0 +1,169 @@
+''' <summary>
+''' What each control of the example form does for a user, through the control's own handlers.
+''' </summary>
+Public Class ControlJobsTests
+    Private Shared Sub Esperar(ms As Integer)
+        Dim hasta = Now.AddMilliseconds(ms)
+        Do While Now < hasta
+            Application.DoEvents()
+            Threading.Thread.Sleep(5)
+        Loop
+    End Sub
+
+    <Fact>
+    Public Sub ButtonWindows_maximize_restore_minimize_and_close_the_form()
+        Dim f As New Form With {.StartPosition = FormStartPosition.Manual, .Bounds = New Rectangle(30, 40, 400, 300)}
+        Dim botones = {SYDENEX.UI_ButtonWindows.ModeButton.Close, SYDENEX.UI_ButtonWindows.ModeButton.Maximize, SYDENEX.UI_ButtonWindows.ModeButton.Minimize}.Select(
+            Function(m) New SYDENEX.UI_ButtonWindows With {.ParentControl = f, .TypeButton = m}).ToArray()
+        f.Controls.AddRange(botones)
+        Try
+            Assert.Equal(FormBorderStyle.None, f.FormBorderStyle)
+            ' Without a window manager (Xvfb) a shown window cannot be minimized, so this one is
+            ' not shown yet.
+            Raton.Llamar(botones(2), "OnClick", EventArgs.Empty)
+            Assert.Equal(FormWindowState.Minimized, f.WindowState)
+            f.WindowState = FormWindowState.Normal
+            f.Show()
+            Assert.Equal(New Point(400 - 80, 0), botones(1).Location)
+            Raton.Llamar(botones(1), "OnClick", EventArgs.Empty)
+            Assert.Equal(Screen.PrimaryScreen.Bounds, f.Bounds)
+            Raton.Llamar(botones(1), "OnClick", EventArgs.Empty)
+            Assert.Equal(New Rectangle(30, 40, 400, 300), f.Bounds)
+            Raton.Llamar(botones(0), "OnClick", EventArgs.Empty)
+            Assert.True(f.IsDisposed)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CheckWindows_click_toggles_Checked_and_the_switch_it_draws_without_repainting_itself()
+        Using f As New Form With {.BackColor = Color.White}, c As New SYDENEX.UI_CheckWindows
+            f.Controls.Add(c)
+            c.ParentControl = f
+            f.Show()
+            Raton.Llamar(c, "OnClick", EventArgs.Empty)
+            Assert.True(c.Checked)
+            Using bmp = Raton.Dibujar(c)
+                Raton.Igual(c.ColorActivado, bmp.GetPixel(20, 10))     ' the filled track
+                Raton.Igual(Color.White, bmp.GetPixel(48, 10))          ' the knob on the right
+            End Using
+            Assert.Equal("Activado", c.Text.Trim())
+            Raton.Llamar(c, "OnClick", EventArgs.Empty)
+            Assert.False(c.Checked)
+            Using bmp = Raton.Dibujar(c)
+                Raton.Igual(c.ColorDesactivado, bmp.GetPixel(26, 10))  ' the knob on the left
+                Raton.Igual(Color.White, bmp.GetPixel(45, 10))          ' inside the outline
+            End Using
+            Assert.Equal("Desactivado", c.Text.Trim())
+            ' Painting must not ask for another paint, or it paints without end and nothing else on
+            ' the form gets painted.
+            Dim pedidas = 0
+            AddHandler c.Invalidated, Sub() pedidas += 1
+            Raton.Dibujar(c).Dispose()
+            Assert.Equal(0, pedidas)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RadioTextBox_typing_in_the_box_reaches_Text_and_Text_reaches_the_box()
+        Using f As New Form, r As New SYDENEX.UI_RadioTextBox
+            f.Controls.Add(r)
+            f.Show()
+            Dim caja = r.Controls.OfType(Of TextBox).Single()
+            Dim cambios = 0
+            AddHandler r.TextChanged, Sub() cambios += 1
+            caja.AppendText("Radicado 42")
+            Assert.Equal("Radicado 42", r.Text)
+            Assert.True(cambios > 0)
+            r.Text = "Otro"
+            Assert.Equal("Otro", caja.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Range_a_click_on_a_star_sets_the_rating_and_half_steps_alternate()
+        Using f As New Form, r As New SYDENEX.UI_Range
+            f.Controls.Add(r)
+            Dim estrellas = r.Controls.OfType(Of PictureBox).OrderBy(Function(p) p.Left).ToArray()
+            Raton.Llamar(estrellas(2), "OnClick", EventArgs.Empty)
+            Assert.Equal(3, r.Value)
+            Assert.Same(estrellas(0).BackgroundImage, estrellas(2).BackgroundImage)
+            Assert.NotSame(estrellas(2).BackgroundImage, estrellas(3).BackgroundImage)
+            r.ValueDuble = True
+            Raton.Llamar(estrellas(2), "OnClick", EventArgs.Empty)
+            Assert.Equal(5, r.Value)
+            ' The third star is half full: unlike the full second one and the empty fourth.
+            Assert.NotSame(estrellas(1).BackgroundImage, estrellas(2).BackgroundImage)
+            Assert.NotSame(estrellas(3).BackgroundImage, estrellas(2).BackgroundImage)
+            Raton.Llamar(estrellas(2), "OnClick", EventArgs.Empty)
+            Assert.Equal(6, r.Value)
+            Assert.Same(estrellas(1).BackgroundImage, estrellas(2).BackgroundImage)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Rebote_moves_the_control_diagonally_and_turns_at_every_wall_of_its_container()
+        ' It moves before it looks, so it may pass a wall by one 2 px step before turning.
+        Using caja As New Panel With {.Size = New Size(100, 60)}, bola As New Panel With {.Size = New Size(20, 20)}
+            caja.Controls.Add(bola)
+            Using r As New SYDENEX.UI_Rebote With {.AddControl = caja, .AddControlAmimation = bola}
+                Dim tick = GetType(Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Dim paredes As New HashSet(Of String)
+                For i = 1 To 200
+                    Dim antes = bola.Location
+                    tick.Invoke(r, {EventArgs.Empty})
+                    Assert.Equal(2, Math.Abs(bola.Left - antes.X))
+                    Assert.Equal(2, Math.Abs(bola.Top - antes.Y))
+                    Assert.InRange(bola.Left, -2, 82)
+                    Assert.InRange(bola.Top, -2, 42)
+                    If bola.Left <= 0 Then paredes.Add("izquierda")
+                    If bola.Left >= 80 Then paredes.Add("derecha")
+                    If bola.Top <= 0 Then paredes.Add("arriba")
+                    If bola.Top >= 40 Then paredes.Add("abajo")
+                Next
+                Assert.Equal(4, paredes.Count)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Encrypt_and_Decrypt_with_the_same_password_give_the_text_back_and_another_does_not()
+        Using cifra As New SYDENEX.UI_Encrypt
+            Dim secreto = cifra.Encrypt("Recepción de documentos", "clave")
+            Assert.NotEqual("Recepción de documentos", secreto)
+            Convert.FromBase64String(secreto)
+            Assert.Equal("Recepción de documentos", cifra.Decrypt(secreto, "clave"))
+            Assert.NotEqual("Recepción de documentos", cifra.Decrypt(secreto, "otra clave"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Styles_ZoomIn_grows_around_the_centre_once_and_ZoomOut_puts_it_back()
+        Using p As New Panel With {.Bounds = New Rectangle(50, 50, 100, 50)}
+            Dim zoom As New SYDENEX.Styles
+            zoom.ZoomIn(p, 20)
+            Assert.Equal(New Rectangle(40, 45, 120, 60), p.Bounds)
+            zoom.ZoomIn(p, 20)
+            Assert.Equal(New Rectangle(40, 45, 120, 60), p.Bounds)
+            zoom.ZoomOut(p)
+            Assert.Equal(New Rectangle(50, 50, 100, 50), p.Bounds)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CustomDateTimePicker_a_click_hands_the_inner_picker_the_focus_and_the_date_picked_there_shows()
+        Using f As New Form, d As New SYDENEX.UI_CustomDateTimePicker With {.Format = DateTimePickerFormat.Short}
+            f.Controls.Add(d)
+            f.Show()
+            Dim picker = d.Controls.OfType(Of DateTimePicker).Single()
+            Dim frente = d.Controls.Cast(Of Control).Single(Function(c) c IsNot picker)
+            Raton.Llamar(frente, "OnClick", EventArgs.Empty)
+            Assert.True(picker.Focused)
+            picker.Value = New Date(2026, 3, 9)
+            Esperar(300)
+            Assert.Equal(New Date(2026, 3, 9), d.Value)
+            Assert.Equal(New Date(2026, 3, 9).ToShortDateString(), d.Text)
+        End Using
+    End Sub
+End Class
