@@ -6,7 +6,7 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 ROOT=$PWD
-export LANG=es_CO.UTF-8 LC_ALL=es_CO.UTF-8 MONO_IOMAP=all DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_NOLOGO=1 DOTNET_CLI_UI_LANGUAGE=en
+export LANG=es_CO.UTF-8 LC_ALL=es_CO.UTF-8 DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_NOLOGO=1 DOTNET_CLI_UI_LANGUAGE=en
 
 PACKAGES="mono-devel xvfb xauth"
 PACKAGES="$PACKAGES fonts-roboto-unhinted"  # SYDENEX's Roboto: Mono's libgdiplus draws only installed fonts
@@ -43,11 +43,39 @@ prepare() {
   registry
 }
 
+# Recepción de Documentos: MariaDB (stand-in for SQL Server) and the FTP server, both on loopback and
+# shared by everybody on this machine. The settings in the program's App.config point at them.
+RECEPCION_SQL=001_RecepcionDocumentosQUALEFEN/src/RecepcionDocumentos.sql
+RECEPCION_FTP=/srv/recepcion-ftp
+recepcion_services() {
+  local PACKAGES="mariadb-server mariadb-client python3-pyftpdlib"
+  install_packages
+  if ! mariadb-admin ping >/dev/null 2>&1; then
+    /etc/init.d/mariadb start >/dev/null
+  fi
+  # The program's user, its database, and the test databases (recepcion_prueba_*) the tests make.
+  mariadb <<'SQL'
+CREATE DATABASE IF NOT EXISTS recepcion CHARACTER SET utf8mb4;
+CREATE USER IF NOT EXISTS 'recepcion'@'localhost' IDENTIFIED BY 'recepcion';
+CREATE USER IF NOT EXISTS 'recepcion'@'127.0.0.1' IDENTIFIED BY 'recepcion';
+GRANT ALL ON `recepcion`.* TO 'recepcion'@'localhost', 'recepcion'@'127.0.0.1';
+GRANT ALL ON `recepcion\_prueba\_%`.* TO 'recepcion'@'localhost', 'recepcion'@'127.0.0.1';
+SQL
+  mariadb recepcion < "$RECEPCION_SQL"
+  mkdir -p "$RECEPCION_FTP/ENTRADA"
+  if ! (exec 3<>/dev/tcp/127.0.0.1/2121) 2>/dev/null; then
+    setsid nohup /usr/bin/python3 -m pyftpdlib -i 127.0.0.1 -p 2121 -w -d "$RECEPCION_FTP" \
+      -u recepcion -P recepcion >/var/log/recepcion-ftp.log 2>&1 </dev/null &
+    for _ in $(seq 50); do (exec 3<>/dev/tcp/127.0.0.1/2121) 2>/dev/null && break; sleep 0.1; done
+  fi
+}
+
 case "${1:-test}" in
   test)
     prepare
     native_stub
     shell_standin
+    recepcion_services
     dotnet build RecepcionDocumentos.sln
     xvfb-run -a dotnet test RecepcionDocumentos.sln --no-build
     ;;
@@ -55,7 +83,10 @@ case "${1:-test}" in
     prepare
     native_stub
     shell_standin
-    echo "The program is not in the build yet." >&2; exit 1
+    recepcion_services
+    dotnet build 001_RecepcionDocumentosQUALEFEN/src/RecepcionDocumentosQUALEFEN.vbproj
+    # From its own folder, where the viewer's temporary copies (c:\tmp\…) are made.
+    cd 001_RecepcionDocumentosQUALEFEN/src/bin/Debug/net48 && mono RecepcionDocumentosQUALEFEN.exe
     ;;
   example)
     prepare

@@ -7,7 +7,7 @@ Partial Public Class Recepcion_Documentos
     ''' <summary>
     ''' The signature matches EventHandler, so this method can be attached to the form's Load event.
     ''' </summary>
-    Private Sub Crear_Actividades_Load(sender As Object, e As EventArgs)
+    Private Sub Crear_Actividades_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Conectardb()
 

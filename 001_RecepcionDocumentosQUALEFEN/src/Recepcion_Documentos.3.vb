@@ -244,7 +244,7 @@ Partial Public Class Recepcion_Documentos
 
     End Sub
 
-    Private Sub Recepcion_Documentos_Closed(sender As Object, e As EventArgs)
+    Private Sub Recepcion_Documentos_Closed(sender As Object, e As EventArgs) Handles Me.Closed
         cerras_from()
     End Sub
 
