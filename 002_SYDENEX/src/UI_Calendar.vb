@@ -931,9 +931,9 @@ Public Class UI_Calendar
         ElseIf MesActual = 2 Then
             MesPasado = 31
             MesSiguiente = 31
-            DiasDelMes = 28
+            DiasDelMes = Date.DaysInMonth(Now.Year, 2)
         ElseIf MesActual = 3 Then
-            MesPasado = 28
+            MesPasado = Date.DaysInMonth(Now.Year, 2)
             MesSiguiente = 30
             DiasDelMes = 31
         ElseIf MesActual = 4 Then
@@ -941,15 +941,15 @@ Public Class UI_Calendar
             MesSiguiente = 31
             DiasDelMes = 30
         ElseIf MesActual = 5 Then
+            MesPasado = 30
+            MesSiguiente = 30
+            DiasDelMes = 31
+        ElseIf MesActual = 6 Then
             MesPasado = 31
             MesSiguiente = 31
             DiasDelMes = 30
-        ElseIf MesActual = 6 Then
-            MesPasado = 30
-            MesSiguiente = 31
-            DiasDelMes = 31
         ElseIf MesActual = 7 Then
-            MesPasado = 31
+            MesPasado = 30
             MesSiguiente = 31
             DiasDelMes = 31
         ElseIf MesActual = 8 Then
@@ -969,7 +969,7 @@ Public Class UI_Calendar
             MesSiguiente = 31
             DiasDelMes = 30
         ElseIf MesActual = 12 Then
-            MesPasado = 31
+            MesPasado = 30
             MesSiguiente = 31
             DiasDelMes = 31
         End If
