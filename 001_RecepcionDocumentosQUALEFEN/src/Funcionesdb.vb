@@ -32,15 +32,10 @@ Module Funcionesdb
     End Sub
 
     Public Sub cerras_from()
-        If ver_archivo = 1 Then
-            For Each visor As Visor_PDF In Application.OpenForms.OfType(Of Visor_PDF)().ToList()
-                visor.Close()
-            Next
-        End If
-        If borrar_archivo = 1 Then
-            System.IO.File.Delete(archiv_PDF)
-            borrar_archivo = 0
-        End If
+        ' A viewer that closes deletes the copy it showed when that was a temporary one.
+        For Each visor As Visor_PDF In Application.OpenForms.OfType(Of Visor_PDF)().ToList()
+            visor.Close()
+        Next
     End Sub
 
 End Module
