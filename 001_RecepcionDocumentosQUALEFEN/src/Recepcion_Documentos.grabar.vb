@@ -139,7 +139,10 @@ Partial Public Class Recepcion_Documentos
                 LabelRadicado.Visible = True
             End If
             editando = 0
-            bloquear()
+            campos_editables(False)
+            GrabarToolStripMenuItem.Enabled = False
+            EditarToolStripMenuItem.Enabled = valor_permiso = 2
+            ImprimirSToolStripMenuItem.Enabled = True
         Catch ex As Exception
             If transaccion IsNot Nothing Then
                 transaccion.Rollback()
@@ -151,29 +154,6 @@ Partial Public Class Recepcion_Documentos
         End Try
         cnxBD.Close()
         Panel_progeso.Visible = False
-    End Sub
-
-    ''' <summary>
-    ''' Locks a saved record against changes (what inicio unlocks) while Ver stays usable; Imprimir
-    ''' and, for valor_permiso = 2, Editar are offered.
-    ''' </summary>
-    Private Sub bloquear()
-        Fecha_documento.Enabled = False
-        TipoDocumento.Enabled = False
-        Medio_Recepcion.Enabled = False
-        Referencia.Enabled = False
-        Objeto.ReadOnly = True
-        CheckFechaVenci.Enabled = False
-        fecha_vencimiento.Enabled = False
-        Ruta.Enabled = False
-        anexo_fisicos.ReadOnly = True
-        TabControl.TabPages(1).Enabled = False
-        TabControl.TabPages(2).Enabled = False
-        GrabarToolStripMenuItem.Enabled = False
-        ImprimirSToolStripMenuItem.Enabled = True
-        If valor_permiso = 2 Then
-            EditarToolStripMenuItem.Enabled = True
-        End If
     End Sub
 
 End Class

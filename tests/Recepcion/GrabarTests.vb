@@ -138,10 +138,8 @@ Namespace Recepcion
                 Dim archivo = Now.Year & "_1.pdf"
                 Try
                     f.GrabarToolStripMenuItem.PerformClick()
-                    ' What Editar leaves: the record loaded, editando = 1, Grabar offered, no new PDF chosen.
                     Dim editar = Sub(ruta As String, referencia As String)
-                                     Campo(f, "editando").SetValue(f, 1)
-                                     f.GrabarToolStripMenuItem.Enabled = True
+                                     f.EditarToolStripMenuItem.PerformClick()
                                      f.Ruta.Text = ruta
                                      f.Referencia.Text = referencia
                                      f.GrabarToolStripMenuItem.PerformClick()
