@@ -10,6 +10,8 @@ Partial Public Class Recepcion_Documentos
     ''' stores nothing.
     ''' </summary>
     Private Sub grabar()
+        ' A "Principal" tick still being edited reaches the cell's Value only when the edit ends.
+        data_asignados.EndEdit()
         Dim falta As String = Nothing
         Dim campo As Control = Nothing
         If Fecha_documento.Text = "" Then

@@ -198,10 +198,11 @@ Public Class UI_FileInput
         TB.BackColor = BackColor
     End Sub
 
-    Protected Overrides Sub OnResize(ByVal e As EventArgs)
+    ' On layout rather than on resize: a form's scaling resizes TB after this control.
+    Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
         TB.Location = New Point(6, Math.Max(1, (Height - TB.Height) \ 2))
         TB.Width = Math.Max(1, Width - AnchoBoton - 10)
-        MyBase.OnResize(e)
+        MyBase.OnLayout(e)
     End Sub
 
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)

@@ -144,10 +144,16 @@ Namespace Recepcion
                                      f.Referencia.Text = referencia
                                      f.GrabarToolStripMenuItem.PerformClick()
                                  End Sub
+                    f.EditarToolStripMenuItem.PerformClick()
+                    f.TabControl.SelectedIndex = 2
                     f.data_asignados.Rows.Clear()
                     f.Data_asignar.CurrentCell = f.Data_asignar(1, 1)
                     Lanzar(f.Data_asignar, "OnCellDoubleClick", New DataGridViewCellEventArgs(1, 1))
-                    f.data_asignados(2, 0).Value = True
+                    ' The user ticks "Principal" and saves while the cell is still being edited.
+                    f.data_asignados.CurrentCell = f.data_asignados(2, 0)
+                    f.data_asignados.BeginEdit(False)
+                    CType(f.data_asignados(2, 0), DataGridViewCheckBoxCell).EditingCellFormattedValue = True
+                    f.data_asignados.NotifyCurrentCellDirty(True)
                     editar("", "REF-8")
                     Assert.Empty(d.Mensajes)
                     Assert.Equal({"1|REF-8|LUIS|1"}, bd.Consultar("SELECT CONCAT(d.numero, '|', d.referencia, '|', u.primer_nombre, '|', a.principal) FROM documento_recepcion d JOIN documento_recepcion_asignado a USING (id_documento_recepcion) JOIN adm_usuarios u USING (id_usuario)").Rows.Cast(Of Data.DataRow)().Select(Function(r) r(0)).ToArray())

@@ -57,4 +57,18 @@ Public Class UI_FileInputTests
             Assert.Equal("antes.pdf", ruta.Text)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub On_a_form_scaled_to_its_font_the_text_box_leaves_the_button_free()
+        Using f As New Form, ruta As New FileInputConUsuario With {.Size = New Size(402, 23)}
+            f.SuspendLayout()
+            f.Controls.Add(ruta)
+            f.AutoScaleDimensions = New SizeF(4.0!, 9.0!)
+            f.AutoScaleMode = AutoScaleMode.Font
+            f.ResumeLayout(False)
+            f.Show()
+            Assert.True(ruta.Width > 402)
+            Assert.Null(ruta.GetChildAtPoint(New Point(ruta.Width - 15, ruta.Height \ 2)))
+        End Using
+    End Sub
 End Class
