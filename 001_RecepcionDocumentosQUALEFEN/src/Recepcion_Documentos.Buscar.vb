@@ -105,16 +105,15 @@ Partial Public Class Recepcion_Documentos
         Dim texto = Function(valor As Object) If(IsDBNull(valor), Nothing, Trim(valor))
 
         inicio()
-        ' Both are read before the fields are filled: the sender tab's handlers query through cnxBD too.
+        ' Both are read before the fields are filled: the sender tab's loader queries through cnxBD too.
         cnxBD.Close()
         Try
             cnxBD.ConnectionString = sConexion
             cnxBD.Open()
 
-            vsql = "SELECT documento_recepcion.*, adm_tipo_documento.Tipo_documentos, adm_medio_recep_salida.Descripcion, remitentes.* " _
+            vsql = "SELECT documento_recepcion.*, adm_tipo_documento.Tipo_documentos, adm_medio_recep_salida.Descripcion " _
                 & "FROM documento_recepcion INNER JOIN adm_tipo_documento ON documento_recepcion.id_tipo_documento = adm_tipo_documento.id_tipo_documento " _
                 & "INNER JOIN adm_medio_recep_salida ON documento_recepcion.id_medio_recep_salida = adm_medio_recep_salida.id_medio_recep_salida " _
-                & "INNER JOIN remitentes ON documento_recepcion.id_remitente = remitentes.id_remitente " _
                 & "WHERE documento_recepcion.id_documento_recepcion = @id_documento"
             Dim cmdDocumento As New SqlClient.SqlCommand(vsql, cnxBD)
             cmdDocumento.Parameters.AddWithValue("@id_documento", id_documento)
@@ -154,20 +153,8 @@ Partial Public Class Recepcion_Documentos
         Numero_folios.Text = texto(fila("numero_folios"))
         anexo_fisicos.Text = texto(fila("anexos_fisicos"))
 
-        ' The sender, as the sender tab shows a saved one.
-        ComboBoxTipoIdentificacion.SelectedItem = Trim(fila("tipo_identificacion"))
-        identificacion.Text = texto(fila("identificacion"))
-        dv.Text = texto(fila("dv"))
-        dv.Visible = ComboBoxTipoIdentificacion.Text = "NIT"
-        Primer_Nombre.Text = texto(fila("primer_nombre"))
-        Segundo_nombre.Text = texto(fila("segundo_nombre"))
-        Primer_apellido.Text = texto(fila("primer_apellido"))
-        Segudo_apellido.Text = texto(fila("segundo_apellido"))
-        nombre_completo.Text = texto(fila("nombre_completo"))
-        direccion.Text = texto(fila("direccion"))
-        telefono.Text = texto(fila("telefono"))
-        correo_electronico.Text = texto(fila("correo_electronico"))
-        id_remitente_g = fila("id_remitente")
+        ' The sender tab shows the saved sender (id_remitente_g).
+        cargar_remitente(fila("id_remitente"))
 
         If asignados.Rows.Count > 0 Then
             data_asignados.Rows.Add(asignados.Rows.Count)

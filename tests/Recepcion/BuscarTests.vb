@@ -7,7 +7,7 @@ Namespace Recepcion
         ''' year's 1.</summary>
         Private Shared Function Radicar(bd As BaseDePrueba) As Long
             Llenar(bd)
-            Dim juan = bd.Ejecutar("INSERT INTO remitentes (tipo_identificacion, identificacion, dv, primer_nombre, primer_apellido, nombre_completo, direccion) VALUES ('NIT', '900', '7', 'JUAN', 'PAEZ', 'JUAN PAEZ', 'CALLE 1')")
+            Dim juan = bd.Ejecutar("INSERT INTO remitentes (tipo_identificacion, identificacion, primer_nombre, primer_apellido, nombre_completo, direccion) VALUES ('NIT', '900', 'JUAN', 'PAEZ', 'JUAN PAEZ', 'CALLE 1')")
             Dim maria = bd.Ejecutar("INSERT INTO remitentes (tipo_identificacion, identificacion, primer_nombre, primer_apellido, nombre_completo) VALUES ('CC', '55', 'MARIA', 'LOPEZ', 'MARIA LOPEZ')")
             Dim sql = "INSERT INTO documento_recepcion (anio, numero, fecha_radicacion, fecha_documento, id_tipo_documento, id_medio_recep_salida, referencia, objeto, numero_folios, anexos_fisicos, id_remitente, nombre_archivo) " _
                 & "VALUES (@p0, @p1, @p2, '2024-03-09', 1, 2, @p3, 'SOLICITUD', 4, 'UN CD', @p4, @p5)"
@@ -73,7 +73,8 @@ Namespace Recepcion
                     Assert.True(f.LabelRadicado.Visible)
                     Assert.Equal({New Date(2024, 3, 9).ToShortDateString(), "OFICIO", "CORREO", "REF-1", "SOLICITUD", "4", "UN CD"},
                                  {f.Fecha_documento.Text, f.TipoDocumento.Text, f.Medio_Recepcion.Text, f.Referencia.Text, f.Objeto.Text, f.Numero_folios.Text, f.anexo_fisicos.Text})
-                    Assert.Equal({"NIT", "900", "7", "JUAN PAEZ", "CALLE 1"}, {f.ComboBoxTipoIdentificacion.Text, f.identificacion.Text, f.dv.Text, f.nombre_completo.Text, f.direccion.Text})
+                    Assert.Equal({"NIT", "900", "JUAN PAEZ", "CALLE 1"}, {f.ComboBoxTipoIdentificacion.Text, f.identificacion.Text, f.nombre_completo.Text, f.direccion.Text})
+                    Assert.Equal(bd.Consultar("SELECT id_remitente FROM remitentes WHERE identificacion = '900'").Rows(0)(0), Campo(f, "id_remitente_g").GetValue(f))
                     Assert.Equal(CInt(uno), Recepcion_Documentos_QUALEFEN.Funcionesdb.id_documento_recepcio)
                     Dim personas = f.data_asignados.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(1).Value & "|" & r.Cells(2).Value).ToArray()
                     Assert.Equal({"ANA MARIA PEREZ GOMEZ|True", "LUIS  ROJAS|False"}, personas)
@@ -101,6 +102,28 @@ Namespace Recepcion
                     Assert.Equal("REF-1", f.Referencia.Text)
                     Assert.False(f.EditarToolStripMenuItem.Enabled)
                     Assert.True(f.ImprimirSToolStripMenuItem.Enabled)
+                Finally
+                    Cerrar()
+                End Try
+            End Using
+        End Sub
+
+        <Fact>
+        Public Sub Edit_then_Save_changes_the_loaded_record_under_its_own_number()
+            Using bd As New BaseDePrueba(), d As New Dialogos()
+                Dim uno = Radicar(bd)
+                Dim f = Cargar(bd)
+                Try
+                    f.EditarToolStripMenuItem.PerformClick()
+                    Assert.True(f.Referencia.Enabled And f.TabControl.TabPages(1).Enabled And f.TabControl.TabPages(2).Enabled And f.GrabarToolStripMenuItem.Enabled)
+                    Assert.False(f.Objeto.ReadOnly Or f.EditarToolStripMenuItem.Enabled)
+                    f.Referencia.Text = "REF-1B"
+                    f.GrabarToolStripMenuItem.PerformClick()
+                    Dim documentos = bd.Consultar("SELECT id_documento_recepcion, anio, numero, referencia FROM documento_recepcion ORDER BY id_documento_recepcion").Rows.Cast(Of Data.DataRow)().Select(Function(r) r(0) & "|" & r(1) & "-" & r(2) & "|" & r(3)).ToArray()
+                    Assert.Equal({uno & "|" & Now.Year & "-1|REF-1B", uno + 1 & "|" & Now.Year & "-2|REF-2", uno + 2 & "|" & Now.Year - 1 & "-1|REF-0"}, documentos)
+                    Assert.Equal(2, bd.Consultar("SELECT * FROM documento_recepcion_asignado WHERE id_documento_recepcion = @p0", uno).Rows.Count)
+                    Assert.Equal("Radicado No. " & Now.Year & "-1", f.LabelRadicado.Text)
+                    Assert.Empty(d.Mensajes)
                 Finally
                     Cerrar()
                 End Try
