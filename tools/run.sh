@@ -10,6 +10,7 @@ export LANG=es_CO.UTF-8 LC_ALL=es_CO.UTF-8 DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_
 
 PACKAGES="mono-devel xvfb xauth"
 PACKAGES="$PACKAGES fonts-roboto-unhinted"  # SYDENEX's Roboto: Mono's libgdiplus draws only installed fonts
+PACKAGES="$PACKAGES xdotool"  # the SYDENEX window-drag test presses and moves the X pointer as a user does
 
 install_packages() {
   local missing=""

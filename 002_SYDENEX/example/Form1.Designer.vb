@@ -281,6 +281,7 @@ Partial Class Form1
         '
         'UI_DragForm1
         '
+        Me.UI_DragForm1.ParentControl = Me
         Me.UI_DragForm1.TargetControl = Me.UI_Panel1
         '
         'UI_Notification1

@@ -5,11 +5,14 @@
  *   gdi32   CreateRoundRectRgn  a rounded-rectangle region made with libgdiplus, whose Region.FromHrgn
  *                               takes an HRGN as its own GpRegion*
  *   user32  ReleaseCapture, LockWindowUpdate  succeed
- *           SendMessage         the window drag (WM_SYSCOMMAND, SC_MOVE|HTCAPTION) has no window
- *                               manager loop to enter here: it returns 0, as a handled message does
+ *           SendMessage         the window drag (WM_SYSCOMMAND, SC_MOVE|HTCAPTION): as on Windows it
+ *                               returns once the left button is up, having moved the window (the
+ *                               top-level X window holding hWnd, Mono's handles being X windows)
+ *                               with the pointer; other messages are not handled and give 0
  *   dwmapi  desktop composition is off: DwmIsCompositionEnabled says so and the frame calls refuse
  */
 #include <stdint.h>
+#include <unistd.h>
 
 typedef void GpPath;
 typedef void GpRegion;
@@ -46,13 +49,53 @@ void *CreateRoundRectRgn(int left, int top, int right, int bottom, int ellipseWi
     return region;
 }
 
+/* Xlib, from libX11.so.6 (the few calls the drag needs). */
+typedef unsigned long Window;
+typedef void Display;
+extern Display *XOpenDisplay(const char *name);
+extern int XCloseDisplay(Display *d);
+extern Window XDefaultRootWindow(Display *d);
+extern int XQueryTree(Display *d, Window w, Window *root, Window *parent, Window **children, unsigned *n);
+extern int XQueryPointer(Display *d, Window w, Window *root, Window *child, int *rx, int *ry, int *wx, int *wy, unsigned *mask);
+extern int XGetGeometry(Display *d, Window w, Window *root, int *x, int *y, unsigned *width, unsigned *height, unsigned *border, unsigned *depth);
+extern int XMoveWindow(Display *d, Window w, int x, int y);
+extern int XFlush(Display *d);
+extern int XFree(void *data);
+#define Button1Mask (1 << 8)
+
+static void drag_window(Window w)
+{
+    Display *d = XOpenDisplay(0);
+    Window root, parent, child, *kids, top = w;
+    unsigned n, width, height, border, depth, mask;
+    int x, y, px, py, nx, ny, wx, wy;
+    if (!d)
+        return;
+    while (XQueryTree(d, top, &root, &parent, &kids, &n)) {
+        if (kids) XFree(kids);
+        if (!parent || parent == root) break;
+        top = parent;
+    }
+    XGetGeometry(d, top, &root, &x, &y, &width, &height, &border, &depth);
+    XQueryPointer(d, root, &root, &child, &px, &py, &wx, &wy, &mask);
+    while (mask & Button1Mask) {
+        usleep(10000);
+        if (!XQueryPointer(d, root, &root, &child, &nx, &ny, &wx, &wy, &mask)) break;
+        XMoveWindow(d, top, x + nx - px, y + ny - py);
+        XFlush(d);
+    }
+    XCloseDisplay(d);
+}
+
 int ReleaseCapture(void) { return 1; }
 
 int LockWindowUpdate(intptr_t hWnd) { (void)hWnd; return 1; }
 
 intptr_t SendMessage(void *hWnd, unsigned int msg, uintptr_t wParam, intptr_t lParam)
 {
-    (void)hWnd; (void)msg; (void)wParam; (void)lParam;
+    (void)lParam;
+    if (msg == 0x112 && (wParam & 0xFFF0) == 0xF010)   /* WM_SYSCOMMAND, SC_MOVE */
+        drag_window((Window)hWnd);
     return 0;
 }
 

@@ -37,6 +37,30 @@ Public Class ControlJobsTests
     End Sub
 
     <Fact>
+    Public Sub DragForm_pressing_on_its_control_and_moving_the_pointer_moves_the_form()
+        Using f As New Form With {.FormBorderStyle = FormBorderStyle.None, .StartPosition = FormStartPosition.Manual, .Bounds = New Rectangle(100, 100, 300, 200)},
+              barra As New Panel With {.Dock = DockStyle.Top, .Height = 40}, arrastre As New SYDENEX.UI_DragForm
+            f.Controls.Add(barra)
+            arrastre.ParentControl = f
+            arrastre.TargetControl = barra
+            f.Show()
+            Esperar(300)
+            Dim desde = barra.PointToScreen(New Point(150, 20))
+            ' The user presses on the bar, moves 60 right and 40 down and lets go.
+            Dim pasos = $"mousemove {desde.X} {desde.Y} mousedown 1 sleep 0.3 mousemove {desde.X + 30} {desde.Y + 20} sleep 0.3 mousemove {desde.X + 60} {desde.Y + 40} sleep 0.3 mouseup 1"
+            Using usuario = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("xdotool", pasos) With {.UseShellExecute = False})
+                Dim hasta = Now.AddSeconds(10)
+                Do While Not usuario.HasExited AndAlso Now < hasta
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(5)
+                Loop
+            End Using
+            Esperar(300)
+            Assert.Equal(New Point(160, 140), f.Location)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CheckWindows_click_toggles_Checked_and_the_switch_it_draws_without_repainting_itself()
         Using f As New Form With {.BackColor = Color.White}, c As New SYDENEX.UI_CheckWindows
             f.Controls.Add(c)
