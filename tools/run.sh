@@ -10,6 +10,7 @@ export LANG=es_CO.UTF-8 LC_ALL=es_CO.UTF-8 DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_
 
 PACKAGES="mono-devel xvfb xauth"
 PACKAGES="$PACKAGES fonts-roboto-unhinted"  # SYDENEX's Roboto: Mono's libgdiplus draws only installed fonts
+PACKAGES="$PACKAGES fonts-liberation2"  # drawn for Windows' default control font (tools/fontconfig)
 PACKAGES="$PACKAGES xdotool"  # the SYDENEX window-drag test presses and moves the X pointer as a user does
 
 install_packages() {
@@ -48,6 +49,7 @@ sydenex_example() {
 prepare() {
   install_packages
   registry
+  cp tools/fontconfig/60-windows-ui-fonts.conf /etc/fonts/conf.d/
 }
 
 # Recepción de Documentos: MariaDB (stand-in for SQL Server) and the FTP server, both on loopback and
