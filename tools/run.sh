@@ -71,11 +71,18 @@ GRANT ALL ON `recepcion`.* TO 'recepcion'@'localhost', 'recepcion'@'127.0.0.1';
 GRANT ALL ON `recepcion\_prueba\_%`.* TO 'recepcion'@'localhost', 'recepcion'@'127.0.0.1';
 SQL
   mariadb recepcion < "$RECEPCION_SQL"
-  mkdir -p "$RECEPCION_FTP/ENTRADA"
-  if ! (exec 3<>/dev/tcp/127.0.0.1/2121) 2>/dev/null; then
-    setsid nohup /usr/bin/python3 -m pyftpdlib -i 127.0.0.1 -p 2121 -w -d "$RECEPCION_FTP" \
-      -u recepcion -P recepcion >/var/log/recepcion-ftp.log 2>&1 </dev/null &
-    for _ in $(seq 50); do (exec 3<>/dev/tcp/127.0.0.1/2121) 2>/dev/null && break; sleep 0.1; done
+  ftp_server 2121 "$RECEPCION_FTP"
+  # The tests' own FTP server (tests/App.config), so a test never overwrites the program's PDFs.
+  ftp_server 2122 "$RECEPCION_FTP-pruebas"
+}
+
+# A pyftpdlib server on 127.0.0.1:$1 serving folder $2 (with ENTRADA), unless one already listens.
+ftp_server() {
+  mkdir -p "$2/ENTRADA"
+  if ! (exec 3<>/dev/tcp/127.0.0.1/$1) 2>/dev/null; then
+    setsid nohup /usr/bin/python3 -m pyftpdlib -i 127.0.0.1 -p "$1" -w -d "$2" \
+      -u recepcion -P recepcion >"/var/log/recepcion-ftp-$1.log" 2>&1 </dev/null &
+    for _ in $(seq 50); do (exec 3<>/dev/tcp/127.0.0.1/$1) 2>/dev/null && break; sleep 0.1; done
   fi
 }
 

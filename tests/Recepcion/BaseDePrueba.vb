@@ -4,7 +4,7 @@ Namespace Recepcion
     ''' A test database of one's own for the program's tests: made fresh on the shared MariaDB from the
     ''' schema that ships with the program (RecepcionDocumentos.sql), under a name no other run uses
     ''' (recepcion_prueba_...), empty. The settings Conectardb reads (the running config) are pointed at
-    ''' it, with the program's FTP server and the given valor_permiso. Tests load their own rows with
+    ''' it, with the tests' FTP server and the given valor_permiso. Tests load their own rows with
     ''' Ejecutar and read with Consultar; Dispose drops the database.
     ''' </summary>
     Public NotInheritable Class BaseDePrueba
@@ -37,15 +37,16 @@ Namespace Recepcion
             Conexion = cadena.ConnectionString
 
             Dim ajustes = programa.AppSettings.Settings
-            HostFtp = ajustes("host_ftp").Value
             Credenciales = New Net.NetworkCredential(ajustes("user_ftp").Value, ajustes("pass_ftp").Value)
             Dim mapa As New Configuration.ExeConfigurationFileMap With {.ExeConfigFilename = AppDomain.CurrentDomain.SetupInformation.ConfigurationFile}
             Dim actual = Configuration.ConfigurationManager.OpenMappedExeConfiguration(mapa, Configuration.ConfigurationUserLevel.None)
+            ' The tests' own FTP server (tests/App.config), not the one that keeps the program's PDFs.
+            HostFtp = actual.AppSettings.Settings("host_ftp_pruebas").Value
             actual.ConnectionStrings.ConnectionStrings.Remove("Recepcion")
             actual.ConnectionStrings.ConnectionStrings.Add(New Configuration.ConnectionStringSettings("Recepcion", Conexion))
             For Each clave In {"host_ftp", "user_ftp", "pass_ftp", "valor_permiso"}
                 actual.AppSettings.Settings.Remove(clave)
-                actual.AppSettings.Settings.Add(clave, If(clave = "valor_permiso", CStr(valorPermiso), ajustes(clave).Value))
+                actual.AppSettings.Settings.Add(clave, If(clave = "valor_permiso", CStr(valorPermiso), If(clave = "host_ftp", HostFtp, ajustes(clave).Value)))
             Next
             actual.Save(Configuration.ConfigurationSaveMode.Modified)
             ' Mono's RefreshSection does nothing: dropping its cached configuration makes the next read
@@ -79,7 +80,7 @@ Namespace Recepcion
             End Using
         End Function
 
-        ''' <summary>ftp://host/ENTRADA/archivo on the program's FTP server (use Nombre in file names).</summary>
+        ''' <summary>ftp://host/ENTRADA/archivo on the tests' FTP server (use Nombre in file names).</summary>
         Public Function UrlEntrada(archivo As String) As String
             Return "ftp://" & HostFtp & "/ENTRADA/" & archivo
         End Function
