@@ -45,7 +45,7 @@ Public Class UI_FileInput
         End Get
         Set(ByVal value As Font)
             TB.Font = value
-            OnResize(EventArgs.Empty)
+            PerformLayout()
         End Set
     End Property
 
