@@ -76,6 +76,15 @@ SQL
   ftp_server 2122 "$RECEPCION_FTP-pruebas"
 }
 
+# The admin rows that the organisation's system keeps (stand-in: stubs/admin/adm-datos.sql), loaded
+# into the program's database while its admin tables are empty; the tests keep their own data.
+RECEPCION_ADMIN=stubs/admin/adm-datos.sql
+admin_rows() {
+  local filas
+  filas=$(mariadb -N recepcion -e "SELECT (SELECT COUNT(*) FROM adm_tipo_documento) + (SELECT COUNT(*) FROM adm_medio_recep_salida) + (SELECT COUNT(*) FROM adm_Dependencias) + (SELECT COUNT(*) FROM adm_usuarios)")
+  [ "$filas" != 0 ] || mariadb recepcion < "$RECEPCION_ADMIN"
+}
+
 # A pyftpdlib server on 127.0.0.1:$1 serving folder $2 (with ENTRADA), unless one already listens.
 ftp_server() {
   mkdir -p "$2/ENTRADA"
@@ -100,6 +109,7 @@ case "${1:-test}" in
     native_stub
     shell_standin
     recepcion_services
+    admin_rows
     dotnet build 001_RecepcionDocumentosQUALEFEN/src/RecepcionDocumentosQUALEFEN.vbproj
     # From its own folder, where the viewer's temporary copies (c:\tmp\…) are made.
     cd 001_RecepcionDocumentosQUALEFEN/src/bin/Debug/net48 && mono RecepcionDocumentosQUALEFEN.exe

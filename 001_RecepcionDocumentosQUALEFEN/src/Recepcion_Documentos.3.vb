@@ -68,6 +68,7 @@ Partial Public Class Recepcion_Documentos
         ModificarRToolStripMenuItem.Visible = False
         Linkver.Visible = False
         Numero_folios.Text = Nothing
+        Numero_folios.ReadOnly = False
         ProgressBar1.Value = 0
         Panel_progeso.Visible = False
         Timer_progeso.Enabled = False

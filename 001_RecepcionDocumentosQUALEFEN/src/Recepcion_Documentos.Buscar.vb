@@ -193,6 +193,7 @@ Partial Public Class Recepcion_Documentos
         Referencia.Enabled = valor
         Objeto.ReadOnly = Not valor
         anexo_fisicos.ReadOnly = Not valor
+        Numero_folios.ReadOnly = Not valor
         CheckFechaVenci.Enabled = valor
         fecha_vencimiento.Enabled = valor And CheckFechaVenci.Checked
         Ruta.Enabled = valor

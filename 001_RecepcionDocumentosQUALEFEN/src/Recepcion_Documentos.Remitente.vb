@@ -261,7 +261,7 @@ Partial Public Class Recepcion_Documentos
     Private Sub CancelarToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CancelarToolStripMenuItem.Click
         If buscando_remitente = 1 Then
             cerrar_busqueda_remitente()
-            CancelarToolStripMenuItem.Visible = GrabarRToolStripMenuItem.Visible
+            CancelarToolStripMenuItem.Visible = GrabarRToolStripMenuItem.Available
         ElseIf id_remitente_g <> 0 Then
             ' The changed sender comes back as it is stored.
             cargar_remitente(id_remitente_g)

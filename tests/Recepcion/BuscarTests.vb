@@ -79,7 +79,7 @@ Namespace Recepcion
                     Dim personas = f.data_asignados.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(1).Value & "|" & r.Cells(2).Value).ToArray()
                     Assert.Equal({"ANA MARIA PEREZ GOMEZ|True", "LUIS  ROJAS|False"}, personas)
                     Assert.False(f.Referencia.Enabled Or f.TabControl.TabPages(1).Enabled Or f.TabControl.TabPages(2).Enabled Or f.GrabarToolStripMenuItem.Enabled)
-                    Assert.True(f.Objeto.ReadOnly)
+                    Assert.True(f.Objeto.ReadOnly And f.Numero_folios.ReadOnly)
                     Assert.True(f.EditarToolStripMenuItem.Enabled And f.ImprimirSToolStripMenuItem.Enabled)
                     Lanzar(f.Linkver, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(f.Linkver.Links(0)))
                     Dim visor = Application.OpenForms.OfType(Of Recepcion_Documentos_QUALEFEN.Visor_PDF)().Single()
@@ -116,7 +116,7 @@ Namespace Recepcion
                 Try
                     f.EditarToolStripMenuItem.PerformClick()
                     Assert.True(f.Referencia.Enabled And f.TabControl.TabPages(1).Enabled And f.TabControl.TabPages(2).Enabled And f.GrabarToolStripMenuItem.Enabled)
-                    Assert.False(f.Objeto.ReadOnly Or f.EditarToolStripMenuItem.Enabled)
+                    Assert.False(f.Objeto.ReadOnly Or f.Numero_folios.ReadOnly Or f.EditarToolStripMenuItem.Enabled)
                     f.Referencia.Text = "REF-1B"
                     f.GrabarToolStripMenuItem.PerformClick()
                     Dim documentos = bd.Consultar("SELECT id_documento_recepcion, anio, numero, referencia FROM documento_recepcion ORDER BY id_documento_recepcion").Rows.Cast(Of Data.DataRow)().Select(Function(r) r(0) & "|" & r(1) & "-" & r(2) & "|" & r(3)).ToArray()

@@ -28,6 +28,10 @@ Namespace Recepcion
                     Assert.True(f.Primer_Nombre.Enabled And f.direccion.Enabled And f.correo_electronico.Enabled)
                     Assert.False(f.nombre_completo.Enabled)
                     Assert.True(f.GrabarRToolStripMenuItem.Available And f.CancelarToolStripMenuItem.Available)
+                    ' A search opened and cancelled while typing leaves Cancelar there for the typed sender.
+                    f.BuscarRToolStripMenuItem.PerformClick()
+                    f.CancelarToolStripMenuItem.PerformClick()
+                    Assert.True(f.SplitContainerRemitente.Panel2Collapsed And f.CancelarToolStripMenuItem.Available)
                     f.Primer_Nombre.Text = "ANA"
                     f.Primer_apellido.Text = "RUIZ"
                     f.direccion.Text = "CALLE 1"
