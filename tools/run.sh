@@ -40,7 +40,8 @@ shell_standin() {
   export PATH="$ROOT/stubs/shell:$PATH"
 }
 
-# The SYDENEX example: one form with each public control of the library (002_SYDENEX/example).
+# The SYDENEX example: one form with the library's controls (002_SYDENEX/example); the few not on it
+# are reached through INICIO, Noti, UI_GradiantCard and the keyboard (README.md).
 sydenex_example() {
   dotnet build 002_SYDENEX/example/SYDENEXExample.vbproj
   mono 002_SYDENEX/example/bin/Debug/net48/SYDENEXExample.exe

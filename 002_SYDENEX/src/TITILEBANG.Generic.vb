@@ -395,6 +395,7 @@ Public Class UI_TitleBanner
 
     Public Sub New()
 
+        MyBase.BackColor = _BackColor
         ' Inicial runs before hjj exists and does not touch it.
         Inicial()
 
@@ -425,7 +426,6 @@ Public Class UI_TitleBanner
         pic.BringToFront()
         MyBase.ForeColor = _ButonForeColor
         _BackColor = Color.FromArgb(80, 142, 245)
-        MyBase.BackColor = _BackColor
         ' 200 ms between syncs of the title and colours from the form.
         TIMER.Interval = 200
         AddHandler TIMER.Tick, Sub()

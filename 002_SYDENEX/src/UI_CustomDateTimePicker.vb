@@ -298,7 +298,7 @@ Public Class UI_CustomDateTimePicker
         ' the key that opens a DateTimePicker drop-down.
         AddHandler _Con.Click, Sub()
                                    Me.TB.Focus()
-                                   SendKeys.Send("{F4}")
+                                   TB.WindowTarget.OnMessage(Message.Create(TB.Handle, &H100, New IntPtr(Keys.F4), IntPtr.Zero))
                                End Sub
         AddHandler _Con.Paint, Sub(sender As Object, e As PaintEventArgs)
                                    Dim g As Graphics = e.Graphics
@@ -366,7 +366,7 @@ Public Class UI_CustomDateTimePicker
     Protected Overrides Sub OnClick(e As EventArgs)
         MyBase.OnClick(e)
         TB.Focus()
-        SendKeys.Send("{F4}")
+        TB.WindowTarget.OnMessage(Message.Create(TB.Handle, &H100, New IntPtr(Keys.F4), IntPtr.Zero))
     End Sub
 
     Protected Overrides Sub OnResize(e As EventArgs)

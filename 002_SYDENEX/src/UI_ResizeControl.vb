@@ -11,6 +11,9 @@ Public Class UI_ResizeControl
 
     Private _targetControl As Control
 
+    Private Declare Sub ReleaseCapture Lib "user32.DLL" ()
+    Private Declare Sub SendMessage Lib "user32.DLL" (ByVal hWnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer)
+
     <Browsable(False)>
     <EditorBrowsable(EditorBrowsableState.Never)>
     Public Shadows Property Font As Font
@@ -165,12 +168,11 @@ Public Class UI_ResizeControl
             If e.Button = System.Windows.Forms.MouseButtons.Left Then
                 ' Capture is released first so the system's drag loop receives the mouse moves
                 ' instead of this control.
-                Capture = False
-                ' The message is built for the target's handle, so the target window is
-                ' resized rather than the grip. Reading Handle creates the target's window if
-                ' it does not exist yet.
-                Dim m As Message = Message.Create(_targetControl.Handle, &HA1, New IntPtr(17), IntPtr.Zero)
-                DefWndProc(m)
+                ReleaseCapture()
+                ' The message (WM_NCLBUTTONDOWN, HTBOTTOMRIGHT) is sent to the target's handle, so
+                ' the target window is resized rather than the grip. Reading Handle creates the
+                ' target's window if it does not exist yet.
+                SendMessage(_targetControl.Handle, &HA1, 17, 0)
             End If
             ' With no target set, the press is swallowed and MouseDown is never raised.
             MyBase.OnMouseDown(e)

@@ -45,18 +45,28 @@ Public Class ControlJobsTests
             arrastre.TargetControl = barra
             f.Show()
             Esperar(300)
-            Dim desde = barra.PointToScreen(New Point(150, 20))
             ' The user presses on the bar, moves 60 right and 40 down and lets go.
-            Dim pasos = $"mousemove {desde.X} {desde.Y} mousedown 1 sleep 0.3 mousemove {desde.X + 30} {desde.Y + 20} sleep 0.3 mousemove {desde.X + 60} {desde.Y + 40} sleep 0.3 mouseup 1"
-            Using usuario = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("xdotool", pasos) With {.UseShellExecute = False})
-                Dim hasta = Now.AddSeconds(10)
-                Do While Not usuario.HasExited AndAlso Now < hasta
-                    Application.DoEvents()
-                    Threading.Thread.Sleep(5)
-                Loop
-            End Using
-            Esperar(300)
+            Raton.Arrastrar(barra.PointToScreen(New Point(150, 20)), 60, 40)
             Assert.Equal(New Point(160, 140), f.Location)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ResizeControl_dragging_the_grip_makes_the_form_larger_and_smaller_and_its_children_follow()
+        Using f As New Form With {.FormBorderStyle = FormBorderStyle.None, .StartPosition = FormStartPosition.Manual, .Bounds = New Rectangle(100, 100, 300, 200)},
+              grip As New SYDENEX.UI_ResizeControl With {.Location = New Point(280, 180)}
+            f.Controls.Add(grip)
+            grip.TargetControl = f
+            Dim cambios = 0
+            AddHandler f.Resize, Sub() cambios += 1
+            f.Show()
+            Esperar(300)
+            Raton.Arrastrar(grip.PointToScreen(New Point(10, 10)), 60, 40)
+            Assert.Equal(New Rectangle(100, 100, 360, 240), f.Bounds)
+            Assert.Equal(New Point(340, 220), grip.Location)
+            Assert.True(cambios > 0)
+            Raton.Arrastrar(grip.PointToScreen(New Point(10, 10)), -160, -90)
+            Assert.Equal(New Size(200, 150), f.Size)
         End Using
     End Sub
 
@@ -176,18 +186,23 @@ Public Class ControlJobsTests
     End Sub
 
     <Fact>
-    Public Sub CustomDateTimePicker_a_click_hands_the_inner_picker_the_focus_and_the_date_picked_there_shows()
-        Using f As New Form, d As New SYDENEX.UI_CustomDateTimePicker With {.Format = DateTimePickerFormat.Short}
+    Public Sub CustomDateTimePicker_a_click_opens_the_inner_pickers_calendar_and_the_day_picked_there_shows()
+        Using f As New Form With {.StartPosition = FormStartPosition.Manual, .Location = New Point(0, 0)}, d As New SYDENEX.UI_CustomDateTimePicker With {.Format = DateTimePickerFormat.Short}
             f.Controls.Add(d)
             f.Show()
             Dim picker = d.Controls.OfType(Of DateTimePicker).Single()
             Dim frente = d.Controls.Cast(Of Control).Single(Function(c) c IsNot picker)
-            Raton.Llamar(frente, "OnClick", EventArgs.Empty)
-            Assert.True(picker.Focused)
             picker.Value = New Date(2026, 3, 9)
-            Esperar(300)
-            Assert.Equal(New Date(2026, 3, 9), d.Value)
-            Assert.Equal(New Date(2026, 3, 9).ToShortDateString(), d.Text)
+            Dim abierto = False
+            AddHandler picker.DropDown, Sub() abierto = True
+            Raton.Llamar(frente, "OnClick", EventArgs.Empty)
+            Assert.True(abierto)
+            ' The user clicks the fourth day (Wednesday) of the third week in the calendar under it.
+            Dim calendario = picker.PointToScreen(New Point(0, picker.Height))
+            Raton.Usuario($"mousemove {calendario.X + 12 + 24 * 3} {calendario.Y + 45 + 13 * 2} click 1")
+            Assert.True(picker.Focused)   ' the calendar has closed and handed the focus back
+            Assert.Equal(New Date(2026, 3, 18), d.Value)
+            Assert.Equal(d.Value.ToShortDateString(), d.Text)
         End Using
     End Sub
 End Class

@@ -91,6 +91,8 @@ Public Class ControlsTests
             Assert.Equal(15.0F, t.Font.Size)
             Using bmp = Pantalla(f, t)
                 Cerca(Color.FromArgb(80, 142, 245), bmp.GetPixel(200, 30))
+                Dim cerrar = t.GetChildAtPoint(New Point(t.Width - 12, 12))
+                Cerca(Color.FromArgb(80, 142, 245), bmp.GetPixel(cerrar.Left + 1, cerrar.Top + 1))   ' the caption icons sit on it
             End Using
         End Using
     End Sub

@@ -37,6 +37,32 @@ Friend Module Raton
         Return bmp
     End Function
 
+    ''' <summary>
+    ''' The user presses the left button at desde (a screen point), moves dx, dy in two steps and lets go.
+    ''' </summary>
+    Friend Sub Arrastrar(ByVal desde As Point, ByVal dx As Integer, ByVal dy As Integer)
+        Usuario($"mousemove {desde.X} {desde.Y} mousedown 1 sleep 0.3 mousemove {desde.X + dx \ 2} {desde.Y + dy \ 2} sleep 0.3 mousemove {desde.X + dx} {desde.Y + dy} sleep 0.3 mouseup 1")
+    End Sub
+
+    ''' <summary>
+    ''' Runs the user's pointer steps with xdotool on the X display; the form's messages are handled
+    ''' meanwhile and for 300 ms after.
+    ''' </summary>
+    Friend Sub Usuario(ByVal pasos As String)
+        Using usuario = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("xdotool", pasos) With {.UseShellExecute = False})
+            Dim hasta = Now.AddSeconds(10)
+            Do While Not usuario.HasExited AndAlso Now < hasta
+                Application.DoEvents()
+                Threading.Thread.Sleep(5)
+            Loop
+        End Using
+        Dim fin = Now.AddMilliseconds(300)
+        Do While Now < fin
+            Application.DoEvents()
+            Threading.Thread.Sleep(5)
+        Loop
+    End Sub
+
     Friend Sub Igual(ByVal esperado As Color, ByVal visto As Color)
         Assert.Equal(esperado.ToArgb(), visto.ToArgb())
     End Sub

@@ -33,8 +33,12 @@ Public Class VentanasNativasTests
             Assert.Equal(c.DayMonthPassedForeColor, celdas(0).ForeColor)
             Assert.Equal(c.DayMonthForeColor, celdas(antes).ForeColor)
             Assert.Equal(c.DayMonthFollowForeColor, celdas(41).ForeColor)
-            ' Its title bar drags the window.
-            Raton.Llamar(c.Controls.OfType(Of Button)().First(), "OnMouseMove", Raton.Izquierdo(100, 20))
+            ' With MoveCalendar on, dragging its title bar moves the calendar within the form.
+            c.MoveCalendar = True
+            Dim donde = c.Location, forma = f.Location
+            Raton.Arrastrar(c.PointToScreen(New Point(100, 20)), 40, 30)
+            Assert.Equal(donde + New Size(40, 30), c.Location)
+            Assert.Equal(forma, f.Location)
         End Using
     End Sub
 
