@@ -2,14 +2,6 @@
 ''' What each control of the example form does for a user, through the control's own handlers.
 ''' </summary>
 Public Class ControlJobsTests
-    Private Shared Sub Esperar(ms As Integer)
-        Dim hasta = Now.AddMilliseconds(ms)
-        Do While Now < hasta
-            Application.DoEvents()
-            Threading.Thread.Sleep(5)
-        Loop
-    End Sub
-
     <Fact>
     Public Sub ButtonWindows_maximize_restore_minimize_and_close_the_form()
         Dim f As New Form With {.StartPosition = FormStartPosition.Manual, .Bounds = New Rectangle(30, 40, 400, 300)}
@@ -44,7 +36,7 @@ Public Class ControlJobsTests
             arrastre.ParentControl = f
             arrastre.TargetControl = barra
             f.Show()
-            Esperar(300)
+            Raton.Esperar(300)
             ' The user presses on the bar, moves 60 right and 40 down and lets go.
             Raton.Arrastrar(barra.PointToScreen(New Point(150, 20)), 60, 40)
             Assert.Equal(New Point(160, 140), f.Location)
@@ -60,7 +52,7 @@ Public Class ControlJobsTests
             Dim cambios = 0
             AddHandler f.Resize, Sub() cambios += 1
             f.Show()
-            Esperar(300)
+            Raton.Esperar(300)
             Raton.Arrastrar(grip.PointToScreen(New Point(10, 10)), 60, 40)
             Assert.Equal(New Rectangle(100, 100, 360, 240), f.Bounds)
             Assert.Equal(New Point(340, 220), grip.Location)

@@ -50,14 +50,21 @@ Friend Module Raton
     ''' </summary>
     Friend Sub Usuario(ByVal pasos As String)
         Using usuario = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("xdotool", pasos) With {.UseShellExecute = False})
-            Dim hasta = Now.AddSeconds(10)
-            Do While Not usuario.HasExited AndAlso Now < hasta
-                Application.DoEvents()
-                Threading.Thread.Sleep(5)
-            Loop
+            Esperar(Function() usuario.HasExited)
         End Using
-        Dim fin = Now.AddMilliseconds(300)
-        Do While Now < fin
+        Esperar(300)
+    End Sub
+
+    ''' <summary>Handles the forms' messages for ms milliseconds, as a running program does.</summary>
+    Friend Sub Esperar(ByVal ms As Integer)
+        Dim fin = Now.AddMilliseconds(ms)
+        Esperar(Function() Now >= fin)
+    End Sub
+
+    ''' <summary>Handles the forms' messages until hasta() holds, for 5 seconds at most.</summary>
+    Friend Sub Esperar(ByVal hasta As Func(Of Boolean))
+        Dim fin = Now.AddSeconds(5)
+        Do While Not hasta() AndAlso Now < fin
             Application.DoEvents()
             Threading.Thread.Sleep(5)
         Loop

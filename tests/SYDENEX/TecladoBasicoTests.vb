@@ -19,14 +19,6 @@ Public Class TecladoBasicoTests
         Return f.Controls.Find(nombre, True)(0)
     End Function
 
-    Private Shared Sub Esperar(hasta As Func(Of Boolean))
-        Dim fin = DateTime.Now.AddSeconds(5)
-        While Not hasta() AndAlso DateTime.Now < fin
-            Application.DoEvents()
-            Threading.Thread.Sleep(5)
-        End While
-    End Sub
-
     ' The launcher button a program puts on its form; its click opens the keyboard window.
     Private Shared Function Abrir(objetivo As Control, tipo As SYDENEX.UI_TecladoBasico.Tec,
                                   Optional modo As SYDENEX.UI_TecladoBasico.SEE = SYDENEX.UI_TecladoBasico.SEE.Claro,
@@ -48,7 +40,7 @@ Public Class TecladoBasicoTests
                 Pulsar(f, "Mayús", "H", "Mayús", "o", "l", "a", "x", "←")
                 Assert.Equal("Hola", tb.Text)
                 Pulsar(f, "Enter")
-                Esperar(Function() Not f.Visible)
+                Raton.Esperar(Function() Not f.Visible)
                 Assert.False(f.Visible)
             End Using
         End Using
@@ -103,7 +95,7 @@ Public Class TecladoBasicoTests
             Using f = Abrir(Nothing, SYDENEX.UI_TecladoBasico.Tec.KeyBoard, activo:=SYDENEX.UI_TecladoBasico.ColourActive.Automatic)
                 Assert.Equal(Color.FromArgb(32, 32, 32).ToArgb(), Fondo(f).ToArgb())
                 Microsoft.Win32.Registry.SetValue(CLAVE, "AppsUseLightTheme", 1)
-                Esperar(Function() f.BackColor <> Color.FromArgb(32, 32, 32))
+                Raton.Esperar(Function() f.BackColor <> Color.FromArgb(32, 32, 32))
                 Assert.Equal(Color.FromArgb(230, 230, 230).ToArgb(), Fondo(f).ToArgb())
             End Using
         Finally

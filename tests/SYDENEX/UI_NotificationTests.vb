@@ -1,12 +1,4 @@
 Public Class UI_NotificationTests
-    Private Shared Sub Esperar(ByVal ms As Integer)
-        Dim hasta = Now.AddMilliseconds(ms)
-        Do While Now < hasta
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-    End Sub
-
     <Fact>
     Public Sub EnabledNoti_slides_Noti_in_with_its_title_text_and_picture()
         Using foto As New Bitmap(16, 16), n As New SYDENEX.UI_Notification With {
@@ -14,7 +6,7 @@ Public Class UI_NotificationTests
             n.EnabledNoti = True
             Dim noti As SYDENEX.Noti = Nothing
             For i = 1 To 200
-                Esperar(10)
+                Raton.Esperar(10)
                 noti = Application.OpenForms.OfType(Of SYDENEX.Noti)().SingleOrDefault()
                 If noti IsNot Nothing Then Exit For
             Next
@@ -25,7 +17,7 @@ Public Class UI_NotificationTests
                 Assert.Equal("Radicado", noti.Label1.Text)
                 Assert.Equal("Documento recibido", noti.Label2.Text)
                 Assert.Same(foto, noti.UI_CustomPictureBox1.Image)
-                Esperar(1300)
+                Raton.Esperar(1300)
                 Assert.True(noti.Visible, "still shown after the slide")
                 Assert.Equal(fin, noti.Left)
             Finally

@@ -3,20 +3,12 @@
 ''' </summary>
 Public Class VentanasNativasTests
 
-    Private Shared Sub Esperar(ms As Integer)
-        Dim reloj = Stopwatch.StartNew()
-        While reloj.ElapsedMilliseconds < ms
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
-    End Sub
-
     <Fact>
     Public Sub Calendar_shows_this_month_between_the_end_of_the_last_and_the_start_of_the_next()
         Using f As New Form With {.Size = New Size(400, 560)}, c As New SYDENEX.UI_Calendar
             f.Controls.Add(c)
             f.Show()
-            Esperar(1300)   ' the header is filled on the first one-second tick
+            Raton.Esperar(1300)   ' the header is filled on the first one-second tick
             Dim hoy = Date.Today, es = Globalization.CultureInfo.GetCultureInfo("es-CO").DateTimeFormat
             Dim mes = es.GetMonthName(hoy.Month), dia = es.GetDayName(hoy.DayOfWeek)
             Dim etiquetas = c.Controls.OfType(Of Panel)().SelectMany(Function(p) p.Controls.OfType(Of Label)()).Select(Function(l) l.Text).ToList()
@@ -78,7 +70,7 @@ Public Class VentanasNativasTests
             respuesta.Start()
             Using ini As New SYDENEX.INICIO
                 ini.Show()
-                Esperar(300)
+                Raton.Esperar(300)
                 Assert.Empty(dichos)
                 Dim bienvenida = CType(ini.Controls.Find("RichTextBox2", True).Single(), RichTextBox)
                 Dim terminos = CType(ini.Controls.Find("RichTextBox1", True).Single(), RichTextBox)
