@@ -86,19 +86,24 @@ extern void *mono_class_get_method_from_name(void *klass, const char *name, int 
 extern MonoObject *mono_runtime_invoke(void *method, void *obj, void **params, MonoObject **exc);
 
 /* Control.FromHandle(hWnd).Location = (x, y): Mono keeps a child's place itself, so the control
-   is moved through it and its Location follows. */
+   is moved through it and its Location follows. The two methods are looked up once. */
 static void set_location(void *hWnd, int x, int y)
 {
-    void *control = mono_class_from_name(mono_image_loaded("System.Windows.Forms"), "System.Windows.Forms", "Control");
+    static void *from_handle, *location;
     int point[2] = { x, y };
     void *args[1] = { &hWnd };
     MonoObject *exc = 0, *c;
-    if (!control)
-        return;
-    c = mono_runtime_invoke(mono_class_get_method_from_name(control, "FromHandle", 1), 0, args, &exc);
+    if (!location) {
+        void *control = mono_class_from_name(mono_image_loaded("System.Windows.Forms"), "System.Windows.Forms", "Control");
+        if (!control)
+            return;
+        from_handle = mono_class_get_method_from_name(control, "FromHandle", 1);
+        location = mono_class_get_method_from_name(control, "set_Location", 1);
+    }
+    c = mono_runtime_invoke(from_handle, 0, args, &exc);
     args[0] = point;
     if (c && !exc)
-        mono_runtime_invoke(mono_class_get_method_from_name(control, "set_Location", 1), c, args, &exc);
+        mono_runtime_invoke(location, c, args, &exc);
 }
 
 /*
