@@ -3,7 +3,8 @@
  * which Linux does not have. SYDENEX.dll.config maps those DLL names to this library for Mono.
  * Only the called functions are here:
  *   gdi32   CreateRoundRectRgn  a rounded-rectangle region made with libgdiplus, whose Region.FromHrgn
- *                               takes an HRGN as its own GpRegion*
+ *                               takes an HRGN as a GpRegion* and copies it
+ *           DeleteObject        frees such a region once it has been copied
  *   user32  ReleaseCapture, LockWindowUpdate  succeed
  *           SendMessage         the window drag (WM_SYSCOMMAND, SC_MOVE|HTCAPTION) and the corner
  *                               resize (WM_NCLBUTTONDOWN, HTBOTTOMRIGHT): as on Windows it returns
@@ -23,6 +24,7 @@ extern int GdipClosePathFigure(GpPath *path);
 extern int GdipCreateRegionPath(GpPath *path, GpRegion **region);
 extern int GdipCreateRegionRectI(const void *rect, GpRegion **region);
 extern int GdipDeletePath(GpPath *path);
+extern int GdipDeleteRegion(GpRegion *region);
 
 void *CreateRoundRectRgn(int left, int top, int right, int bottom, int ellipseWidth, int ellipseHeight)
 {
@@ -49,6 +51,8 @@ void *CreateRoundRectRgn(int left, int top, int right, int bottom, int ellipseWi
     GdipDeletePath(path);
     return region;
 }
+
+int DeleteObject(void *hObject) { return hObject != 0 && GdipDeleteRegion(hObject) == 0; }
 
 /* Xlib, from libX11.so.6 (the few calls the drags need). */
 typedef unsigned long Window;
