@@ -234,8 +234,14 @@ Partial Public Class Recepcion_Documentos
             Sourcefileftp = "ftp://" & host_ftp & "/ENTRADA/" & nombre_archivo & ".pdf"
             Destinylocalfile = "c:\tmp\" & nombre_archivo & ".pdf"
             ' The arguments are no progress UI, a 500 ms connection timeout, and overwrite on. A
-            ' previous download with the same nombre_archivo is replaced.
-            My.Computer.Network.DownloadFile(Sourcefileftp, Destinylocalfile, user_ftp, pass_ftp, False, 500, True)
+            ' previous download with the same nombre_archivo is replaced. A failed download is said
+            ' and no viewer opens.
+            Try
+                My.Computer.Network.DownloadFile(Sourcefileftp, Destinylocalfile, user_ftp, pass_ftp, False, 500, True)
+            Catch ex As Exception
+                MsgBox("No se pudo abrir el documento: " & ex.Message, MsgBoxStyle.Critical, "Ver")
+                Exit Sub
+            End Try
             archiv_PDF = Destinylocalfile
         End If
         Dim testframe As New Visor_PDF
@@ -300,8 +306,8 @@ Partial Public Class Recepcion_Documentos
     End Sub
 
     ''' <summary>
-    ''' This runs a query on every keystroke. An empty box lists all active users, without the
-    ''' dependency and competencia filters used in inicio.
+    ''' This runs a query on every keystroke. An empty box lists the same users as inicio, with
+    ''' their mail; a search keeps inicio's dependency and competencia filters.
     ''' </summary>
     Private Sub Busca_nombre_TextChanged(sender As Object, e As EventArgs) Handles Busca_nombre.TextChanged
         Dim vsql As String
@@ -310,8 +316,8 @@ Partial Public Class Recepcion_Documentos
 
         busca_distribucion = Trim(Busca_nombre.Text)
 
-        ' Rows loaded on either path of this handler leave column 2 empty, so users picked from a
-        ' search carry no mail value into the assigned list.
+        ' Rows loaded on either path of this handler carry the mail in column 2, as in inicio, so
+        ' users picked from a search take it into the assigned list.
         If busca_distribucion = "" Or busca_distribucion = Nothing Then
             cnxBD.Close()
             Try
@@ -319,10 +325,10 @@ Partial Public Class Recepcion_Documentos
                 cnxBD.Open()
 
 
-                vsql = "SELECT id_usuario, " _
-                    & "CONCAT(RTRIM(primer_nombre),' ',RTRIM(segundo_nombre),' ',RTRIM(primer_apellido),' ',RTRIM(segundo_apellido)) AS USUARIO " _
-                    & "From adm_usuarios " _
-                    & "Where Activo = 1 " _
+                vsql = "SELECT adm_usuarios.id_usuario, " _
+                    & "CONCAT(RTRIM(primer_nombre),' ',RTRIM(segundo_nombre),' ',RTRIM(primer_apellido),' ',RTRIM(segundo_apellido)) AS USUARIO, adm_usuarios.correo " _
+                    & "From adm_usuarios INNER JOIN adm_Dependencias ON adm_usuarios.ID_Dependencia = adm_Dependencias.id_Dependencia " _
+                    & "Where adm_usuarios.Activo = 1 AND adm_Dependencias.Activo = 1 AND adm_Dependencias.Recibe_ventanilla = 1 AND adm_usuarios.responsable_competencia = 1 " _
                     & "Order By USUARIO"
                 daDatos = New SqlDataAdapter(vsql, cnxBD)
                 dsDatos = New DataSet
@@ -335,7 +341,7 @@ Partial Public Class Recepcion_Documentos
                     For i As Integer = 0 To dsDatos.Tables(vsql).Rows.Count - 1
                         Data_asignar(0, i).Value = dsDatos.Tables(vsql).Rows(i)(0)
                         Data_asignar(1, i).Value = Trim(dsDatos.Tables(vsql).Rows(i)(1))
-
+                        Data_asignar(2, i).Value = If(IsDBNull(dsDatos.Tables(vsql).Rows(i)(2)), "NO HAY", Trim(dsDatos.Tables(vsql).Rows(i)(2)))
                     Next
                 End If
             Catch ex As Exception
@@ -349,11 +355,11 @@ Partial Public Class Recepcion_Documentos
                 cnxBD.Open()
 
 
-                vsql = "SELECT id_usuario, " _
-                    & "CONCAT(RTRIM(primer_nombre),' ',RTRIM(segundo_nombre),' ',RTRIM(primer_apellido),' ',RTRIM(segundo_apellido)) AS USUARIO " _
-                    & "FROM adm_usuarios " _
+                vsql = "SELECT adm_usuarios.id_usuario, " _
+                    & "CONCAT(RTRIM(primer_nombre),' ',RTRIM(segundo_nombre),' ',RTRIM(primer_apellido),' ',RTRIM(segundo_apellido)) AS USUARIO, adm_usuarios.correo " _
+                    & "FROM adm_usuarios INNER JOIN adm_Dependencias ON adm_usuarios.ID_Dependencia = adm_Dependencias.id_Dependencia " _
                     & "WHERE (primer_nombre Like @busca or segundo_nombre LIKE @busca or primer_apellido LIKE @busca or segundo_apellido LIKE @busca) " _
-                    & "AND  activo = 1 order by USUARIO"
+                    & "AND  adm_usuarios.activo = 1 AND adm_Dependencias.Activo = 1 AND adm_Dependencias.Recibe_ventanilla = 1 AND adm_usuarios.responsable_competencia = 1 order by USUARIO"
                 Dim cmdBusca As New SqlCommand(vsql, cnxBD)
                 ' The text is passed as a parameter and wrapped in wildcards, so "ana" becomes
                 ' "%ana%" and matches any of the four name parts.
@@ -369,7 +375,7 @@ Partial Public Class Recepcion_Documentos
                     For i As Integer = 0 To dsDatos.Tables(vsql).Rows.Count - 1
                         Data_asignar(0, i).Value = dsDatos.Tables(vsql).Rows(i)(0)
                         Data_asignar(1, i).Value = Trim(dsDatos.Tables(vsql).Rows(i)(1))
-
+                        Data_asignar(2, i).Value = If(IsDBNull(dsDatos.Tables(vsql).Rows(i)(2)), "NO HAY", Trim(dsDatos.Tables(vsql).Rows(i)(2)))
                     Next
                 End If
             Catch ex As Exception
@@ -381,10 +387,11 @@ Partial Public Class Recepcion_Documentos
 
     Private Sub Data_asignar_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles Data_asignar.CellDoubleClick
 
-        ' A user id already in the assigned list is ignored, so each person is assigned at most
-        ' once.
+        ' The clicked row is assigned; a double-click on the column headers assigns nobody. A user
+        ' id already in the assigned list is ignored, so each person is assigned at most once.
+        If e.RowIndex < 0 Then Exit Sub
         For i As Integer = 0 To data_asignados.Rows.Count - 1
-            If Data_asignar(0, Data_asignar.CurrentCell.RowIndex).Value = data_asignados(0, i).Value Then
+            If Data_asignar(0, e.RowIndex).Value = data_asignados(0, i).Value Then
                 Exit Sub
             End If
         Next
@@ -393,11 +400,11 @@ Partial Public Class Recepcion_Documentos
         ' at the end.
         num_fila = data_asignados.Rows.Count
         data_asignados.Rows.Add(1)
-        data_asignados(0, num_fila).Value = Data_asignar(0, Data_asignar.CurrentCell.RowIndex).Value 'id
-        data_asignados(1, num_fila).Value = Data_asignar(1, Data_asignar.CurrentCell.RowIndex).Value 'nombre
+        data_asignados(0, num_fila).Value = Data_asignar(0, e.RowIndex).Value 'id
+        data_asignados(1, num_fila).Value = Data_asignar(1, e.RowIndex).Value 'nombre
         ' Column 2 starts as False for every newly assigned user. Column 3 is left empty here.
         data_asignados(2, num_fila).Value = False
-        data_asignados(4, num_fila).Value = Data_asignar(2, Data_asignar.CurrentCell.RowIndex).Value 'correo
+        data_asignados(4, num_fila).Value = Data_asignar(2, e.RowIndex).Value 'correo
 
     End Sub
 

@@ -46,23 +46,29 @@ Namespace Recepcion
         End Sub
 
         <Fact>
-        Public Sub Staff_search_matches_any_name_part_and_a_double_click_assigns_once()
+        Public Sub Staff_search_matches_any_name_part_of_receiving_staff_and_a_double_click_assigns_the_clicked_row_once()
             Using bd As New BaseDePrueba(), d As New Dialogos()
                 Llenar(bd)
                 Dim f = Abrir()
                 Try
+                    Dim personas = Function() f.Data_asignar.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(1).Value & "|" & r.Cells(2).Value).ToArray()
                     f.Busca_nombre.Text = "ROJ"
-                    Assert.Equal({"LUIS  ROJAS"}, f.Data_asignar.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(1).Value).ToArray())
+                    Assert.Equal({"LUIS  ROJAS|NO HAY"}, personas())
+                    f.Busca_nombre.Text = "DIAZ"
+                    Assert.Empty(personas())
                     f.Busca_nombre.Text = "MARIA"
-                    Assert.Equal({"ANA MARIA PEREZ GOMEZ"}, f.Data_asignar.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(1).Value).ToArray())
-                    f.Data_asignar.CurrentCell = f.Data_asignar(1, 0)
+                    Assert.Equal({"ANA MARIA PEREZ GOMEZ|ana@correo.co"}, personas())
                     Lanzar(f.Data_asignar, "OnCellDoubleClick", New DataGridViewCellEventArgs(1, 0))
                     Lanzar(f.Data_asignar, "OnCellDoubleClick", New DataGridViewCellEventArgs(1, 0))
                     Assert.Equal(1, f.data_asignados.Rows.Count)
                     Assert.Equal("ANA MARIA PEREZ GOMEZ", f.data_asignados(1, 0).Value)
                     Assert.Equal(False, f.data_asignados(2, 0).Value)
+                    Assert.Equal("ana@correo.co", f.data_asignados(4, 0).Value)
                     f.Busca_nombre.Text = ""
-                    Assert.Equal(3, f.Data_asignar.Rows.Count)
+                    Assert.Equal({"ANA MARIA PEREZ GOMEZ|ana@correo.co", "LUIS  ROJAS|NO HAY"}, personas())
+                    f.Data_asignar.CurrentCell = f.Data_asignar(1, 0)
+                    Lanzar(f.Data_asignar, "OnCellDoubleClick", New DataGridViewCellEventArgs(1, 1))
+                    Assert.Equal("LUIS  ROJAS", f.data_asignados(1, 1).Value)
                     Assert.Empty(d.Mensajes)
                 Finally
                     Cerrar()
@@ -93,6 +99,22 @@ Namespace Recepcion
                 Finally
                     Cerrar()
                     IO.File.Delete(pdf)
+                End Try
+            End Using
+        End Sub
+
+        <Fact>
+        Public Sub Ver_of_a_record_whose_PDF_the_FTP_server_lacks_says_so_and_opens_no_viewer()
+            Using bd As New BaseDePrueba(), d As New Dialogos()
+                Llenar(bd)
+                Dim f = Abrir()
+                Try
+                    Campo(f, "nombre_archivo").SetValue(f, bd.Nombre)
+                    Lanzar(f.Linkver, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(f.Linkver.Links(0)))
+                    Assert.Empty(Visores())
+                    Assert.StartsWith("No se pudo abrir el documento", d.Mensajes.Single())
+                Finally
+                    Cerrar()
                 End Try
             End Using
         End Sub
