@@ -124,7 +124,8 @@ Public Class UI_GradientPanel
         ' One pixel larger than the control, so this allocation fits within the limit for the
         ' context's in-memory buffer.
         bmpBuffer.MaximumBuffer = New Size(Width + 1, Height + 1)
-        bufferGraphics = bmpBuffer.Allocate(CreateGraphics(), ClientRectangle)
+        Dim target As Graphics = CreateGraphics()
+        bufferGraphics = bmpBuffer.Allocate(target, ClientRectangle)
         'QUALITY
         bufferGraphics.Graphics.SmoothingMode = SmoothingMode.AntiAlias
         bufferGraphics.Graphics.InterpolationMode = InterpolationMode.HighQualityBilinear
@@ -142,16 +143,19 @@ Public Class UI_GradientPanel
             ' the blend.
             Dim sombra As New LinearGradientBrush(New Rectangle(0, 0, Width, Height), topLeft, Color.Transparent, 45.0F)
             bufferGraphics.Graphics.FillRectangle(sombra, ClientRectangle)
+            sombra.Dispose()
             sombra = New LinearGradientBrush(New Rectangle(0, 0, Width, Height), topRight, Color.Transparent, 135.0F)
             bufferGraphics.Graphics.FillRectangle(sombra, ClientRectangle)
+            sombra.Dispose()
             sombra = New LinearGradientBrush(New Rectangle(0, 0, Width, Height), bottomRight, Color.Transparent, 225.0F)
             bufferGraphics.Graphics.FillRectangle(sombra, ClientRectangle)
+            sombra.Dispose()
             sombra = New LinearGradientBrush(New Rectangle(0, 0, Width, Height), bottomLeft, Color.Transparent, 315.0F)
             bufferGraphics.Graphics.FillRectangle(sombra, ClientRectangle)
             sombra.Dispose()
         Else
             Dim gradientBrush As Brush
-            If style = GradientStyle.Vertical Then
+            If style = GradientStyle.Horizontal Then
                 ' 720 degrees is two full turns, so the blend runs as at 0 degrees, left to right.
                 ' Both non-corner styles use only the top left and top right colours.
                 gradientBrush = New LinearGradientBrush(ClientRectangle, topLeft, topRight, 720.0F)
@@ -164,6 +168,8 @@ Public Class UI_GradientPanel
         End If
         ' All drawing goes off-screen first and reaches the screen in one copy.
         bufferGraphics.Render(e.Graphics)
+        bufferGraphics.Dispose()
+        target.Dispose()
     End Sub
 
 End Class
