@@ -323,7 +323,7 @@ Public Class UI_ShadowPanel
         ' transparent at the path's edge.
         Dim pathGradientBrush As New PathGradientBrush(path)
         Try
-            pathGradientBrush.CenterPoint = New PointF(Convert.ToSingle(rect.Width / 2), Convert.ToSingle(rect.Height / 2))
+            pathGradientBrush.CenterPoint = New PointF(Convert.ToSingle(rect.X + rect.Width / 2), Convert.ToSingle(rect.Y + rect.Height / 2))
             pathGradientBrush.SurroundColors = New Color() {Color.Transparent}
             pathGradientBrush.CenterColor = Color.FromArgb(_shadowDepth, _shadowColor)
             ' The path is filled twice and the layers add up. The first fill gives a plain fade;
@@ -333,6 +333,8 @@ Public Class UI_ShadowPanel
             pathGradientBrush.FocusScales = New PointF(0.8F, 0.7F) ' Subida de arriba y estrechamiento por los lados de la sombra. 
             graphics.FillPath(pathGradientBrush, path)
         Finally
+            pathGradientBrush.Dispose()
+            path.Dispose()
         End Try
     End Sub
 
@@ -340,8 +342,9 @@ Public Class UI_ShadowPanel
     Private Sub PaintBackground(ByVal graphics As Graphics, ByVal rect As Rectangle)
         Dim brush As Brush = New SolidBrush(_baseColor)
         Try
-            UI_ShadowPanel.TRU(graphics, brush, rect, _radius * 2)
+            UI_ShadowPanel.TRU(graphics, brush, rect, _radius * 2).Dispose()
         Finally
+            brush.Dispose()
         End Try
     End Sub
 
