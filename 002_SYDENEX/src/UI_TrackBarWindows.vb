@@ -106,7 +106,7 @@ Public Class UI_TrackBarWindows
             If v > 0 Then _Maximum = v
             ' This writes the field directly, so lowering Maximum below the current value does not
             ' raise ValueChanged.
-            If v < _Value Then _Value = v
+            If v > 0 AndAlso v < _Value Then _Value = v
             Invalidate()
         End Set
     End Property
@@ -118,6 +118,7 @@ Public Class UI_TrackBarWindows
             Return _Value
         End Get
         Set(ByVal v As Integer)
+            Dim previous As Integer = _Value
             Select Case v
                 ' An unchanged value returns here, so there is no repaint and no ValueChanged
                 ' event.
@@ -126,6 +127,9 @@ Public Class UI_TrackBarWindows
                 Case Is > _Maximum : _Value = _Maximum
                 Case Else : _Value = v
             End Select
+            ' Nor is there for a value clamped back to the one already held, e.g. dragging left of
+            ' the bar while Value is 0.
+            If _Value = previous Then Exit Property
 
             Invalidate()
             RaiseEvent ValueChanged()
@@ -256,23 +260,31 @@ Public Class UI_TrackBarWindows
             ' The bar runs from x 13 and is Width - 27 wide, which is 253 for the default width.
             ' With Value 5 of 10, the thumb's left edge is 13 + CInt(126.5) - 3 = 136.
             Bar = New Rectangle(13, 11, Width - 27, Height - 21)
-            G.FillRectangle(New SolidBrush(_linea), New Rectangle(0, CInt(Height / 2 - 1), Width, 2))
-            G.FillRectangle(New SolidBrush(_progress), New Rectangle(0, CInt(Height / 2 - 1) _
-                , CInt(Bar.Width * (Value / Maximum)) + CInt((Track.Width / 2)), 2))
-            Dim TrackPath = UI_DrawHelper.CreateRoundRect(Bar.X + CInt(Bar.Width * (Value / Maximum)) - 3, 0, 8, Height, 3.5)
-            Dim TrackRegion = New Region(TrackPath)
-            G.FillPath(New SolidBrush(_barra), TrackPath)
+            Using Linea As New SolidBrush(_linea), Progreso As New SolidBrush(_progress), Barra As New SolidBrush(_barra)
+                G.FillRectangle(Linea, New Rectangle(0, CInt(Height / 2 - 1), Width, 2))
+                G.FillRectangle(Progreso, New Rectangle(0, CInt(Height / 2 - 1) _
+                    , CInt(Bar.Width * (Value / Maximum)) + CInt((Track.Width / 2)), 2))
+                Dim TrackPath = UI_DrawHelper.CreateRoundRect(Bar.X + CInt(Bar.Width * (Value / Maximum)) - 3, 0, 8, Height, 3.5)
+                Dim TrackRegion = New Region(TrackPath)
+                G.FillPath(Barra, TrackPath)
+                TrackRegion.Dispose()
+                TrackPath.Dispose()
+            End Using
         Else
             Bar = New Rectangle(13, 11, Width - 27, Height - 21)
             ' In ring mode, the base line starts to the right of the ring and the progress line
             ' starts at x 5, so neither runs through the ring.
-            G.FillRectangle(New SolidBrush(_linea), New Rectangle(CInt(Bar.Width * (Value / Maximum)) + CInt((Track.Width / 2)) + 13, CInt(Height / 2 - 1), Width, 2))
-            G.FillRectangle(New SolidBrush(_progress), New Rectangle(5, CInt(Height / 2 - 1), CInt(CInt(Bar.Width * (Value / Maximum)) + CInt((Track.Width / 2)) - 10.5F), 2))
-            Dim TrackPath = UI_DrawHelper.CreateRoundRect(Bar.X + CInt(Bar.Width * (Value / Maximum)) - 3, 0, 8, Height, 3.5)
-            Dim TrackRegion = New Region(TrackPath)
-            'Circulo
-            Dim CircleTop As Integer = CInt(Height / 2 - 10)
-            G.DrawEllipse(New Pen(_barra, 3), Bar.X + CInt(Bar.Width * (Value / Maximum)) - 7.5F, CircleTop, 20, 20)
+            Using Linea As New SolidBrush(_linea), Progreso As New SolidBrush(_progress), Aro As New Pen(_barra, 3)
+                G.FillRectangle(Linea, New Rectangle(CInt(Bar.Width * (Value / Maximum)) + CInt((Track.Width / 2)) + 13, CInt(Height / 2 - 1), Width, 2))
+                G.FillRectangle(Progreso, New Rectangle(5, CInt(Height / 2 - 1), CInt(CInt(Bar.Width * (Value / Maximum)) + CInt((Track.Width / 2)) - 10.5F), 2))
+                Dim TrackPath = UI_DrawHelper.CreateRoundRect(Bar.X + CInt(Bar.Width * (Value / Maximum)) - 3, 0, 8, Height, 3.5)
+                Dim TrackRegion = New Region(TrackPath)
+                'Circulo
+                Dim CircleTop As Integer = CInt(Height / 2 - 10)
+                G.DrawEllipse(Aro, Bar.X + CInt(Bar.Width * (Value / Maximum)) - 7.5F, CircleTop, 20, 20)
+                TrackRegion.Dispose()
+                TrackPath.Dispose()
+            End Using
         End If
 
         MyBase.OnPaint(e)
@@ -301,21 +313,29 @@ Public Class UI_TrackBarWindows
         With G
             If _Round = False Then
                 Bar = New Rectangle(13, 11, Width - 27, Height - 21)
-                .FillRectangle(New SolidBrush(_linea), New Rectangle(0, CInt(Height / 2 - 1), Width, 2))
-                .FillRectangle(New SolidBrush(_progress), New Rectangle(0, CInt(Height / 2 - 1) _
-                    , CInt(Bar.Width * (Value / Maximum)) + CInt((Track.Width / 2)), 2))
-                Dim TrackPath = UI_DrawHelper.CreateRoundRect(Bar.X + CInt(Bar.Width * (Value / Maximum)) - 3, 0, 8, Height, 3.5)
-                Dim TrackRegion = New Region(TrackPath)
-                .FillPath(New SolidBrush(_barra), TrackPath)
+                Using Linea As New SolidBrush(_linea), Progreso As New SolidBrush(_progress), Barra As New SolidBrush(_barra)
+                    .FillRectangle(Linea, New Rectangle(0, CInt(Height / 2 - 1), Width, 2))
+                    .FillRectangle(Progreso, New Rectangle(0, CInt(Height / 2 - 1) _
+                        , CInt(Bar.Width * (Value / Maximum)) + CInt((Track.Width / 2)), 2))
+                    Dim TrackPath = UI_DrawHelper.CreateRoundRect(Bar.X + CInt(Bar.Width * (Value / Maximum)) - 3, 0, 8, Height, 3.5)
+                    Dim TrackRegion = New Region(TrackPath)
+                    .FillPath(Barra, TrackPath)
+                    TrackRegion.Dispose()
+                    TrackPath.Dispose()
+                End Using
             Else
                 Bar = New Rectangle(13, 11, Width - 27, Height - 21)
-                .FillRectangle(New SolidBrush(_linea), New Rectangle(CInt(Bar.Width * (Value / Maximum)) + CInt((Track.Width / 2)) + 13, CInt(Height / 2 - 1), Width, 2))
-                .FillRectangle(New SolidBrush(_progress), New Rectangle(5, CInt(Height / 2 - 1), CInt(CInt(Bar.Width * (Value / Maximum)) + CInt((Track.Width / 2)) - 10.5F), 2))
-                Dim TrackPath = UI_DrawHelper.CreateRoundRect(Bar.X + CInt(Bar.Width * (Value / Maximum)) - 3, 0, 8, Height, 3.5)
-                Dim TrackRegion = New Region(TrackPath)
-                'Circulo
-                Dim CircleTop As Integer = CInt(Height / 2 - 10)
-                .DrawEllipse(New Pen(_barra, 3), Bar.X + CInt(Bar.Width * (Value / Maximum)) - 7.5F, CircleTop, 20, 20)
+                Using Linea As New SolidBrush(_linea), Progreso As New SolidBrush(_progress), Aro As New Pen(_barra, 3)
+                    .FillRectangle(Linea, New Rectangle(CInt(Bar.Width * (Value / Maximum)) + CInt((Track.Width / 2)) + 13, CInt(Height / 2 - 1), Width, 2))
+                    .FillRectangle(Progreso, New Rectangle(5, CInt(Height / 2 - 1), CInt(CInt(Bar.Width * (Value / Maximum)) + CInt((Track.Width / 2)) - 10.5F), 2))
+                    Dim TrackPath = UI_DrawHelper.CreateRoundRect(Bar.X + CInt(Bar.Width * (Value / Maximum)) - 3, 0, 8, Height, 3.5)
+                    Dim TrackRegion = New Region(TrackPath)
+                    'Circulo
+                    Dim CircleTop As Integer = CInt(Height / 2 - 10)
+                    .DrawEllipse(Aro, Bar.X + CInt(Bar.Width * (Value / Maximum)) - 7.5F, CircleTop, 20, 20)
+                    TrackRegion.Dispose()
+                    TrackPath.Dispose()
+                End Using
                 ' Only the ring mode forces a full repaint through OnPaint here.
                 Me.Refresh()
             End If
@@ -342,21 +362,29 @@ Public Class UI_TrackBarWindows
         With G
             If _Round = False Then
                 Bar = New Rectangle(13, 11, Width - 27, Height - 21)
-                .FillRectangle(New SolidBrush(_lineai), New Rectangle(0, CInt(Height / 2 - 1), Width, 2))
-                .FillRectangle(New SolidBrush(_progress), New Rectangle(0, CInt(Height / 2 - 1) _
-                    , CInt(Bar.Width * (Value / Maximum)) + CInt((Track.Width / 2)), 2))
-                Dim TrackPath = UI_DrawHelper.CreateRoundRect(Bar.X + CInt(Bar.Width * (Value / Maximum)) - 3, 0, 8, Height, 3.5)
-                Dim TrackRegion = New Region(TrackPath)
-                .FillPath(New SolidBrush(_barrai), TrackPath)
+                Using Linea As New SolidBrush(_lineai), Progreso As New SolidBrush(_progress), Barra As New SolidBrush(_barrai)
+                    .FillRectangle(Linea, New Rectangle(0, CInt(Height / 2 - 1), Width, 2))
+                    .FillRectangle(Progreso, New Rectangle(0, CInt(Height / 2 - 1) _
+                        , CInt(Bar.Width * (Value / Maximum)) + CInt((Track.Width / 2)), 2))
+                    Dim TrackPath = UI_DrawHelper.CreateRoundRect(Bar.X + CInt(Bar.Width * (Value / Maximum)) - 3, 0, 8, Height, 3.5)
+                    Dim TrackRegion = New Region(TrackPath)
+                    .FillPath(Barra, TrackPath)
+                    TrackRegion.Dispose()
+                    TrackPath.Dispose()
+                End Using
             Else
                 Bar = New Rectangle(13, 11, Width - 27, Height - 21)
-                .FillRectangle(New SolidBrush(_lineai), New Rectangle(CInt(Bar.Width * (Value / Maximum)) + CInt((Track.Width / 2)) + 13, CInt(Height / 2 - 1), Width, 2))
-                .FillRectangle(New SolidBrush(_progress), New Rectangle(5, CInt(Height / 2 - 1), CInt(CInt(Bar.Width * (Value / Maximum)) + CInt((Track.Width / 2)) - 10.5F), 2))
-                Dim TrackPath = UI_DrawHelper.CreateRoundRect(Bar.X + CInt(Bar.Width * (Value / Maximum)) - 3, 0, 8, Height, 3.5)
-                Dim TrackRegion = New Region(TrackPath)
-                'Circulo
-                Dim CircleTop As Integer = CInt(Height / 2 - 10)
-                .DrawEllipse(New Pen(_barrai, 3), Bar.X + CInt(Bar.Width * (Value / Maximum)) - 7.5F, CircleTop, 20, 20)
+                Using Linea As New SolidBrush(_lineai), Progreso As New SolidBrush(_progress), Aro As New Pen(_barrai, 3)
+                    .FillRectangle(Linea, New Rectangle(CInt(Bar.Width * (Value / Maximum)) + CInt((Track.Width / 2)) + 13, CInt(Height / 2 - 1), Width, 2))
+                    .FillRectangle(Progreso, New Rectangle(5, CInt(Height / 2 - 1), CInt(CInt(Bar.Width * (Value / Maximum)) + CInt((Track.Width / 2)) - 10.5F), 2))
+                    Dim TrackPath = UI_DrawHelper.CreateRoundRect(Bar.X + CInt(Bar.Width * (Value / Maximum)) - 3, 0, 8, Height, 3.5)
+                    Dim TrackRegion = New Region(TrackPath)
+                    'Circulo
+                    Dim CircleTop As Integer = CInt(Height / 2 - 10)
+                    .DrawEllipse(Aro, Bar.X + CInt(Bar.Width * (Value / Maximum)) - 7.5F, CircleTop, 20, 20)
+                    TrackRegion.Dispose()
+                    TrackPath.Dispose()
+                End Using
             End If
         End With
 
