@@ -112,6 +112,7 @@ Public Class UI_Banner : Inherits Control
         PolygonPoints.Add(New Point(0, Height / 10 * 5))
         Dim bruch As New SolidBrush(BannerColor)
         e.Graphics.FillPolygon(bruch, PolygonPoints.ToArray)
+        bruch.Dispose()
 
         ' These match the fill points but pull the right and bottom edges in by 1, so the 1-pixel
         ' outline stays inside the client area instead of being clipped at Width or Height.
@@ -141,6 +142,7 @@ Public Class UI_Banner : Inherits Control
 
         Dim borderPen As New Pen(BorderColor, 1)
         e.Graphics.DrawPolygon(borderPen, PolygonPoints2D.ToArray())
+        borderPen.Dispose()
 
         Dim StringFormat As New StringFormat()
         StringFormat.LineAlignment = StringAlignment.Center
@@ -151,6 +153,8 @@ Public Class UI_Banner : Inherits Control
         e.Graphics.PixelOffsetMode = PixelOffsetMode.HighQuality
         e.Graphics.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
         e.Graphics.DrawString(Text, Font, DrawBursh, NewRect, StringFormat)
+        DrawBursh.Dispose()
+        StringFormat.Dispose()
     End Sub
 
 End Class

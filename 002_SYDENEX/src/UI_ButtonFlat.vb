@@ -219,15 +219,24 @@ Public Class UI_ButtonFlat
 
         ' Before the pointer first enters, the fill and border colours are unset, which makes them
         ' fully transparent. A disabled button is filled and bordered in white.
-        G.FillPath(New SolidBrush(If(Enabled, EnabledBGColor, Color.White)), Path)
-        G.DrawPath(New Pen(If(Enabled, EnabledBorderColor, Color.White)), Path)
+        Using Fondo As New SolidBrush(If(Enabled, EnabledBGColor, Color.White)), Borde As New Pen(If(Enabled, EnabledBorderColor, Color.White))
+            G.FillPath(Fondo, Path)
+            G.DrawPath(Borde, Path)
+        End Using
         G.SetClip(Reg, CombineMode.Replace)
 
         ' Drawn after the clip, so the circle stays inside the rounded shape. It uses the text
         ' colour at alpha 30.
-        G.FillEllipse(New SolidBrush(Color.FromArgb(30, StringColor)), xx - SizeAnimation / 2, yy - SizeAnimation / 2, SizeAnimation, SizeAnimation)
+        Using Onda As New SolidBrush(Color.FromArgb(30, StringColor))
+            G.FillEllipse(Onda, xx - SizeAnimation / 2, yy - SizeAnimation / 2, SizeAnimation, SizeAnimation)
+        End Using
 
-        G.DrawString(Text, Font, New SolidBrush(If(Enabled, StringColor, DisabledStringColor)), R, SF)
+        Using Letra As New SolidBrush(If(Enabled, StringColor, DisabledStringColor))
+            G.DrawString(Text, Font, Letra, R, SF)
+        End Using
+        ' SetClip keeps its own copy of the region, so both can go once drawn.
+        Reg.Dispose()
+        Path.Dispose()
     End Sub
     '____________________________________________________'
 

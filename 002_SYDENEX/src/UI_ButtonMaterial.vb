@@ -263,17 +263,26 @@ Public Class UI_ButtonMaterial
         Dim Reg As New Region(Path)
 
         'Establece y Rellena el Boton con dichas propiedades'
-        G.FillPath(New SolidBrush(If(Enabled, EnabledBGColor, DisabledBGColor)), Path)
-        G.DrawPath(New Pen(If(Enabled, EnabledBGColor, DisabledBGColor)), Path)
+        Using Fondo As New SolidBrush(If(Enabled, EnabledBGColor, DisabledBGColor)), Borde As New Pen(If(Enabled, EnabledBGColor, DisabledBGColor))
+            G.FillPath(Fondo, Path)
+            G.DrawPath(Borde, Path)
+        End Using
         ' Clipping to the rounded shape keeps the circle and the text inside the corners. It must
         ' come after the fill and border.
         G.SetClip(Reg, CombineMode.Replace)
 
         'Establece y Rellena el area de movimientos del control'
-        G.FillEllipse(New SolidBrush(Color.FromArgb(25, Elipse_Color)), xx - SizeAnimation / 2, yy - SizeAnimation / 2, SizeAnimation, SizeAnimation)
+        Using Onda As New SolidBrush(Color.FromArgb(25, Elipse_Color))
+            G.FillEllipse(Onda, xx - SizeAnimation / 2, yy - SizeAnimation / 2, SizeAnimation, SizeAnimation)
+        End Using
 
         'Traduce el texto y establece color y fuente'
-        G.DrawString(Text, Font, New SolidBrush(StringColor), R, SF)
+        Using Letra As New SolidBrush(StringColor)
+            G.DrawString(Text, Font, Letra, R, SF)
+        End Using
+        ' SetClip keeps its own copy of the region, so both can go once drawn.
+        Reg.Dispose()
+        Path.Dispose()
 
 
     End Sub
