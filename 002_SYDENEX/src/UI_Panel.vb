@@ -90,9 +90,12 @@ Public Class UI_Panel
             Return _TopTranparen
         End Get
         Set(ByVal Value As Integer)
-            ' Values above 255 are rejected and the previous value is kept.
+            ' Values above 255 or below 0 are rejected and the previous value is kept.
             If Value > 255 Then
                 MsgBox("Numero no valido. El numero no puede ser mayor a 255")
+                Value = _TopTranparen
+            ElseIf Value < 0 Then
+                MsgBox("Numero no valido. El numero no puede ser menor a 0")
                 Value = _TopTranparen
             End If
             _TopTranparen = Value
@@ -111,6 +114,9 @@ Public Class UI_Panel
         Set(ByVal Value As Integer)
             If Value > 255 Then
                 MsgBox("Numero no valido. El numero no puede ser mayor a 255")
+                Value = _BottomTranparen
+            ElseIf Value < 0 Then
+                MsgBox("Numero no valido. El numero no puede ser menor a 0")
                 Value = _BottomTranparen
             End If
             _BottomTranparen = Value
