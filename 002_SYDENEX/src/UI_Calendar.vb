@@ -1080,7 +1080,7 @@ Public Class UI_Calendar
     ''' </summary>
     Private Sub UsoTimHora(ByVal Sender As Object, ByVal e As EventArgs)
         Dim am As String = "a.m."
-        If Now.Hour >= 13 Then
+        If Now.Hour >= 12 Then
             am = "p.m."
         End If
         Hora.Text = Format(Now, "hh:mm:ss") & " " & am
@@ -1119,7 +1119,7 @@ Public Class UI_Calendar
     ''' </summary>
     Private Sub UsoTim(ByVal Sender As Object, ByVal e As EventArgs)
         Dim am As String = "a.m."
-        If Now.Hour >= 13 Then
+        If Now.Hour >= 12 Then
             am = "p.m."
         End If
         Dim myIcon As Bitmap, g As Graphics

@@ -153,4 +153,17 @@ Public Class DrawnControlsTests
             Assert.Single(hoy)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Calendar_clock_says_pm_from_noon_on()
+        Using f As New Form With {.Size = New Size(400, 560)}, c As New SYDENEX.UI_Calendar With {.TitleFormat = SYDENEX.UI_Calendar.TextHora.Hour}
+            f.Controls.Add(c)
+            f.Show()
+            Raton.Esperar(1300)   ' the clock is written on the one-second tick
+            Dim sufijo = If(Now.Hour >= 12, " p.m.", " a.m."), hora = Now.ToString("hh:")
+            Dim relojes = c.Controls.Cast(Of Control)().SelectMany(Function(h) h.Controls.Cast(Of Control)().Append(h)).Where(Function(h) h.Text.StartsWith(hora)).ToList()
+            Assert.Equal(2, relojes.Count)   ' the lower panel's clock and the title
+            Assert.All(relojes, Sub(h) Assert.EndsWith(sufijo, h.Text))
+        End Using
+    End Sub
 End Class
