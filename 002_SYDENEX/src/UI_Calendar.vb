@@ -13,6 +13,7 @@ Public Class UI_Calendar
     Private Declare Sub ReleaseCapture Lib "user32.DLL" Alias "ReleaseCapture" ()
     Private Declare Sub SendMessage Lib "user32.DLL" Alias "SendMessage" (ByVal hWnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer)
     Private Declare Function CreateRoundRectRgn Lib "Gdi32.dll" (ByVal lr As Integer, ByVal tr As Integer, ByVal rr As Integer, ByVal br As Integer, ByVal we As Integer, ByVal he As Integer) As IntPtr
+    Private Declare Function DeleteObject Lib "Gdi32.dll" (ByVal hObject As IntPtr) As Boolean
     Public BarraMovimiento As Button
     Dim ButtonCollapce As Button
     Dim PanelFecha As Panel
@@ -69,6 +70,7 @@ Public Class UI_Calendar
             PanelDias.Location = New Point(0, PanelFecha.Height + BarraMovimiento.Height)
             PanelBotones.Location = New Point(0, PanelFecha.Height + BarraMovimiento.Height + PanelDias.Height)
             PanelBotones.Size = New Size(Me.Width, Me.Height - BarraMovimiento.Height - PanelDias.Height - PanelFecha.Height - PanelInferior.Height)
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
             Me.Refresh()
@@ -90,6 +92,7 @@ Public Class UI_Calendar
             PanelDias.Location = New Point(0, PanelFecha.Height + BarraMovimiento.Height)
             PanelBotones.Location = New Point(0, PanelFecha.Height + BarraMovimiento.Height + PanelDias.Height)
             PanelBotones.Size = New Size(Me.Width, Me.Height - BarraMovimiento.Height - PanelDias.Height - PanelFecha.Height - PanelInferior.Height)
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
             Me.Refresh()
@@ -144,6 +147,7 @@ Public Class UI_Calendar
         Set(ByVal Value As System.Drawing.Font)
             FontBotones = Value
             BotonDia.Font = FontBotones
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
             Refresh()
@@ -221,6 +225,7 @@ Public Class UI_Calendar
         End Get
         Set(ByVal Value As Boolean)
             FGH = Value
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
             Refresh()
@@ -256,6 +261,7 @@ Public Class UI_Calendar
         End Get
         Set(ByVal Value As Color)
             _DiaMes = Value
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
             Refresh()
@@ -267,6 +273,7 @@ Public Class UI_Calendar
         End Get
         Set(ByVal Value As Color)
             _DiaMesPasado = Value
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
             Refresh()
@@ -278,6 +285,7 @@ Public Class UI_Calendar
         End Get
         Set(ByVal Value As Color)
             _DiaMesSiguiente = Value
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
             Refresh()
@@ -312,6 +320,7 @@ Public Class UI_Calendar
         Set(ByVal Value As Color)
             _Button = Value
             Me.Refresh()
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
         End Set
@@ -323,6 +332,7 @@ Public Class UI_Calendar
         Set(ByVal Value As Color)
             _ButtonOverColor = Value
             Me.Refresh()
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
         End Set
@@ -335,6 +345,7 @@ Public Class UI_Calendar
         Set(ByVal Value As Color)
             _ButtonDownColor = Value
             Me.Refresh()
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
         End Set
@@ -478,7 +489,11 @@ Public Class UI_Calendar
         End Get
         Set(ByVal value As Integer)
             _elipce = value
-            Me.Region = Region.FromHrgn(CreateRoundRectRgn(0, 0, Width - 2, Height - 2, _elipce, _elipce))
+            Dim regionVieja As Region = Me.Region
+            Dim hRgn As IntPtr = CreateRoundRectRgn(0, 0, Width - 2, Height - 2, _elipce, _elipce)
+            Me.Region = Region.FromHrgn(hRgn)
+            DeleteObject(hRgn)
+            If regionVieja IsNot Nothing Then regionVieja.Dispose()
             Me.Refresh()
         End Set
     End Property
@@ -683,8 +698,8 @@ Public Class UI_Calendar
         Dom.ForeColor = _DiasForeColor
     End Sub
     ''' <summary>
-    ''' Adds buttons to PanelBotones without removing any, so every caller clears
-    ''' PanelBotones.Controls first. Skipping that would append a second set of days. The
+    ''' Adds buttons to PanelBotones without removing any, so every caller disposes the old buttons
+    ''' and clears PanelBotones.Controls first. Skipping that would append a second set of days. The
     ''' FlowLayoutPanel places the cells in reading order, sized for seven columns and six rows.
     ''' </summary>
     Private Sub ConstructorDiasBotones()
@@ -721,7 +736,9 @@ Public Class UI_Calendar
             BotonDia.Size = New Size((PanelBotones.Width / 7) - 6, (PanelBotones.Height / 6) - 6.5)
             ' The rounded region is built from the size just set, so Size must be assigned before
             ' this line.
-            BotonDia.Region = Region.FromHrgn(CreateRoundRectRgn(0, 0, BotonDia.Width - 2, BotonDia.Height - 2, _ButtonRadius, _ButtonRadius))
+            Dim hRgn As IntPtr = CreateRoundRectRgn(0, 0, BotonDia.Width - 2, BotonDia.Height - 2, _ButtonRadius, _ButtonRadius)
+            BotonDia.Region = Region.FromHrgn(hRgn)
+            DeleteObject(hRgn)
             BotonDia.FlatStyle = Windows.Forms.FlatStyle.Flat
             BotonDia.Anchor = AnchorStyles.Left Or AnchorStyles.Right
             BotonDia.FlatAppearance.BorderSize = 0
@@ -741,7 +758,9 @@ Public Class UI_Calendar
             BotonDia = New Button
             BotonDia.Cursor = Cursors.Hand
             BotonDia.Size = New Size((PanelBotones.Width / 7) - 6, (PanelBotones.Height / 6) - 6.5)
-            BotonDia.Region = Region.FromHrgn(CreateRoundRectRgn(0, 0, BotonDia.Width - 2, BotonDia.Height - 2, _ButtonRadius, _ButtonRadius))
+            Dim hRgn As IntPtr = CreateRoundRectRgn(0, 0, BotonDia.Width - 2, BotonDia.Height - 2, _ButtonRadius, _ButtonRadius)
+            BotonDia.Region = Region.FromHrgn(hRgn)
+            DeleteObject(hRgn)
             BotonDia.FlatStyle = Windows.Forms.FlatStyle.Flat
             BotonDia.Anchor = AnchorStyles.Left Or AnchorStyles.Right
             BotonDia.FlatAppearance.BorderSize = 0
@@ -773,7 +792,9 @@ Public Class UI_Calendar
             BotonDia = New Button
             BotonDia.Cursor = Cursors.Hand
             BotonDia.Size = New Size((PanelBotones.Width / 7) - 6, (PanelBotones.Height / 6) - 6.5)
-            BotonDia.Region = Region.FromHrgn(CreateRoundRectRgn(0, 0, BotonDia.Width - 2, BotonDia.Height - 2, _ButtonRadius, _ButtonRadius))
+            Dim hRgn As IntPtr = CreateRoundRectRgn(0, 0, BotonDia.Width - 2, BotonDia.Height - 2, _ButtonRadius, _ButtonRadius)
+            BotonDia.Region = Region.FromHrgn(hRgn)
+            DeleteObject(hRgn)
             BotonDia.FlatStyle = Windows.Forms.FlatStyle.Flat
             BotonDia.Anchor = AnchorStyles.Left Or AnchorStyles.Right
             BotonDia.FlatAppearance.BorderSize = 0
@@ -804,7 +825,9 @@ Public Class UI_Calendar
     Sub New()
         Me.Size = New Size(350, 490)
         MyBase.BackColor = Color.White
-        Region = Region.FromHrgn(CreateRoundRectRgn(0, 0, Width - 2, Height - 2, _elipce, _elipce))
+        Dim hRgn As IntPtr = CreateRoundRectRgn(0, 0, Width - 2, Height - 2, _elipce, _elipce)
+        Region = Region.FromHrgn(hRgn)
+        DeleteObject(hRgn)
         BarraMovimiento = New Button
         PanelBotones = New FlowLayoutPanel
         ButtonCollapce = New Button
@@ -1098,6 +1121,7 @@ Public Class UI_Calendar
         ' When the calendar month changes, the grid is rebuilt. mesInicio is updated afterwards so
         ' the rebuild happens once per change.
         If mesInicio <> Now.Month Then
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
             mesInicio = Now.Month
@@ -1238,7 +1262,11 @@ Public Class UI_Calendar
         End If
         ' The region is a fixed pixel shape, so it is rebuilt after every size change or the
         ' control would stay clipped to its old outline.
-        Me.Region = Region.FromHrgn(CreateRoundRectRgn(0, 0, Width - 2, Height - 2, _elipce, _elipce))
+        Dim regionVieja As Region = Me.Region
+        Dim hRgn As IntPtr = CreateRoundRectRgn(0, 0, Width - 2, Height - 2, _elipce, _elipce)
+        Me.Region = Region.FromHrgn(hRgn)
+        DeleteObject(hRgn)
+        If regionVieja IsNot Nothing Then regionVieja.Dispose()
         ButtonCollapce.Location = New Point(Me.Width - 44, -1)
         BarraMovimiento.Width = Me.Width
         ' With the default width of 350, the day label is 350 / 3 + 20 = 136.67, stored as 137,
@@ -1256,8 +1284,9 @@ Public Class UI_Calendar
         ' through this line.
         PanelDias.Width = Me.Width
         LabelDiasConstructor()
-        ' Day buttons take their size from PanelBotones when they are created, so the grid is
-        ' cleared and rebuilt rather than resized.
+        ' Day buttons take their size from PanelBotones when they are created, so the old buttons
+        ' are disposed and the grid rebuilt rather than resized.
+        PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
         PanelBotones.Controls.Clear()
         ConstructorDiasBotones()
     End Sub

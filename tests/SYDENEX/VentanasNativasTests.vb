@@ -35,6 +35,22 @@ Public Class VentanasNativasTests
     End Sub
 
     <Fact>
+    Public Sub Calendar_disposes_the_day_buttons_it_replaces()
+        Using f As New Form With {.Size = New Size(400, 560)}, c As New SYDENEX.UI_Calendar
+            f.Controls.Add(c)
+            f.Show()
+            Dim rejilla = c.Controls.OfType(Of FlowLayoutPanel)().Single()
+            Dim viejas = rejilla.Controls.Cast(Of Control)().ToList()
+            c.Width += 20   ' a resize rebuilds the grid
+            Assert.All(viejas, Sub(b) Assert.True(b.IsDisposed))
+            viejas = rejilla.Controls.Cast(Of Control)().ToList()
+            c.ButtonTextFormat = False   ' and so does a grid property
+            Assert.All(viejas, Sub(b) Assert.True(b.IsDisposed))
+            Assert.NotEmpty(rejilla.Controls)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TitleBanner_takes_mouse_moves_and_its_buttons_act_on_the_form()
         ' The form is not shown: with no window manager under Xvfb, a shown form's state would not change.
         Dim f As New Form With {.Size = New Size(400, 300)}, t As New SYDENEX.UI_TitleBanner
