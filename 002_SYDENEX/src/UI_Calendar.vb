@@ -43,8 +43,8 @@ Public Class UI_Calendar
     Private _Hora As Color = Color.FromArgb(255, 106, 106)
     Private _DiaSemana As Color = Color.FromArgb(255, 106, 106)
     ''' <summary>
-    ''' Formatted with the current culture and read once. DIAS and CALCULARDIAQUECOMIENZAELMES only
-    ''' match the lowercase Spanish names.
+    ''' Formatted with the current culture and read again from the clock by DIAS and
+    ''' CALCULARDIAQUECOMIENZAELMES on each call, which only match the lowercase Spanish names.
     ''' </summary>
     Private DIA_TEXTO As String = Format(Now, "dddd").ToLower
     Dim Barratitulovisible As Boolean = True
@@ -943,10 +943,11 @@ Public Class UI_Calendar
         Tim.Start()
     End Sub
     ''' <summary>
-    ''' Fills MesPasado, MesSiguiente and DiasDelMes from MesActual. ConstructorDiasBotones calls it
-    ''' first so the counts are set before any cell is drawn.
+    ''' Fills MesPasado, MesSiguiente and DiasDelMes from MesActual, read from the clock on each call.
+    ''' ConstructorDiasBotones calls it first so the counts are set before any cell is drawn.
     ''' </summary>
     Sub SaberMes()
+        MesActual = Now.Month
         If MesActual = 1 Then
             MesPasado = 31
             MesSiguiente = 28
@@ -998,13 +999,14 @@ Public Class UI_Calendar
         End If
     End Sub
     ''' <summary>
-    ''' Walks the weekday backwards one step per pass, starting from the weekday stored in DIA_TEXTO
-    ''' at construction. Returns an empty string when DIA_TEXTO is not one of the seven Spanish
+    ''' Walks the weekday backwards one step per pass, starting from today's weekday, read into
+    ''' DIA_TEXTO. Returns an empty string when DIA_TEXTO is not one of the seven Spanish
     ''' names, for example under a non-Spanish culture.
     ''' </summary>
     Public Function CALCULARDIAQUECOMIENZAELMES() As String
         Dim diaactual As Integer = System.DateTime.Now.Day
         Dim Dialetra As String = ""
+        DIA_TEXTO = Format(Now, "dddd").ToLower
         If DIA_TEXTO = "lunes" Then
             Dialetra = "Lu."
         ElseIf DIA_TEXTO = "martes" Then
@@ -1046,6 +1048,7 @@ Public Class UI_Calendar
     ''' </summary>
     Public Function DIAS() As String
         Dim Diatext As String
+        DIA_TEXTO = Format(Now, "dddd").ToLower
         If DIA_TEXTO = "lunes" Then
             Diatext = DIA_TEXTO.ToLower.Replace("l", "L")
         ElseIf DIA_TEXTO = "martes" Then
