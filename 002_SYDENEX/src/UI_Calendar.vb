@@ -788,7 +788,8 @@ Public Class UI_Calendar
             MesAnteriorTextoInicio = MesAnteriorTextoInicio + 1
         Next
         MesAnterior = 1
-        For i As Integer = 0 To CantidadDias - DiasDelMes - Numero
+        ' The previous-month loop made Numero + 1 cells, so these fill the grid up to CantidadDias.
+        For i As Integer = 0 To CantidadDias - DiasDelMes - Numero - 2
             BotonDia = New Button
             BotonDia.Cursor = Cursors.Hand
             BotonDia.Size = New Size((PanelBotones.Width / 7) - 6, (PanelBotones.Height / 6) - 6.5)
