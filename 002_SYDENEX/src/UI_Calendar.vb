@@ -569,10 +569,10 @@ Public Class UI_Calendar
         BarraMovimiento.Text = _text
         BarraMovimiento.TextAlign = ContentAlignment.MiddleLeft
         BarraMovimiento.Font = FontTitulo
-        ' Runs on every mouse move over the bar, not only while a mouse button is held, and only
-        ' while MoveCalendar is True. Handle is this control's own window handle.
-        AddHandler BarraMovimiento.MouseMove, Sub(sender As Object, e As MouseEventArgs)
-                                                  If _BOO = True Then
+        ' Runs when the left button is pressed on the bar, and only while MoveCalendar is True.
+        ' Handle is this control's own window handle.
+        AddHandler BarraMovimiento.MouseDown, Sub(sender As Object, e As MouseEventArgs)
+                                                  If _BOO = True And e.Button = MouseButtons.Left Then
                                                       ReleaseCapture()
                                                       SendMessage(Handle, 274, 61458, 0)
                                                   End If
