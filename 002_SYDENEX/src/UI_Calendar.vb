@@ -1154,7 +1154,9 @@ Public Class UI_Calendar
         myIcon = New Bitmap(ButtonCollapce.Width, ButtonCollapce.Height)
         g = Graphics.FromImage(myIcon)
         g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
-        g.FillRectangle(New SolidBrush(Color.FromArgb(20, 0, 0, 0)), New Rectangle(0, 0, ButtonCollapce.Width, ButtonCollapce.Height))
+        Using fondo As New SolidBrush(Color.FromArgb(20, 0, 0, 0))
+            g.FillRectangle(fondo, New Rectangle(0, 0, ButtonCollapce.Width, ButtonCollapce.Height))
+        End Using
         Dim ancho As Integer = Val(ButtonCollapce.Height / 2)
         If Menu = 0 Then
             If ani = 0 Then
@@ -1251,7 +1253,10 @@ Public Class UI_Calendar
                 Tim.Stop()
             End If
         End If
+        g.Dispose()
+        Dim iconoViejo As Image = ButtonCollapce.Image
         ButtonCollapce.Image = myIcon
+        If iconoViejo IsNot Nothing Then iconoViejo.Dispose()
     End Sub
     Private Sub Calendar_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
         If GHY = True Then
