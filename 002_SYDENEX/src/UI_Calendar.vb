@@ -13,6 +13,7 @@ Public Class UI_Calendar
     Private Declare Sub ReleaseCapture Lib "user32.DLL" Alias "ReleaseCapture" ()
     Private Declare Sub SendMessage Lib "user32.DLL" Alias "SendMessage" (ByVal hWnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer)
     Private Declare Function CreateRoundRectRgn Lib "Gdi32.dll" (ByVal lr As Integer, ByVal tr As Integer, ByVal rr As Integer, ByVal br As Integer, ByVal we As Integer, ByVal he As Integer) As IntPtr
+    Private Declare Function DeleteObject Lib "Gdi32.dll" (ByVal hObject As IntPtr) As Boolean
     Public BarraMovimiento As Button
     Dim ButtonCollapce As Button
     Dim PanelFecha As Panel
@@ -42,8 +43,8 @@ Public Class UI_Calendar
     Private _Hora As Color = Color.FromArgb(255, 106, 106)
     Private _DiaSemana As Color = Color.FromArgb(255, 106, 106)
     ''' <summary>
-    ''' Formatted with the current culture and read once. DIAS and CALCULARDIAQUECOMIENZAELMES only
-    ''' match the lowercase Spanish names.
+    ''' Formatted with the current culture and read again from the clock by DIAS and
+    ''' CALCULARDIAQUECOMIENZAELMES on each call, which only match the lowercase Spanish names.
     ''' </summary>
     Private DIA_TEXTO As String = Format(Now, "dddd").ToLower
     Dim Barratitulovisible As Boolean = True
@@ -69,6 +70,7 @@ Public Class UI_Calendar
             PanelDias.Location = New Point(0, PanelFecha.Height + BarraMovimiento.Height)
             PanelBotones.Location = New Point(0, PanelFecha.Height + BarraMovimiento.Height + PanelDias.Height)
             PanelBotones.Size = New Size(Me.Width, Me.Height - BarraMovimiento.Height - PanelDias.Height - PanelFecha.Height - PanelInferior.Height)
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
             Me.Refresh()
@@ -90,6 +92,7 @@ Public Class UI_Calendar
             PanelDias.Location = New Point(0, PanelFecha.Height + BarraMovimiento.Height)
             PanelBotones.Location = New Point(0, PanelFecha.Height + BarraMovimiento.Height + PanelDias.Height)
             PanelBotones.Size = New Size(Me.Width, Me.Height - BarraMovimiento.Height - PanelDias.Height - PanelFecha.Height - PanelInferior.Height)
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
             Me.Refresh()
@@ -144,6 +147,7 @@ Public Class UI_Calendar
         Set(ByVal Value As System.Drawing.Font)
             FontBotones = Value
             BotonDia.Font = FontBotones
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
             Refresh()
@@ -221,6 +225,7 @@ Public Class UI_Calendar
         End Get
         Set(ByVal Value As Boolean)
             FGH = Value
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
             Refresh()
@@ -256,6 +261,7 @@ Public Class UI_Calendar
         End Get
         Set(ByVal Value As Color)
             _DiaMes = Value
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
             Refresh()
@@ -267,6 +273,7 @@ Public Class UI_Calendar
         End Get
         Set(ByVal Value As Color)
             _DiaMesPasado = Value
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
             Refresh()
@@ -278,6 +285,7 @@ Public Class UI_Calendar
         End Get
         Set(ByVal Value As Color)
             _DiaMesSiguiente = Value
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
             Refresh()
@@ -312,6 +320,7 @@ Public Class UI_Calendar
         Set(ByVal Value As Color)
             _Button = Value
             Me.Refresh()
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
         End Set
@@ -323,6 +332,7 @@ Public Class UI_Calendar
         Set(ByVal Value As Color)
             _ButtonOverColor = Value
             Me.Refresh()
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
         End Set
@@ -335,6 +345,7 @@ Public Class UI_Calendar
         Set(ByVal Value As Color)
             _ButtonDownColor = Value
             Me.Refresh()
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
         End Set
@@ -478,7 +489,11 @@ Public Class UI_Calendar
         End Get
         Set(ByVal value As Integer)
             _elipce = value
-            Me.Region = Region.FromHrgn(CreateRoundRectRgn(0, 0, Width - 2, Height - 2, _elipce, _elipce))
+            Dim regionVieja As Region = Me.Region
+            Dim hRgn As IntPtr = CreateRoundRectRgn(0, 0, Width - 2, Height - 2, _elipce, _elipce)
+            Me.Region = Region.FromHrgn(hRgn)
+            DeleteObject(hRgn)
+            If regionVieja IsNot Nothing Then regionVieja.Dispose()
             Me.Refresh()
         End Set
     End Property
@@ -554,10 +569,10 @@ Public Class UI_Calendar
         BarraMovimiento.Text = _text
         BarraMovimiento.TextAlign = ContentAlignment.MiddleLeft
         BarraMovimiento.Font = FontTitulo
-        ' Runs on every mouse move over the bar, not only while a mouse button is held, and only
-        ' while MoveCalendar is True. Handle is this control's own window handle.
-        AddHandler BarraMovimiento.MouseMove, Sub(sender As Object, e As MouseEventArgs)
-                                                  If _BOO = True Then
+        ' Runs when the left button is pressed on the bar, and only while MoveCalendar is True.
+        ' Handle is this control's own window handle.
+        AddHandler BarraMovimiento.MouseDown, Sub(sender As Object, e As MouseEventArgs)
+                                                  If _BOO = True And e.Button = MouseButtons.Left Then
                                                       ReleaseCapture()
                                                       SendMessage(Handle, 274, 61458, 0)
                                                   End If
@@ -683,8 +698,8 @@ Public Class UI_Calendar
         Dom.ForeColor = _DiasForeColor
     End Sub
     ''' <summary>
-    ''' Adds buttons to PanelBotones without removing any, so every caller clears
-    ''' PanelBotones.Controls first. Skipping that would append a second set of days. The
+    ''' Adds buttons to PanelBotones without removing any, so every caller disposes the old buttons
+    ''' and clears PanelBotones.Controls first. Skipping that would append a second set of days. The
     ''' FlowLayoutPanel places the cells in reading order, sized for seven columns and six rows.
     ''' </summary>
     Private Sub ConstructorDiasBotones()
@@ -721,7 +736,9 @@ Public Class UI_Calendar
             BotonDia.Size = New Size((PanelBotones.Width / 7) - 6, (PanelBotones.Height / 6) - 6.5)
             ' The rounded region is built from the size just set, so Size must be assigned before
             ' this line.
-            BotonDia.Region = Region.FromHrgn(CreateRoundRectRgn(0, 0, BotonDia.Width - 2, BotonDia.Height - 2, _ButtonRadius, _ButtonRadius))
+            Dim hRgn As IntPtr = CreateRoundRectRgn(0, 0, BotonDia.Width - 2, BotonDia.Height - 2, _ButtonRadius, _ButtonRadius)
+            BotonDia.Region = Region.FromHrgn(hRgn)
+            DeleteObject(hRgn)
             BotonDia.FlatStyle = Windows.Forms.FlatStyle.Flat
             BotonDia.Anchor = AnchorStyles.Left Or AnchorStyles.Right
             BotonDia.FlatAppearance.BorderSize = 0
@@ -741,7 +758,9 @@ Public Class UI_Calendar
             BotonDia = New Button
             BotonDia.Cursor = Cursors.Hand
             BotonDia.Size = New Size((PanelBotones.Width / 7) - 6, (PanelBotones.Height / 6) - 6.5)
-            BotonDia.Region = Region.FromHrgn(CreateRoundRectRgn(0, 0, BotonDia.Width - 2, BotonDia.Height - 2, _ButtonRadius, _ButtonRadius))
+            Dim hRgn As IntPtr = CreateRoundRectRgn(0, 0, BotonDia.Width - 2, BotonDia.Height - 2, _ButtonRadius, _ButtonRadius)
+            BotonDia.Region = Region.FromHrgn(hRgn)
+            DeleteObject(hRgn)
             BotonDia.FlatStyle = Windows.Forms.FlatStyle.Flat
             BotonDia.Anchor = AnchorStyles.Left Or AnchorStyles.Right
             BotonDia.FlatAppearance.BorderSize = 0
@@ -769,11 +788,14 @@ Public Class UI_Calendar
             MesAnteriorTextoInicio = MesAnteriorTextoInicio + 1
         Next
         MesAnterior = 1
-        For i As Integer = 0 To CantidadDias - DiasDelMes - Numero
+        ' The previous-month loop made Numero + 1 cells, so these fill the grid up to CantidadDias.
+        For i As Integer = 0 To CantidadDias - DiasDelMes - Numero - 2
             BotonDia = New Button
             BotonDia.Cursor = Cursors.Hand
             BotonDia.Size = New Size((PanelBotones.Width / 7) - 6, (PanelBotones.Height / 6) - 6.5)
-            BotonDia.Region = Region.FromHrgn(CreateRoundRectRgn(0, 0, BotonDia.Width - 2, BotonDia.Height - 2, _ButtonRadius, _ButtonRadius))
+            Dim hRgn As IntPtr = CreateRoundRectRgn(0, 0, BotonDia.Width - 2, BotonDia.Height - 2, _ButtonRadius, _ButtonRadius)
+            BotonDia.Region = Region.FromHrgn(hRgn)
+            DeleteObject(hRgn)
             BotonDia.FlatStyle = Windows.Forms.FlatStyle.Flat
             BotonDia.Anchor = AnchorStyles.Left Or AnchorStyles.Right
             BotonDia.FlatAppearance.BorderSize = 0
@@ -804,7 +826,9 @@ Public Class UI_Calendar
     Sub New()
         Me.Size = New Size(350, 490)
         MyBase.BackColor = Color.White
-        Region = Region.FromHrgn(CreateRoundRectRgn(0, 0, Width - 2, Height - 2, _elipce, _elipce))
+        Dim hRgn As IntPtr = CreateRoundRectRgn(0, 0, Width - 2, Height - 2, _elipce, _elipce)
+        Region = Region.FromHrgn(hRgn)
+        DeleteObject(hRgn)
         BarraMovimiento = New Button
         PanelBotones = New FlowLayoutPanel
         ButtonCollapce = New Button
@@ -920,10 +944,11 @@ Public Class UI_Calendar
         Tim.Start()
     End Sub
     ''' <summary>
-    ''' Fills MesPasado, MesSiguiente and DiasDelMes from MesActual. ConstructorDiasBotones calls it
-    ''' first so the counts are set before any cell is drawn.
+    ''' Fills MesPasado, MesSiguiente and DiasDelMes from MesActual, read from the clock on each call.
+    ''' ConstructorDiasBotones calls it first so the counts are set before any cell is drawn.
     ''' </summary>
     Sub SaberMes()
+        MesActual = Now.Month
         If MesActual = 1 Then
             MesPasado = 31
             MesSiguiente = 28
@@ -975,13 +1000,14 @@ Public Class UI_Calendar
         End If
     End Sub
     ''' <summary>
-    ''' Walks the weekday backwards one step per pass, starting from the weekday stored in DIA_TEXTO
-    ''' at construction. Returns an empty string when DIA_TEXTO is not one of the seven Spanish
+    ''' Walks the weekday backwards one step per pass, starting from today's weekday, read into
+    ''' DIA_TEXTO. Returns an empty string when DIA_TEXTO is not one of the seven Spanish
     ''' names, for example under a non-Spanish culture.
     ''' </summary>
     Public Function CALCULARDIAQUECOMIENZAELMES() As String
         Dim diaactual As Integer = System.DateTime.Now.Day
         Dim Dialetra As String = ""
+        DIA_TEXTO = Format(Now, "dddd").ToLower
         If DIA_TEXTO = "lunes" Then
             Dialetra = "Lu."
         ElseIf DIA_TEXTO = "martes" Then
@@ -1023,6 +1049,7 @@ Public Class UI_Calendar
     ''' </summary>
     Public Function DIAS() As String
         Dim Diatext As String
+        DIA_TEXTO = Format(Now, "dddd").ToLower
         If DIA_TEXTO = "lunes" Then
             Diatext = DIA_TEXTO.ToLower.Replace("l", "L")
         ElseIf DIA_TEXTO = "martes" Then
@@ -1080,7 +1107,7 @@ Public Class UI_Calendar
     ''' </summary>
     Private Sub UsoTimHora(ByVal Sender As Object, ByVal e As EventArgs)
         Dim am As String = "a.m."
-        If Now.Hour >= 13 Then
+        If Now.Hour >= 12 Then
             am = "p.m."
         End If
         Hora.Text = Format(Now, "hh:mm:ss") & " " & am
@@ -1098,6 +1125,7 @@ Public Class UI_Calendar
         ' When the calendar month changes, the grid is rebuilt. mesInicio is updated afterwards so
         ' the rebuild happens once per change.
         If mesInicio <> Now.Month Then
+            PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
             mesInicio = Now.Month
@@ -1119,14 +1147,16 @@ Public Class UI_Calendar
     ''' </summary>
     Private Sub UsoTim(ByVal Sender As Object, ByVal e As EventArgs)
         Dim am As String = "a.m."
-        If Now.Hour >= 13 Then
+        If Now.Hour >= 12 Then
             am = "p.m."
         End If
         Dim myIcon As Bitmap, g As Graphics
         myIcon = New Bitmap(ButtonCollapce.Width, ButtonCollapce.Height)
         g = Graphics.FromImage(myIcon)
         g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
-        g.FillRectangle(New SolidBrush(Color.FromArgb(20, 0, 0, 0)), New Rectangle(0, 0, ButtonCollapce.Width, ButtonCollapce.Height))
+        Using fondo As New SolidBrush(Color.FromArgb(20, 0, 0, 0))
+            g.FillRectangle(fondo, New Rectangle(0, 0, ButtonCollapce.Width, ButtonCollapce.Height))
+        End Using
         Dim ancho As Integer = Val(ButtonCollapce.Height / 2)
         If Menu = 0 Then
             If ani = 0 Then
@@ -1223,7 +1253,10 @@ Public Class UI_Calendar
                 Tim.Stop()
             End If
         End If
+        g.Dispose()
+        Dim iconoViejo As Image = ButtonCollapce.Image
         ButtonCollapce.Image = myIcon
+        If iconoViejo IsNot Nothing Then iconoViejo.Dispose()
     End Sub
     Private Sub Calendar_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
         If GHY = True Then
@@ -1238,7 +1271,11 @@ Public Class UI_Calendar
         End If
         ' The region is a fixed pixel shape, so it is rebuilt after every size change or the
         ' control would stay clipped to its old outline.
-        Me.Region = Region.FromHrgn(CreateRoundRectRgn(0, 0, Width - 2, Height - 2, _elipce, _elipce))
+        Dim regionVieja As Region = Me.Region
+        Dim hRgn As IntPtr = CreateRoundRectRgn(0, 0, Width - 2, Height - 2, _elipce, _elipce)
+        Me.Region = Region.FromHrgn(hRgn)
+        DeleteObject(hRgn)
+        If regionVieja IsNot Nothing Then regionVieja.Dispose()
         ButtonCollapce.Location = New Point(Me.Width - 44, -1)
         BarraMovimiento.Width = Me.Width
         ' With the default width of 350, the day label is 350 / 3 + 20 = 136.67, stored as 137,
@@ -1256,8 +1293,9 @@ Public Class UI_Calendar
         ' through this line.
         PanelDias.Width = Me.Width
         LabelDiasConstructor()
-        ' Day buttons take their size from PanelBotones when they are created, so the grid is
-        ' cleared and rebuilt rather than resized.
+        ' Day buttons take their size from PanelBotones when they are created, so the old buttons
+        ' are disposed and the grid rebuilt rather than resized.
+        PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
         PanelBotones.Controls.Clear()
         ConstructorDiasBotones()
     End Sub
