@@ -34,8 +34,8 @@ Public Class UI_Range : Inherits PictureBox
     Private _ValueDuble As Boolean = False
 
     ''' <summary>
-    ''' _val1 is the only toggle the Star subs read, and all five share it, so what a click yields
-    ''' depends on the last click on any star.
+    ''' One toggle per star: _val1 for the first star up to _val5 for the fifth, so what a click
+    ''' yields depends only on the earlier clicks on that same star.
     ''' </summary>
     Private _val1 = 0
     Private _val2 = 0
@@ -143,13 +143,13 @@ Public Class UI_Range : Inherits PictureBox
         If Not _ValueDuble Then
             _Value = 2
         Else
-            ' Reads the shared toggle, so if the previous click on another star left _val1 at 1
-            ' the first click here gives 4, not 3.
-            If _val1 = 0 Then
-                _val1 = 1
+            ' Reads this star's own toggle, so the first click here gives 3 whatever was clicked
+            ' on the other stars.
+            If _val2 = 0 Then
+                _val2 = 1
                 _Value = 3
             Else
-                _val1 = 0
+                _val2 = 0
                 _Value = 4
             End If
         End If
@@ -163,11 +163,11 @@ Public Class UI_Range : Inherits PictureBox
         If Not _ValueDuble Then
             _Value = 3
         Else
-            If _val1 = 0 Then
-                _val1 = 1
+            If _val3 = 0 Then
+                _val3 = 1
                 _Value = 5
             Else
-                _val1 = 0
+                _val3 = 0
                 _Value = 6
             End If
         End If
@@ -181,11 +181,11 @@ Public Class UI_Range : Inherits PictureBox
         If Not _ValueDuble Then
             _Value = 4
         Else
-            If _val1 = 0 Then
-                _val1 = 1
+            If _val4 = 0 Then
+                _val4 = 1
                 _Value = 7
             Else
-                _val1 = 0
+                _val4 = 0
                 _Value = 8
             End If
         End If
@@ -199,11 +199,11 @@ Public Class UI_Range : Inherits PictureBox
         If Not _ValueDuble Then
             _Value = 5
         Else
-            If _val1 = 0 Then
-                _val1 = 1
+            If _val5 = 0 Then
+                _val5 = 1
                 _Value = 9
             Else
-                _val1 = 0
+                _val5 = 0
                 _Value = 10
             End If
         End If

@@ -129,6 +129,19 @@ Public Class ControlJobsTests
     End Sub
 
     <Fact>
+    Public Sub Range_in_half_steps_a_first_click_on_a_star_gives_its_half_whatever_star_came_before()
+        Using f As New Form, r As New SYDENEX.UI_Range With {.ValueDuble = True}
+            f.Controls.Add(r)
+            Dim estrellas = r.Controls.OfType(Of PictureBox).OrderBy(Function(p) p.Left).ToArray()
+            Raton.Llamar(estrellas(2), "OnClick", EventArgs.Empty)
+            Assert.Equal(5, r.Value)
+            Raton.Llamar(estrellas(1), "OnClick", EventArgs.Empty)
+            Assert.Equal(3, r.Value)
+            Assert.NotSame(estrellas(0).BackgroundImage, estrellas(1).BackgroundImage)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Rebote_moves_the_control_diagonally_and_turns_at_every_wall_of_its_container()
         ' It moves before it looks, so it may pass a wall by one 2 px step before turning.
         Using caja As New Panel With {.Size = New Size(100, 60)}, bola As New Panel With {.Size = New Size(20, 20)}
