@@ -66,7 +66,7 @@ Public Class UI_ButtonWindows
 
     <Category("Controls UI Properties"), _
     Description("Define the button style"), _
-     DefaultValue("Null")> Public Property StyleButton() As EstiloDeButton
+     DefaultValue(GetType(EstiloDeButton), "Windows")> Public Property StyleButton() As EstiloDeButton
         Get
             Return Ady
         End Get
@@ -115,7 +115,7 @@ Public Class UI_ButtonWindows
 
     <Category("Controls UI Properties"), _
     Description("Define the type of button"), _
-     DefaultValue("Null")> Public Property TypeButton() As ModeButton
+     DefaultValue(GetType(ModeButton), "Null")> Public Property TypeButton() As ModeButton
         Get
             Return Adt
         End Get
@@ -164,13 +164,12 @@ Public Class UI_ButtonWindows
         End Get
         Set(ByVal value As ContainerControl)
             Me.containerControl_0 = value
-            ' The value must be a Form. Another ContainerControl fails this cast, and Nothing
-            ' leaves F empty, so the next line fails. The container is stored before the cast, so
-            ' it stays assigned even when the cast fails.
-            Dim F As Form = CType(Me.containerControl_0, Form)
+            ' Only a Form has a frame to remove. Another ContainerControl, such as a user control
+            ' being designed, or Nothing leaves F empty, and the container is kept as it is.
+            Dim F As Form = TryCast(Me.containerControl_0, Form)
             ' Removes the system frame so these buttons stand in for it. Through Site this also
             ' happens on the form being designed.
-            F.FormBorderStyle = FormBorderStyle.None
+            If F IsNot Nothing Then F.FormBorderStyle = FormBorderStyle.None
         End Set
     End Property
     Private containerControl_0 As ContainerControl
@@ -399,7 +398,7 @@ Public Class UI_ButtonWindows
 
     ''' <summary>
     ''' When the control is placed on a designer surface, it takes the designed root component as
-    ''' its ParentControl. That root must be a Form for the ParentControl setter to succeed.
+    ''' its ParentControl. Only a Form root loses its frame.
     ''' </summary>
     Public Overrides Property Site() As ISite
         Get

@@ -29,6 +29,14 @@ Public Class ControlJobsTests
     End Sub
 
     <Fact>
+    Public Sub ButtonWindows_takes_a_user_control_as_ParentControl_as_the_designer_gives_it()
+        Using uc As New UserControl, b As New SYDENEX.UI_ButtonWindows
+            b.ParentControl = uc
+            Assert.Same(uc, b.ParentControl)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DragForm_pressing_on_its_control_and_moving_the_pointer_moves_the_form()
         Using f As New Form With {.FormBorderStyle = FormBorderStyle.None, .StartPosition = FormStartPosition.Manual, .Bounds = New Rectangle(100, 100, 300, 200)},
               barra As New Panel With {.Dock = DockStyle.Top, .Height = 40}, arrastre As New SYDENEX.UI_DragForm
