@@ -37,6 +37,12 @@ Public Class UI_DragForm
             Return _TargetControl
         End Get
         Set(ByVal value As System.Windows.Forms.Control)
+            ' The previous target is unhooked first, so it stops dragging and setting the same
+            ' control again does not hook it twice.
+            If _TargetControl IsNot Nothing Then
+                RemoveHandler _TargetControl.MouseMove, AddressOf ArrastrarForm
+                RemoveHandler _TargetControl.MouseDown, AddressOf ArrastrarForm
+            End If
             _TargetControl = value
 
             ' A Form target gets its MouseMove hooked. Any other control makes DirectCast throw,
@@ -83,8 +89,8 @@ Public Class UI_DragForm
     Private Sub ArrastrarForm(sender As Object, e As MouseEventArgs)
         Try
             ' Enabled is read on every event, so turning it off stops dragging without unhooking
-            ' any handlers.
-            If Est = True Then
+            ' any handlers. Only the left button drags: a move with no button pressed is a hover.
+            If Est = True And e.Button = System.Windows.Forms.MouseButtons.Left Then
                 ' Mouse capture is released before the message below starts the move. Errors, such
                 ' as Form never having been set, are swallowed and nothing moves.
                 ReleaseCapture()
