@@ -173,7 +173,11 @@ Public Class UI_TitleBanner
                 End If
             End If
             ' The bitmap is rebuilt on every tick because each frame has different line positions.
+            ' The frame's Graphics and the bitmap of the frame before are freed once it is shown.
+            gp.Dispose()
+            Dim anterior As Image = ButtonMenu.Image
             ButtonMenu.Image = bmp
+            If anterior IsNot Nothing Then anterior.Dispose()
         End If
     End Sub
 
@@ -200,11 +204,11 @@ Public Class UI_TitleBanner
 
     ''' <summary>
     ''' Wired to MouseMove of the bar, the form, pic and hjj in ParentControl. It does nothing while
-    ''' MoveActive is False. Form must already be set, which ParentControl guarantees before it
-    ''' attaches this handler.
+    ''' MoveActive is False, nor while the left button is up, when the move is only a hover. Form
+    ''' must already be set, which ParentControl guarantees before it attaches this handler.
     ''' </summary>
     Private Sub Wellera_Alvatra_UI_Desing(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        If _Active = True Then
+        If _Active = True And e.Button = MouseButtons.Left Then
             ' Mouse capture is released first so that the message sent next can take over the
             ' pointer and move Form instead of this control.
             ReleaseCapture()
@@ -294,12 +298,12 @@ Public Class UI_TitleBanner
         End Get
         Set(Value As ContainerControl)
 
-            ' Forms is True only until the first assignment. After that this setter ignores every
-            ' later value, including Nothing, and parentContainer keeps the first container.
-            If Forms = True Then
+            ' Forms is True only until the first Form is assigned. After that this setter ignores
+            ' every later value, including Nothing, and parentContainer keeps that form. Any other
+            ' value, such as a user control being designed or Nothing, has no frame to replace and
+            ' is ignored.
+            If Forms = True And TypeOf Value Is Form Then
                 parentContainer = Value
-                ' The value must be a Form. Any other ContainerControl fails this conversion, and
-                ' Nothing fails at the next line.
                 Form = parentContainer
                 ' The form's own frame is removed because this bar replaces it.
                 Form.FormBorderStyle = FormBorderStyle.None
@@ -313,8 +317,10 @@ Public Class UI_TitleBanner
                                                      If _Active = True Then
                                                          If Form.WindowState = FormWindowState.Maximized Then
                                                              Form.WindowState = FormWindowState.Normal
+                                                             paso = 0
                                                          Else
                                                              Form.WindowState = FormWindowState.Maximized
+                                                             paso = 1
                                                          End If
                                                      End If
                                                  End Sub
@@ -584,9 +590,9 @@ Public Class UI_TitleBanner
     Public Sub Maximize() Handles MeximizeButton.Click
         If Form.WindowState = FormWindowState.Normal Then
             Form.WindowState = FormWindowState.Maximized
-            ' paso is set only here. It is 1 after this button maximized the form and 0 after it
-            ' restored it. The Windows-theme hover icons read it to choose between one square and
-            ' two.
+            ' paso is set here and by the double-click on the bar. It is 1 after the form was
+            ' maximized and 0 after it was restored. The Windows-theme hover icons read it to
+            ' choose between one square (normal) and two (maximized).
             paso = 1
         Else
             Form.WindowState = FormWindowState.Normal
@@ -626,6 +632,11 @@ Public Class UI_TitleBanner
 
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         MyBase.Dispose(disposing)
+        ' The sync and animation timers stop with the bar, so no tick reaches it once disposed.
+        If disposing Then
+            TIMER.Dispose()
+            Tim.Dispose()
+        End If
         ' panel belongs to the form, not to this control, so base disposal leaves it in place. It
         ' is taken out of the form here. Form is Nothing if ParentControl was never set.
         If disposing AndAlso Form IsNot Nothing Then
@@ -696,10 +707,8 @@ Public Class UI_TitleBanner
                 Dim GN As Graphics = Graphics.FromImage(GG)
                 GN.SmoothingMode = SmoothingMode.AntiAlias
                 GN.FillRectangle(New SolidBrush(MyBase.BackColor), New Rectangle(0, 0, MeximizeButton.Width, MeximizeButton.Height))
-                ' Windows-theme maximize icon: two overlapping 10-pixel squares, offset by (3,
-                ' -4).
-                GN.DrawRectangle(New Pen(_ButonForeColor, 1), New Rectangle(13, 6, 10, 10))
-                GN.DrawRectangle(New Pen(_ButonForeColor, 1), New Rectangle(10, 10, 10, 10))
+                ' Windows-theme maximize icon of a form in its normal state: one 12-pixel square.
+                GN.DrawRectangle(New Pen(_ButonForeColor, 1), New Rectangle(14, 7, 12, 12))
                 MeximizeButton.Image = GG
 
                 Dim VV As New Bitmap(MinimizeButton.Width, MinimizeButton.Height)
@@ -752,9 +761,9 @@ Public Class UI_TitleBanner
         End Get
         Set(value As String)
             MyBase.Text = value
-            ' Form must be set. Before ParentControl is assigned, Form is Nothing and the form
-            ' title cannot be written. TIMER later copies Form.Text back into the bar.
-            Form.Text = MyBase.Text
+            ' Until ParentControl is given a form, Form is Nothing and only the bar's text is
+            ' set. TIMER later copies Form.Text back into the bar.
+            If Form IsNot Nothing Then Form.Text = MyBase.Text
             Refresh()
         End Set
     End Property
@@ -881,8 +890,7 @@ Public Class UI_TitleBanner
                 Dim GN As Graphics = Graphics.FromImage(GG)
                 GN.SmoothingMode = SmoothingMode.AntiAlias
                 GN.FillRectangle(New SolidBrush(MyBase.BackColor), New Rectangle(0, 0, MeximizeButton.Width, MeximizeButton.Height))
-                GN.DrawRectangle(New Pen(_ButonForeColor, 1), New Rectangle(13, 6, 10, 10))
-                GN.DrawRectangle(New Pen(_ButonForeColor, 1), New Rectangle(10, 10, 10, 10))
+                GN.DrawRectangle(New Pen(_ButonForeColor, 1), New Rectangle(14, 7, 12, 12))
                 MeximizeButton.Image = GG
 
                 CloseButton.Cursor = Cursors.Hand
@@ -1047,9 +1055,6 @@ Public Class UI_TitleBanner
                 FG.DrawEllipse(New Pen(Color.FromArgb(60, 60, 55), 1), New Rectangle(1, 1, 15, 15))
                 FG.DrawLine(New Pen(Color.FromArgb(60, 60, 55), 1), 6, 9, 11, 9)
                 MinimizeButton.Image = VV
-                AddHandler MinimizeButton.Click, Sub()
-                                                     Minimize()
-                                                 End Sub
                 MinimizeButton.SizeMode = PictureBoxSizeMode.CenterImage
 
                 CloseButton.BackColor = Color.Transparent
@@ -1183,9 +1188,10 @@ Public Class UI_TitleBanner
 
     Private Sub Maximize_MouseEnter(sender As Object, e As EventArgs) Handles MeximizeButton.MouseEnter
         If TypeWindows = TypeTheme.Windows Then
-            ' When paso is 1, the hover shows one 12-pixel square; when it is 0, it shows the two
-            ' overlapping squares. The leave handler follows the same rule.
-            If paso = 1 Then
+            ' When paso is 0 (normal), the hover shows one 12-pixel square; when it is 1
+            ' (maximized), it shows the two overlapping squares. The leave handler follows the same
+            ' rule.
+            If paso = 0 Then
                 Dim GG As New Bitmap(MeximizeButton.Width, MeximizeButton.Height)
                 Dim GN As Graphics = Graphics.FromImage(GG)
                 GN.SmoothingMode = SmoothingMode.AntiAlias
@@ -1231,7 +1237,7 @@ Public Class UI_TitleBanner
 
     Private Sub Maximize_MouseLeave(sender As Object, e As EventArgs) Handles MeximizeButton.MouseLeave
         If TypeWindows = TypeTheme.Windows Then
-            If paso = 1 Then
+            If paso = 0 Then
                 Dim GG As New Bitmap(MeximizeButton.Width, MeximizeButton.Height)
                 Dim GN As Graphics = Graphics.FromImage(GG)
                 GN.SmoothingMode = SmoothingMode.AntiAlias

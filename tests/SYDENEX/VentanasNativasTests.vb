@@ -58,6 +58,19 @@ Public Class VentanasNativasTests
     End Sub
 
     <Fact>
+    Public Sub TitleBanner_once_disposed_no_longer_copies_the_forms_title()
+        Using f As New Form
+            Dim t As New SYDENEX.UI_TitleBanner
+            f.Controls.Add(t)
+            t.ParentControl = f
+            t.Dispose()
+            f.Text = "Radicado"
+            Raton.Esperar(500)
+            Assert.NotEqual("Radicado", t.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Inicio_loads_without_a_message_and_styles_its_headings()
         Dim dichos As New List(Of String)
         Using respuesta As New Timer With {.Interval = 50}
