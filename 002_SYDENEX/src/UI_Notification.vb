@@ -227,11 +227,13 @@ Description("Interval at which the notification is closed, the value cannot be g
             Return IntervalClose
         End Get
         Set(ByVal value As Integer)
-            ' Larger values are capped at 100 after the warning. This gives a maximum of 100
-            ' seconds.
+            ' Larger values are capped at 100 after the warning, and values below 1 become 1, as
+            ' the close timer takes only a positive interval. This gives 1 to 100 seconds.
             If value > 100 Then
                 MsgBox("The value cannot be greater than 100")
                 value = 100
+            ElseIf value < 1 Then
+                value = 1
             End If
             Me.IntervalClose = value
 

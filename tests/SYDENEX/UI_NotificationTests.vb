@@ -25,4 +25,16 @@ Public Class UI_NotificationTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub CloseInterval_zero_still_shows_Noti_and_it_closes_itself()
+        Using n As New SYDENEX.UI_Notification With {.SoundEnabled = False, .CloseInterval = 0}
+            n.EnabledNoti = True
+            Raton.Esperar(Function() Application.OpenForms.OfType(Of SYDENEX.Noti)().Any())
+            Dim noti = Application.OpenForms.OfType(Of SYDENEX.Noti)().SingleOrDefault()
+            Assert.NotNull(noti)
+            Raton.Esperar(Function() noti.IsDisposed)
+            Assert.True(noti.IsDisposed, "closed after a second")
+        End Using
+    End Sub
 End Class
