@@ -29,6 +29,14 @@ Public Class ControlJobsTests
     End Sub
 
     <Fact>
+    Public Sub ButtonWindows_takes_a_user_control_as_ParentControl_as_the_designer_gives_it()
+        Using uc As New UserControl, b As New SYDENEX.UI_ButtonWindows
+            b.ParentControl = uc
+            Assert.Same(uc, b.ParentControl)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DragForm_pressing_on_its_control_and_moving_the_pointer_moves_the_form()
         Using f As New Form With {.FormBorderStyle = FormBorderStyle.None, .StartPosition = FormStartPosition.Manual, .Bounds = New Rectangle(100, 100, 300, 200)},
               barra As New Panel With {.Dock = DockStyle.Top, .Height = 40}, arrastre As New SYDENEX.UI_DragForm
@@ -125,6 +133,19 @@ Public Class ControlJobsTests
             Raton.Llamar(estrellas(2), "OnClick", EventArgs.Empty)
             Assert.Equal(6, r.Value)
             Assert.Same(estrellas(1).BackgroundImage, estrellas(2).BackgroundImage)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Range_in_half_steps_a_first_click_on_a_star_gives_its_half_whatever_star_came_before()
+        Using f As New Form, r As New SYDENEX.UI_Range With {.ValueDuble = True}
+            f.Controls.Add(r)
+            Dim estrellas = r.Controls.OfType(Of PictureBox).OrderBy(Function(p) p.Left).ToArray()
+            Raton.Llamar(estrellas(2), "OnClick", EventArgs.Empty)
+            Assert.Equal(5, r.Value)
+            Raton.Llamar(estrellas(1), "OnClick", EventArgs.Empty)
+            Assert.Equal(3, r.Value)
+            Assert.NotSame(estrellas(0).BackgroundImage, estrellas(1).BackgroundImage)
         End Using
     End Sub
 
