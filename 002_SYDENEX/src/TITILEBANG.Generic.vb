@@ -1055,6 +1055,9 @@ Public Class UI_TitleBanner
                 FG.DrawEllipse(New Pen(Color.FromArgb(60, 60, 55), 1), New Rectangle(1, 1, 15, 15))
                 FG.DrawLine(New Pen(Color.FromArgb(60, 60, 55), 1), 6, 9, 11, 9)
                 MinimizeButton.Image = VV
+                AddHandler MinimizeButton.Click, Sub()
+                                                     Minimize()
+                                                 End Sub
                 MinimizeButton.SizeMode = PictureBoxSizeMode.CenterImage
 
                 CloseButton.BackColor = Color.Transparent
