@@ -10,12 +10,18 @@ Partial Public Module Elipse
     Private Declare Function CreateRoundRectRgn Lib "Gdi32.dll" (ByVal nLeftRect As Integer, ByVal nTopRect As Integer, ByVal nRightRect As Integer, ByVal nBottomRect As Integer, _
               ByVal nWidthEllipse As Integer, ByVal nHeightEllipse As Integer) As IntPtr
     ''' <summary>
+    ''' Frees a raw GDI handle. Region.FromHrgn copies the region, so the raw one is deleted after it.
+    ''' </summary>
+    Private Declare Function DeleteObject Lib "Gdi32.dll" (ByVal hObject As IntPtr) As Boolean
+    ''' <summary>
     ''' The border is removed before the region is cut. Any exception is swallowed.
     ''' </summary>
     Public Sub Apply(Form As Form, _Elipse As Integer)
         Try
             Form.FormBorderStyle = Windows.Forms.FormBorderStyle.None
-            Form.Region = Region.FromHrgn(CreateRoundRectRgn(0, 0, Form.Width, Form.Height, _Elipse, _Elipse))
+            Dim hRgn As IntPtr = CreateRoundRectRgn(0, 0, Form.Width, Form.Height, _Elipse, _Elipse)
+            Form.Region = Region.FromHrgn(hRgn)
+            DeleteObject(hRgn)
         Catch ex As Exception
         End Try
     End Sub
@@ -24,7 +30,9 @@ Partial Public Module Elipse
     ''' </summary>
     Public Sub Apply(ctrl As Control, Elipse As Integer)
         Try
-            ctrl.Region = Region.FromHrgn(CreateRoundRectRgn(0, 0, ctrl.Width, ctrl.Height, Elipse, Elipse))
+            Dim hRgn As IntPtr = CreateRoundRectRgn(0, 0, ctrl.Width, ctrl.Height, Elipse, Elipse)
+            ctrl.Region = Region.FromHrgn(hRgn)
+            DeleteObject(hRgn)
         Catch ex As Exception
         End Try
     End Sub
