@@ -23,39 +23,44 @@ Public Class UI_CheckWindows
         ' because the clear uses its colour.
         AddHandler MouseDown, New MouseEventHandler(Sub(sender, e)
                                                         Me.Font = New Font("Microsoft Sans Serif", 10.5!)
-                                                        Dim grap = Me.CreateGraphics
-                                                        grap.CompositingQuality = CompositingQuality.HighQuality
-                                                        grap.InterpolationMode = InterpolationMode.HighQualityBilinear
-                                                        grap.SmoothingMode = SmoothingMode.HighQuality
-                                                        grap.PixelOffsetMode = PixelOffsetMode.HighQuality
-                                                        grap.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
-                                                        grap.Clear(Parent.BackColor)
-                                                        '//Draw Background
-                                                        Dim pathGround As GraphicsPath = UI_DrawHelper.CreateRoundRect(15, Me.Height / 2 - 10.5, 44, 20, 10)
-                                                        Dim regionGround = New Region(pathGround)
-                                                        grap.FillPath(New SolidBrush(If(Enabled, DowColor, DowColor)), pathGround)
-                                                        ' Drawing at x 70 leaves an 11 px gap after the
-                                                        ' track, which ends at 15 + 44 = 59.
-                                                        grap.DrawString(MyBase.Text, MyBase.Font, New SolidBrush(MyBase.ForeColor), New PointF(70, Me.Height / 2 - MyBase.Font.Size / 2 - 3))
+                                                        Using grap = Me.CreateGraphics
+                                                            grap.CompositingQuality = CompositingQuality.HighQuality
+                                                            grap.InterpolationMode = InterpolationMode.HighQualityBilinear
+                                                            grap.SmoothingMode = SmoothingMode.HighQuality
+                                                            grap.PixelOffsetMode = PixelOffsetMode.HighQuality
+                                                            grap.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
+                                                            grap.Clear(Parent.BackColor)
+                                                            '//Draw Background
+                                                            Using pathGround As GraphicsPath = UI_DrawHelper.CreateRoundRect(15, Me.Height / 2 - 10.5, 44, 20, 10), regionGround = New Region(pathGround)
+                                                                Using b As New SolidBrush(If(Enabled, DowColor, DowColor))
+                                                                    grap.FillPath(b, pathGround)
+                                                                End Using
+                                                                ' Drawing at x 70 leaves an 11 px gap after the
+                                                                ' track, which ends at 15 + 44 = 59.
+                                                                Using b As New SolidBrush(MyBase.ForeColor)
+                                                                    grap.DrawString(MyBase.Text, MyBase.Font, b, New PointF(70, Me.Height / 2 - MyBase.Font.Size / 2 - 3))
+                                                                End Using
 
-                                                        ' Che is the inverse of the state last painted, so
-                                                        ' the knob stays where OnPaint left it while the
-                                                        ' button is held.
-                                                        If Not Che Then
-                                                            '//Draw Border
-                                                            Dim pathBorderL As GraphicsPath = UI_DrawHelper.CreateRoundRect(43, Me.Height / 2 - 5.5, 10, 10, 5)
-                                                            Dim regionBorderL = New Region(pathBorderL)
-                                                            grap.FillPath(New SolidBrush(If(Enabled, MyBase.BackColor, MyBase.BackColor)), pathBorderL)
+                                                                ' Che is the inverse of the state last painted, so
+                                                                ' the knob stays where OnPaint left it while the
+                                                                ' button is held.
+                                                                If Not Che Then
+                                                                    '//Draw Border
+                                                                    Using pathBorderL As GraphicsPath = UI_DrawHelper.CreateRoundRect(43, Me.Height / 2 - 5.5, 10, 10, 5), regionBorderL = New Region(pathBorderL), b As New SolidBrush(If(Enabled, MyBase.BackColor, MyBase.BackColor))
+                                                                        grap.FillPath(b, pathBorderL)
 
-                                                            grap.SetClip(regionBorderL, CombineMode.Union)
-                                                        Else
-                                                            Dim pathBorderL As GraphicsPath = UI_DrawHelper.CreateRoundRect(21, Me.Height / 2 - 5.5, 10, 10, 5)
-                                                            Dim regionBorderL = New Region(pathBorderL)
-                                                            grap.FillPath(New SolidBrush(If(Enabled, MyBase.BackColor, MyBase.BackColor)), pathBorderL)
-                                                            grap.SetClip(regionBorderL, CombineMode.Union)
-                                                        End If
+                                                                        grap.SetClip(regionBorderL, CombineMode.Union)
+                                                                    End Using
+                                                                Else
+                                                                    Using pathBorderL As GraphicsPath = UI_DrawHelper.CreateRoundRect(21, Me.Height / 2 - 5.5, 10, 10, 5), regionBorderL = New Region(pathBorderL), b As New SolidBrush(If(Enabled, MyBase.BackColor, MyBase.BackColor))
+                                                                        grap.FillPath(b, pathBorderL)
+                                                                        grap.SetClip(regionBorderL, CombineMode.Union)
+                                                                    End Using
+                                                                End If
 
-                                                        grap.SetClip(regionGround, CombineMode.Union)
+                                                                grap.SetClip(regionGround, CombineMode.Union)
+                                                            End Using
+                                                        End Using
                                                     End Sub)
 
     End Sub
@@ -219,26 +224,42 @@ Public Class UI_CheckWindows
             Che = False
             Me.Text = "Activado              "
 
-            grap.DrawString(MyBase.Text, MyBase.Font, New SolidBrush(MyBase.ForeColor), New PointF(70, Me.Height / 2 - MyBase.Font.Size / 2 - 3))
+            Using b As New SolidBrush(MyBase.ForeColor)
+                grap.DrawString(MyBase.Text, MyBase.Font, b, New PointF(70, Me.Height / 2 - MyBase.Font.Size / 2 - 3))
+            End Using
             Dim pathBorderL As GraphicsPath = UI_DrawHelper.CreateRoundRect(43, Me.Height / 2 - 5.5, 10, 10, 5)
             Dim regionBorderL = New Region(pathBorderL)
-            grap.FillPath(New SolidBrush(If(Enabled, ColorActivado, ColorActivado)), pathGround)
+            Using b As New SolidBrush(If(Enabled, ColorActivado, ColorActivado)), k As New SolidBrush(If(Enabled, MyBase.BackColor, MyBase.BackColor))
+                grap.FillPath(b, pathGround)
 
-            grap.FillPath(New SolidBrush(If(Enabled, MyBase.BackColor, MyBase.BackColor)), pathBorderL)
+                grap.FillPath(k, pathBorderL)
+            End Using
+            regionBorderL.Dispose()
+            pathBorderL.Dispose()
 
         Else
 
             Che = True
             Me.Text = "Desactivado           "
 
-            grap.DrawString(MyBase.Text, MyBase.Font, New SolidBrush(MyBase.ForeColor), New PointF(70, Me.Height / 2 - MyBase.Font.Size / 2 - 3))
+            Using b As New SolidBrush(MyBase.ForeColor)
+                grap.DrawString(MyBase.Text, MyBase.Font, b, New PointF(70, Me.Height / 2 - MyBase.Font.Size / 2 - 3))
+            End Using
             Dim pathBorderL As GraphicsPath = UI_DrawHelper.CreateRoundRect(21, Me.Height / 2 - 5.5, 10, 10, 5)
             Dim regionBorderL = New Region(pathBorderL)
 
-            grap.FillPath(New SolidBrush(If(Enabled, ColorDesactivado, ColorDesactivado)), pathGround)
-            grap.FillPath(New SolidBrush(If(Enabled, MyBase.BackColor, MyBase.BackColor)), uneven)
-            grap.FillPath(New SolidBrush(If(Enabled, ColorDesactivado, ColorDesactivado)), pathBorderL)
+            Using b As New SolidBrush(If(Enabled, ColorDesactivado, ColorDesactivado)), k As New SolidBrush(If(Enabled, MyBase.BackColor, MyBase.BackColor))
+                grap.FillPath(b, pathGround)
+                grap.FillPath(k, uneven)
+                grap.FillPath(b, pathBorderL)
+            End Using
+            regionBorderL.Dispose()
+            pathBorderL.Dispose()
         End If
         grap.SetClip(regionGround, CombineMode.Replace)
+        regionBorderL1.Dispose()
+        uneven.Dispose()
+        regionGround.Dispose()
+        pathGround.Dispose()
     End Sub
 End Class

@@ -105,7 +105,11 @@ Public Class UI_DoLabel : Inherits Control
 #End Region
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
-        ' Brushes are rebuilt on every paint so colour changes show on the next paint.
+        ' Brushes are rebuilt on every paint so colour changes show on the next paint. The old ones
+        ' are freed first; B2 and S1 are made by the first paint.
+        B1.Dispose()
+        If B2 IsNot Nothing Then B2.Dispose()
+        If S1 IsNot Nothing Then S1.Dispose()
         B1 = New SolidBrush(_Color) : B2 = New SolidBrush(MyBase.ForeColor) : S1 = New SolidBrush(_ShadowColor)
         G = e.Graphics
         G.TextRenderingHint = TextRenderingHint.ClearTypeGridFit

@@ -214,6 +214,7 @@ Public Class UI_GradiantCard
 
             vrGraph.FillPath(gradient, graphPath)
         End Using
+        gradient.Dispose()
 
         Dim x As New StringFormat()
         x.LineAlignment = StringAlignment.Center
@@ -229,14 +230,18 @@ Public Class UI_GradiantCard
             x.Alignment = StringAlignment.Near
             ' The title starts 10 pixels past the picture. A 70-pixel picture puts it at x 80.
             Dim rect = New Rectangle(Me.Picture.Width + 10, 6, Me.Width - 4, 25)
-            vrGraph.DrawString(_text1, New Font(Font.FontFamily, Font.Size + 4), New SolidBrush(ForeColor), rect, x)
+            Using F1 As New Font(Font.FontFamily, Font.Size + 4), B1 As New SolidBrush(ForeColor)
+                vrGraph.DrawString(_text1, F1, B1, rect, x)
+            End Using
         ElseIf _ImageLocation = PocisionImage.Right Then
 
             x.Alignment = StringAlignment.Near
             ' At width 320 with a 70-pixel picture, the picture sits at x 240.
             Me.Picture.Location = New System.Drawing.Point(Me.Width - Me.Picture.Width - 10, 5)
             Dim rect = New Rectangle(10, 6, Me.Width - 4, 25)
-            vrGraph.DrawString(_text1, New Font(Font.FontFamily, Font.Size + 4), New SolidBrush(ForeColor), rect, x)
+            Using F1 As New Font(Font.FontFamily, Font.Size + 4), B1 As New SolidBrush(ForeColor)
+                vrGraph.DrawString(_text1, F1, B1, rect, x)
+            End Using
         Else
             ' At width 320 with a 70-pixel picture, the picture sits at x 125.
             Me.Picture.Location = New System.Drawing.Point(CInt((Me.Width / 2) - (Me.Picture.Width / 2)), 5)
@@ -248,19 +253,26 @@ Public Class UI_GradiantCard
             x.Alignment = StringAlignment.Center
             Dim rect = New Rectangle(0, 6, Me.Width - 4, D)
 
-            vrGraph.DrawString(_text1, New Font(Font.FontFamily, Font.Size + 4), New SolidBrush(ForeColor), rect, x)
+            Using F1 As New Font(Font.FontFamily, Font.Size + 4), B1 As New SolidBrush(ForeColor)
+                vrGraph.DrawString(_text1, F1, B1, rect, x)
+            End Using
         End If
 
         x.Alignment = StringAlignment.Near
         ' CInt rounds halves to even. At height 170 this row sits at y 85 and is 42 high (42.5
         ' rounds to 42).
         Dim rect1 = New Rectangle(5, CInt(Me.Height / 2), Me.Width - 4, CInt(Me.Height / 4))
-        vrGraph.DrawString(_text2, New Font(Font.FontFamily, Font.Size * 2 + 2), New SolidBrush(ForeColor), rect1, x)
+        Using F1 As New Font(Font.FontFamily, Font.Size * 2 + 2), B1 As New SolidBrush(ForeColor)
+            vrGraph.DrawString(_text2, F1, B1, rect1, x)
+        End Using
 
         x.Alignment = StringAlignment.Near
         ' At height 170, 127.5 rounds to y 128.
         Dim rect2 = New Rectangle(5, CInt((Me.Height / 2) + (Me.Height / 4)), Me.Width - 4, CInt(Me.Height / 4))
-        vrGraph.DrawString(_text3, New Font(Font.FontFamily, Font.Size + 2), New SolidBrush(ForeColor), rect2, x)
+        Using F1 As New Font(Font.FontFamily, Font.Size + 2), B1 As New SolidBrush(ForeColor)
+            vrGraph.DrawString(_text3, F1, B1, rect2, x)
+        End Using
+        x.Dispose()
 
         ' Keeps the picture on top of the other child controls.
         Me.Picture.BringToFront()

@@ -297,15 +297,22 @@ Public Class UI_PanelCard
         ' Paint order matters. The body, thumbnail strip and border come first, then the hover
         ' overlay on the inner rectangle, and text and image last so the overlay does not tint
         ' them.
-        G.FillPath(New SolidBrush(BgColor), MainRect)
-        G.FillPath(New SolidBrush(_thumbnailcolor), MainThumbnail)
-        G.DrawPath(New Pen(_LineColor, _SizeLine), MainRect)
-        G.FillPath(New SolidBrush(_BgColor), InnerRect)
+        Using B1 As New SolidBrush(BgColor), B2 As New SolidBrush(_thumbnailcolor), P1 As New Pen(_LineColor, _SizeLine), B3 As New SolidBrush(_BgColor)
+            G.FillPath(B1, MainRect)
+            G.FillPath(B2, MainThumbnail)
+            G.DrawPath(P1, MainRect)
+            G.FillPath(B3, InnerRect)
+        End Using
+        MainRect.Dispose()
+        InnerRect.Dispose()
+        MainThumbnail.Dispose()
 
         ' The title starts 10 px right of the thumbnail (x = 54 at the default size 44). The info
         ' text sits 5 px further right, below the title.
-        G.DrawString(Text, Font, New SolidBrush(ForeColor), New PointF(_ThumbnailSize + 10, 5))
-        G.DrawString(information, _fontinfo, New SolidBrush(fontcolor), New RectangleF(_ThumbnailSize + 15, Font.Height + 9, Width - 63.1, Height - Font.Height - 14))
+        Using B1 As New SolidBrush(ForeColor), B2 As New SolidBrush(fontcolor)
+            G.DrawString(Text, Font, B1, New PointF(_ThumbnailSize + 10, 5))
+            G.DrawString(information, _fontinfo, B2, New RectangleF(_ThumbnailSize + 15, Font.Height + 9, Width - 63.1, Height - Font.Height - 14))
+        End Using
 
         ' With no image, only the coloured thumbnail strip is shown.
         If ThumbnailImage IsNot Nothing Then

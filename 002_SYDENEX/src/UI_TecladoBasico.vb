@@ -201,7 +201,11 @@ Public Class UI_TecladoBasico : Inherits Button
         ' BotonClic.
         LAB.Size = New Size(Width, Height)
         LAB.Location = New Point(0, 0)
+        Dim OldFont As Font = LAB.Font
         LAB.Font = New Drawing.Font("Wingdings", IconSize, FontStyle.Bold, GraphicsUnit.Pixel)
+        ' The old font is freed once replaced, except the shared default font LAB shows before the
+        ' constructor gives it one of its own (the constructor's resize comes first).
+        If OldFont IsNot DefaultFont Then OldFont.Dispose()
     End Sub
 
     Public Overrides Property Site As System.ComponentModel.ISite
