@@ -345,11 +345,16 @@ Public Class UI_RadioTextBox
             TB.ForeColor = _TextColour
             ' The same path is filled and stroked, so the border follows the edge of the fill.
             GraphicPath = UI_DrawHelper.AddEllipse(rect, _Radio)
-            .FillPath(New SolidBrush(_BaseColour), GraphicPath)
+            Using B1 As New SolidBrush(_BaseColour)
+                .FillPath(B1, GraphicPath)
+            End Using
             If _BorderColourTrue Then
-                .DrawPath(New Pen(New SolidBrush(_BorderColour), _BorderSize), GraphicPath)
+                Using B2 As New SolidBrush(_BorderColour), P1 As New Pen(B2, _BorderSize)
+                    .DrawPath(P1, GraphicPath)
+                End Using
             Else
             End If
+            GraphicPath.Dispose()
         End With
         MyBase.OnPaint(e)
         G.Dispose()
