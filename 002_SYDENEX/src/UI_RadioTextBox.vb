@@ -177,8 +177,8 @@ Public Class UI_RadioTextBox
             MyBase.Font = v
             If TB IsNot Nothing Then
                 TB.Font = v
-                TB.Location = New Point(3, 5)
-                TB.Width = Width - 35
+                TB.Location = New Point(5, 5)
+                TB.Width = Width - 9
                 ' A new font changes the single-line box height, so the control height is worked
                 ' out again.
                 If _Multiline = False Then
