@@ -1,13 +1,9 @@
 Imports Recepcion_Documentos_QUALEFEN.Funcionesdb
-Imports Bunifu
 
 Partial Public Class Recepcion_Documentos
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' The signature matches EventHandler, so this method can be attached to the form's Load event.
-    ''' </summary>
-    Private Sub Crear_Actividades_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Recepcion_Documentos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Conectardb()
 
