@@ -11,7 +11,7 @@ Module Funcionesdb
 
     ' 2 = may create, edit and save.
     Public valor_permiso As Integer
-    Public id_documento_recepcio As Integer
+    Public id_documento_recepcion As Integer
 
     Public host_ftp As String
     Public user_ftp As String
@@ -19,7 +19,7 @@ Module Funcionesdb
 
     ' The file Visor_PDF shows; borrar_archivo = 1 when it is a temporary copy, ver_archivo = 1
     ' while a viewer is open.
-    Public archiv_PDF As String
+    Public archivo_PDF As String
     Public borrar_archivo As Integer
     Public ver_archivo As Integer
 
@@ -31,7 +31,7 @@ Module Funcionesdb
         valor_permiso = System.Configuration.ConfigurationManager.AppSettings("valor_permiso")
     End Sub
 
-    Public Sub cerras_from()
+    Public Sub cerrar_form()
         ' A viewer that closes deletes the copy it showed when that was a temporary one.
         For Each visor As Visor_PDF In Application.OpenForms.OfType(Of Visor_PDF)().ToList()
             visor.Close()

@@ -168,7 +168,7 @@ Partial Public Class Recepcion_Documentos
             Next
         End If
 
-        id_documento_recepcio = id_documento
+        id_documento_recepcion = id_documento
         nombre_archivo = Trim(fila("nombre_archivo"))
         LabelRadicado.Text = "Radicado No. " & fila("anio") & "-" & fila("numero")
         LabelRadicado.Visible = True

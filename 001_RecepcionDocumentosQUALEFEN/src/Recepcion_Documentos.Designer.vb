@@ -69,7 +69,7 @@ Partial Class Recepcion_Documentos
         Me.nombre_completo = New System.Windows.Forms.TextBox()
         Me.Label16 = New System.Windows.Forms.Label()
         Me.Label17 = New System.Windows.Forms.Label()
-        Me.Segudo_apellido = New System.Windows.Forms.TextBox()
+        Me.Segundo_apellido = New System.Windows.Forms.TextBox()
         Me.Label18 = New System.Windows.Forms.Label()
         Me.Primer_apellido = New System.Windows.Forms.TextBox()
         Me.Label19 = New System.Windows.Forms.Label()
@@ -92,9 +92,9 @@ Partial Class Recepcion_Documentos
         Me.CancelarToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.asignar = New System.Windows.Forms.TabPage()
         Me.data_asignados = New System.Windows.Forms.DataGridView()
-        Me.DataGridViewLinkColumn1 = New System.Windows.Forms.DataGridViewLinkColumn()
-        Me.DataGridViewLinkColumn2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.DataGridViewLinkColumn3 = New System.Windows.Forms.DataGridViewCheckBoxColumn()
+        Me.Codigo_asignado = New System.Windows.Forms.DataGridViewLinkColumn()
+        Me.Nombre_asignado = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Principal_asignado = New System.Windows.Forms.DataGridViewCheckBoxColumn()
         Me.id_res_asignado = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.correo = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Busca_nombre = New System.Windows.Forms.TextBox()
@@ -116,13 +116,13 @@ Partial Class Recepcion_Documentos
         Me.Refe = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.remi = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Objeto_b = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Panel_progeso = New System.Windows.Forms.Panel()
+        Me.Panel_progreso = New System.Windows.Forms.Panel()
         Me.Label22 = New System.Windows.Forms.Label()
         Me.ProgressBar1 = New System.Windows.Forms.ProgressBar()
         Me.LabelRadicado = New System.Windows.Forms.Label()
         Me.logo_titulo = New System.Windows.Forms.PictureBox()
         Me.Ayuda_tipo_documento = New System.Windows.Forms.ToolTip(Me.components)
-        Me.Timer_progeso = New System.Windows.Forms.Timer(Me.components)
+        Me.Timer_progreso = New System.Windows.Forms.Timer(Me.components)
         Me.MenuStrip1.SuspendLayout()
         CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SplitContainer1.Panel1.SuspendLayout()
@@ -142,7 +142,7 @@ Partial Class Recepcion_Documentos
         CType(Me.Data_asignar, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DataBuscarRadicado, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.Panel_progeso.SuspendLayout()
+        Me.Panel_progreso.SuspendLayout()
         CType(Me.logo_titulo, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -538,7 +538,7 @@ Partial Class Recepcion_Documentos
         Me.SplitContainerRemitente.Panel1.Controls.Add(Me.nombre_completo)
         Me.SplitContainerRemitente.Panel1.Controls.Add(Me.Label16)
         Me.SplitContainerRemitente.Panel1.Controls.Add(Me.Label17)
-        Me.SplitContainerRemitente.Panel1.Controls.Add(Me.Segudo_apellido)
+        Me.SplitContainerRemitente.Panel1.Controls.Add(Me.Segundo_apellido)
         Me.SplitContainerRemitente.Panel1.Controls.Add(Me.Label18)
         Me.SplitContainerRemitente.Panel1.Controls.Add(Me.Primer_apellido)
         Me.SplitContainerRemitente.Panel1.Controls.Add(Me.Label19)
@@ -694,13 +694,13 @@ Partial Class Recepcion_Documentos
         Me.Label17.TabIndex = 93
         Me.Label17.Text = "Primer Nombre (*)"
         '
-        'Segudo_apellido
+        'Segundo_apellido
         '
-        Me.Segudo_apellido.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
-        Me.Segudo_apellido.Location = New System.Drawing.Point(570, 111)
-        Me.Segudo_apellido.Name = "Segudo_apellido"
-        Me.Segudo_apellido.Size = New System.Drawing.Size(194, 20)
-        Me.Segudo_apellido.TabIndex = 88
+        Me.Segundo_apellido.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.Segundo_apellido.Location = New System.Drawing.Point(570, 111)
+        Me.Segundo_apellido.Name = "Segundo_apellido"
+        Me.Segundo_apellido.Size = New System.Drawing.Size(194, 20)
+        Me.Segundo_apellido.TabIndex = 88
         '
         'Label18
         '
@@ -901,7 +901,7 @@ Partial Class Recepcion_Documentos
         DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.data_asignados.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle2
         Me.data_asignados.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.data_asignados.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewLinkColumn1, Me.DataGridViewLinkColumn2, Me.DataGridViewLinkColumn3, Me.id_res_asignado, Me.correo})
+        Me.data_asignados.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Codigo_asignado, Me.Nombre_asignado, Me.Principal_asignado, Me.id_res_asignado, Me.correo})
         Me.data_asignados.Location = New System.Drawing.Point(430, 33)
         Me.data_asignados.MultiSelect = False
         Me.data_asignados.Name = "data_asignados"
@@ -917,31 +917,31 @@ Partial Class Recepcion_Documentos
         Me.data_asignados.Size = New System.Drawing.Size(450, 280)
         Me.data_asignados.TabIndex = 33
         '
-        'DataGridViewLinkColumn1
+        'Codigo_asignado
         '
         DataGridViewCellStyle4.Alignment = System.Windows.Forms.DataGridViewContentAlignment.TopCenter
-        Me.DataGridViewLinkColumn1.DefaultCellStyle = DataGridViewCellStyle4
-        Me.DataGridViewLinkColumn1.HeaderText = "Codigo"
-        Me.DataGridViewLinkColumn1.Name = "DataGridViewLinkColumn1"
-        Me.DataGridViewLinkColumn1.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
-        Me.DataGridViewLinkColumn1.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Automatic
-        Me.DataGridViewLinkColumn1.Visible = False
-        Me.DataGridViewLinkColumn1.Width = 50
+        Me.Codigo_asignado.DefaultCellStyle = DataGridViewCellStyle4
+        Me.Codigo_asignado.HeaderText = "Codigo"
+        Me.Codigo_asignado.Name = "Codigo_asignado"
+        Me.Codigo_asignado.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.Codigo_asignado.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Automatic
+        Me.Codigo_asignado.Visible = False
+        Me.Codigo_asignado.Width = 50
         '
-        'DataGridViewLinkColumn2
+        'Nombre_asignado
         '
-        Me.DataGridViewLinkColumn2.HeaderText = "Nombre"
-        Me.DataGridViewLinkColumn2.Name = "DataGridViewLinkColumn2"
-        Me.DataGridViewLinkColumn2.ReadOnly = True
-        Me.DataGridViewLinkColumn2.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
-        Me.DataGridViewLinkColumn2.Width = 340
+        Me.Nombre_asignado.HeaderText = "Nombre"
+        Me.Nombre_asignado.Name = "Nombre_asignado"
+        Me.Nombre_asignado.ReadOnly = True
+        Me.Nombre_asignado.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.Nombre_asignado.Width = 340
         '
-        'DataGridViewLinkColumn3
+        'Principal_asignado
         '
-        Me.DataGridViewLinkColumn3.HeaderText = "Principal"
-        Me.DataGridViewLinkColumn3.Name = "DataGridViewLinkColumn3"
-        Me.DataGridViewLinkColumn3.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
-        Me.DataGridViewLinkColumn3.Width = 70
+        Me.Principal_asignado.HeaderText = "Principal"
+        Me.Principal_asignado.Name = "Principal_asignado"
+        Me.Principal_asignado.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.Principal_asignado.Width = 70
         '
         'id_res_asignado
         '
@@ -1153,15 +1153,15 @@ Partial Class Recepcion_Documentos
         Me.Objeto_b.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.Objeto_b.Width = 380
         '
-        'Panel_progeso
+        'Panel_progreso
         '
-        Me.Panel_progeso.BackColor = System.Drawing.Color.Transparent
-        Me.Panel_progeso.Controls.Add(Me.Label22)
-        Me.Panel_progeso.Controls.Add(Me.ProgressBar1)
-        Me.Panel_progeso.Location = New System.Drawing.Point(328, 284)
-        Me.Panel_progeso.Name = "Panel_progeso"
-        Me.Panel_progeso.Size = New System.Drawing.Size(236, 75)
-        Me.Panel_progeso.TabIndex = 34
+        Me.Panel_progreso.BackColor = System.Drawing.Color.Transparent
+        Me.Panel_progreso.Controls.Add(Me.Label22)
+        Me.Panel_progreso.Controls.Add(Me.ProgressBar1)
+        Me.Panel_progreso.Location = New System.Drawing.Point(328, 284)
+        Me.Panel_progreso.Name = "Panel_progreso"
+        Me.Panel_progreso.Size = New System.Drawing.Size(236, 75)
+        Me.Panel_progreso.TabIndex = 34
         '
         'Label22
         '
@@ -1203,9 +1203,9 @@ Partial Class Recepcion_Documentos
         Me.logo_titulo.TabIndex = 12
         Me.logo_titulo.TabStop = False
         '
-        'Timer_progeso
+        'Timer_progreso
         '
-        Me.Timer_progeso.Enabled = True
+        Me.Timer_progreso.Enabled = True
         '
         'Recepcion_Documentos
         '
@@ -1215,7 +1215,7 @@ Partial Class Recepcion_Documentos
         Me.ClientSize = New System.Drawing.Size(937, 555)
         Me.Controls.Add(Me.MenuStrip1)
         Me.Controls.Add(Me.LabelRadicado)
-        Me.Controls.Add(Me.Panel_progeso)
+        Me.Controls.Add(Me.Panel_progreso)
         Me.Controls.Add(Me.SplitContainer1)
         Me.Controls.Add(Me.salida)
         Me.Controls.Add(Me.Label1)
@@ -1254,8 +1254,8 @@ Partial Class Recepcion_Documentos
         CType(Me.Data_asignar, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DataBuscarRadicado, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.Panel_progeso.ResumeLayout(False)
-        Me.Panel_progeso.PerformLayout()
+        Me.Panel_progreso.ResumeLayout(False)
+        Me.Panel_progreso.PerformLayout()
         CType(Me.logo_titulo, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()

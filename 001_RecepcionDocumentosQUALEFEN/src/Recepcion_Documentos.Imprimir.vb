@@ -2,7 +2,7 @@ Partial Public Class Recepcion_Documentos
 
     ''' <summary>
     ''' Imprimir (Ctrl+P): makes the receipt sticker of the loaded or just saved record
-    ''' (id_documento_recepcio) as a PDF in c:\tmp, where "Ver" puts its copies, and shows it in
+    ''' (id_documento_recepcion) as a PDF in c:\tmp, where "Ver" puts its copies, and shows it in
     ''' Visor_PDF as a temporary copy (borrar_archivo = 1), from where it is printed.
     ''' </summary>
     Private Sub ImprimirSToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImprimirSToolStripMenuItem.Click
@@ -18,7 +18,7 @@ Partial Public Class Recepcion_Documentos
                 & "FROM documento_recepcion INNER JOIN remitentes ON documento_recepcion.id_remitente = remitentes.id_remitente " _
                 & "WHERE documento_recepcion.id_documento_recepcion = @id_documento"
             Dim cmdDocumento As New SqlClient.SqlCommand(vsql, cnxBD)
-            cmdDocumento.Parameters.AddWithValue("@id_documento", id_documento_recepcio)
+            cmdDocumento.Parameters.AddWithValue("@id_documento", id_documento_recepcion)
             daDatos = New SqlClient.SqlDataAdapter(cmdDocumento)
             dsDatos = New DataSet
             daDatos.Fill(dsDatos, vsql)
@@ -28,7 +28,7 @@ Partial Public Class Recepcion_Documentos
                 & "FROM documento_recepcion_asignado INNER JOIN adm_usuarios ON documento_recepcion_asignado.id_usuario = adm_usuarios.id_usuario " _
                 & "WHERE documento_recepcion_asignado.id_documento_recepcion = @id_documento ORDER BY documento_recepcion_asignado.principal DESC, USUARIO"
             Dim cmdAsignados As New SqlClient.SqlCommand(vsql, cnxBD)
-            cmdAsignados.Parameters.AddWithValue("@id_documento", id_documento_recepcio)
+            cmdAsignados.Parameters.AddWithValue("@id_documento", id_documento_recepcion)
             daDatos = New SqlClient.SqlDataAdapter(cmdAsignados)
             dsDatos = New DataSet
             daDatos.Fill(dsDatos, vsql)
@@ -58,11 +58,11 @@ Partial Public Class Recepcion_Documentos
                 sticker.Close()
             End Using
 
-            archiv_PDF = Destinylocalfile
+            archivo_PDF = Destinylocalfile
             borrar_archivo = 1
-            Dim testframe As New Visor_PDF
-            testframe.MdiParent = Formulario_principal
-            testframe.Show()
+            Dim visor As New Visor_PDF
+            visor.MdiParent = Formulario_principal
+            visor.Show()
             ver_archivo = 1
         Catch ex As Exception
             MsgBox("No se pudo imprimir el sticker del radicado")

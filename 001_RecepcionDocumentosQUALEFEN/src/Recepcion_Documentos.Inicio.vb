@@ -37,7 +37,7 @@ Partial Public Class Recepcion_Documentos
         data_asignados.Rows.Clear()
         data_asignados.Enabled = True
         Data_asignar.Enabled = True
-        id_documento_recepcio = 0
+        id_documento_recepcion = 0
         id_tramite_documento = 0
         id_remitente_g = 0
         LabelRadicado.Visible = False
@@ -53,8 +53,8 @@ Partial Public Class Recepcion_Documentos
         Segundo_nombre.Enabled = False
         Primer_apellido.Text = Nothing
         Primer_apellido.Enabled = False
-        Segudo_apellido.Text = Nothing
-        Segudo_apellido.Enabled = False
+        Segundo_apellido.Text = Nothing
+        Segundo_apellido.Enabled = False
         nombre_completo.Text = Nothing
         nombre_completo.Enabled = False
         direccion.Text = Nothing
@@ -70,8 +70,8 @@ Partial Public Class Recepcion_Documentos
         Numero_folios.Text = Nothing
         Numero_folios.ReadOnly = False
         ProgressBar1.Value = 0
-        Panel_progeso.Visible = False
-        Timer_progeso.Enabled = False
+        Panel_progreso.Visible = False
+        Timer_progreso.Enabled = False
         avance = 0
         buscando = 0
         buscando_remitente = 0
@@ -219,7 +219,7 @@ Partial Public Class Recepcion_Documentos
         ' text. That local file is shown in place, and borrar_archivo = 0 marks it as not a
         ' temporary copy.
         If Ruta.Text <> Nothing Or Ruta.Text <> "" Then
-            archiv_PDF = Ruta.Text
+            archivo_PDF = Ruta.Text
             borrar_archivo = 0
         Else
             ' With no local path, the PDF is fetched from /ENTRADA/ on the FTP host into c:\tmp,
@@ -242,17 +242,17 @@ Partial Public Class Recepcion_Documentos
                 MsgBox("No se pudo abrir el documento: " & ex.Message, MsgBoxStyle.Critical, "Ver")
                 Exit Sub
             End Try
-            archiv_PDF = Destinylocalfile
+            archivo_PDF = Destinylocalfile
         End If
-        Dim testframe As New Visor_PDF
-        testframe.MdiParent = Formulario_principal
-        testframe.Show()
+        Dim visor As New Visor_PDF
+        visor.MdiParent = Formulario_principal
+        visor.Show()
         ver_archivo = 1
 
     End Sub
 
     Private Sub Recepcion_Documentos_Closed(sender As Object, e As EventArgs) Handles Me.Closed
-        cerras_from()
+        cerrar_form()
     End Sub
 
     Private Sub Fecha_documento_GotFocus(sender As Object, e As EventArgs) Handles Fecha_documento.GotFocus

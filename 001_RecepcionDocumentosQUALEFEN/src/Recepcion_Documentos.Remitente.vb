@@ -26,9 +26,9 @@ Partial Public Class Recepcion_Documentos
         End If
     End Sub
 
-    Private Sub Primer_Nombre_TextChanged(sender As Object, e As EventArgs) Handles Primer_Nombre.TextChanged, Segundo_nombre.TextChanged, Primer_apellido.TextChanged, Segudo_apellido.TextChanged
+    Private Sub Primer_Nombre_TextChanged(sender As Object, e As EventArgs) Handles Primer_Nombre.TextChanged, Segundo_nombre.TextChanged, Primer_apellido.TextChanged, Segundo_apellido.TextChanged
         Dim partes As New List(Of String)
-        For Each parte As TextBox In {Primer_Nombre, Segundo_nombre, Primer_apellido, Segudo_apellido}
+        For Each parte As TextBox In {Primer_Nombre, Segundo_nombre, Primer_apellido, Segundo_apellido}
             If Trim(parte.Text) <> "" Then
                 partes.Add(Trim(parte.Text))
             End If
@@ -65,7 +65,7 @@ Partial Public Class Recepcion_Documentos
         Primer_Nombre.Enabled = habilitar And Not nit
         Segundo_nombre.Enabled = habilitar And Not nit
         Primer_apellido.Enabled = habilitar And Not nit
-        Segudo_apellido.Enabled = habilitar And Not nit
+        Segundo_apellido.Enabled = habilitar And Not nit
         nombre_completo.Enabled = habilitar And nit
         direccion.Enabled = habilitar
         telefono.Enabled = habilitar
@@ -76,7 +76,7 @@ Partial Public Class Recepcion_Documentos
         Primer_Nombre.Text = Nothing
         Segundo_nombre.Text = Nothing
         Primer_apellido.Text = Nothing
-        Segudo_apellido.Text = Nothing
+        Segundo_apellido.Text = Nothing
         nombre_completo.Text = Nothing
         direccion.Text = Nothing
         telefono.Text = Nothing
@@ -117,7 +117,7 @@ Partial Public Class Recepcion_Documentos
                 Primer_Nombre.Text = Trim(fila("primer_nombre").ToString())
                 Segundo_nombre.Text = Trim(fila("segundo_nombre").ToString())
                 Primer_apellido.Text = Trim(fila("primer_apellido").ToString())
-                Segudo_apellido.Text = Trim(fila("segundo_apellido").ToString())
+                Segundo_apellido.Text = Trim(fila("segundo_apellido").ToString())
                 ' After the parts, whose TextChanged rebuilds it: a NIT's name is stored whole.
                 nombre_completo.Text = Trim(fila("nombre_completo").ToString())
                 direccion.Text = Trim(fila("direccion").ToString())
@@ -314,7 +314,7 @@ Partial Public Class Recepcion_Documentos
                 cmdRemitente.Parameters.AddWithValue("@primer_nombre", Trim(Primer_Nombre.Text))
                 cmdRemitente.Parameters.AddWithValue("@segundo_nombre", Trim(Segundo_nombre.Text))
                 cmdRemitente.Parameters.AddWithValue("@primer_apellido", Trim(Primer_apellido.Text))
-                cmdRemitente.Parameters.AddWithValue("@segundo_apellido", Trim(Segudo_apellido.Text))
+                cmdRemitente.Parameters.AddWithValue("@segundo_apellido", Trim(Segundo_apellido.Text))
                 cmdRemitente.Parameters.AddWithValue("@nombre_completo", Trim(nombre_completo.Text))
                 cmdRemitente.Parameters.AddWithValue("@direccion", Trim(direccion.Text))
                 cmdRemitente.Parameters.AddWithValue("@telefono", Trim(telefono.Text))

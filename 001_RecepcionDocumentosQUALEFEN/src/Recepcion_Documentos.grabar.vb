@@ -50,10 +50,10 @@ Partial Public Class Recepcion_Documentos
             Exit Sub
         End If
 
-        Panel_progeso.Visible = True
+        Panel_progreso.Visible = True
         avance = 0
         ProgressBar1.Value = avance
-        Panel_progeso.Refresh()
+        Panel_progreso.Refresh()
         Dim anio As Integer = Now.Year
         Dim numero As Integer
         Dim vsql As String
@@ -82,7 +82,7 @@ Partial Public Class Recepcion_Documentos
             End If
             avance = 25
             ProgressBar1.Value = avance
-            Panel_progeso.Refresh()
+            Panel_progreso.Refresh()
 
             Dim cmdDocumento As New SqlClient.SqlCommand(vsql, cnxBD, transaccion)
             cmdDocumento.Parameters.AddWithValue("@anio", anio)
@@ -99,33 +99,33 @@ Partial Public Class Recepcion_Documentos
             cmdDocumento.Parameters.AddWithValue("@nombre_archivo", nombre_archivo)
             cmdDocumento.Parameters.AddWithValue("@tipo", TipoDocumento.Text)
             cmdDocumento.Parameters.AddWithValue("@medio", Medio_Recepcion.Text)
-            cmdDocumento.Parameters.AddWithValue("@id_documento", id_documento_recepcio)
+            cmdDocumento.Parameters.AddWithValue("@id_documento", id_documento_recepcion)
             cmdDocumento.ExecuteNonQuery()
 
             If editando = 1 Then
                 Dim cmdBorrar As New SqlClient.SqlCommand("DELETE FROM documento_recepcion_asignado WHERE id_documento_recepcion = @id_documento", cnxBD, transaccion)
-                cmdBorrar.Parameters.AddWithValue("@id_documento", id_documento_recepcio)
+                cmdBorrar.Parameters.AddWithValue("@id_documento", id_documento_recepcion)
                 cmdBorrar.ExecuteNonQuery()
             Else
                 Dim cmdId As New SqlClient.SqlCommand("SELECT id_documento_recepcion FROM documento_recepcion WHERE anio = @anio AND numero = @numero", cnxBD, transaccion)
                 cmdId.Parameters.AddWithValue("@anio", anio)
                 cmdId.Parameters.AddWithValue("@numero", numero)
-                id_documento_recepcio = cmdId.ExecuteScalar()
+                id_documento_recepcion = cmdId.ExecuteScalar()
             End If
             avance = 50
             ProgressBar1.Value = avance
-            Panel_progeso.Refresh()
+            Panel_progreso.Refresh()
 
             For i As Integer = 0 To data_asignados.Rows.Count - 1
                 Dim cmdAsignado As New SqlClient.SqlCommand("INSERT INTO documento_recepcion_asignado (id_documento_recepcion, id_usuario, principal) VALUES (@id_documento, @id_usuario, @principal)", cnxBD, transaccion)
-                cmdAsignado.Parameters.AddWithValue("@id_documento", id_documento_recepcio)
+                cmdAsignado.Parameters.AddWithValue("@id_documento", id_documento_recepcion)
                 cmdAsignado.Parameters.AddWithValue("@id_usuario", data_asignados(0, i).Value)
                 cmdAsignado.Parameters.AddWithValue("@principal", CBool(data_asignados(2, i).Value))
                 cmdAsignado.ExecuteNonQuery()
             Next
             avance = 75
             ProgressBar1.Value = avance
-            Panel_progeso.Refresh()
+            Panel_progreso.Refresh()
 
             ' A record being edited keeps its PDF unless a new one was chosen.
             If Ruta.Text <> "" Then
@@ -134,7 +134,7 @@ Partial Public Class Recepcion_Documentos
             transaccion.Commit()
             avance = 100
             ProgressBar1.Value = avance
-            Panel_progeso.Refresh()
+            Panel_progreso.Refresh()
 
             If editando <> 1 Then
                 LabelRadicado.Text = "Radicado No. " & anio & "-" & numero
@@ -150,12 +150,12 @@ Partial Public Class Recepcion_Documentos
                 transaccion.Rollback()
             End If
             If editando <> 1 Then
-                id_documento_recepcio = 0
+                id_documento_recepcion = 0
             End If
             MsgBox("No se pudo grabar el documento: " & ex.Message, MsgBoxStyle.Critical, "Grabar")
         End Try
         cnxBD.Close()
-        Panel_progeso.Visible = False
+        Panel_progreso.Visible = False
     End Sub
 
 End Class

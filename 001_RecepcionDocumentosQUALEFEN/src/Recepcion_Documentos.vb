@@ -19,7 +19,7 @@ Partial Public Class Recepcion_Documentos
     Friend WithEvents nombre_completo As TextBox
     Friend WithEvents Label16 As Label
     Friend WithEvents Label17 As Label
-    Friend WithEvents Segudo_apellido As TextBox
+    Friend WithEvents Segundo_apellido As TextBox
     Friend WithEvents Label18 As Label
     Friend WithEvents Primer_apellido As TextBox
     Friend WithEvents Label19 As Label
@@ -47,20 +47,16 @@ Partial Public Class Recepcion_Documentos
     Friend WithEvents Numero_folios As TextBox
     Friend WithEvents identificacion As TextBox
     Friend WithEvents BIdentificacion As TextBox
-    Friend WithEvents Panel_progeso As Panel
+    Friend WithEvents Panel_progreso As Panel
     Friend WithEvents Label22 As Label
     Friend WithEvents ProgressBar1 As ProgressBar
-    Friend WithEvents Timer_progeso As Timer
+    Friend WithEvents Timer_progreso As Timer
     Friend WithEvents Ruta As SYDENEX.UI_FileInput
     Friend WithEvents Fecha_documento As TextBox
     Friend WithEvents Referencia As TextBox
-    Friend WithEvents DataGridViewLinkColumn1 As DataGridViewLinkColumn
-    Friend WithEvents DataGridViewLinkColumn2 As DataGridViewTextBoxColumn
-    ''' <summary>
-    ''' Despite its name, this is a check box column, so its cells hold a checked state rather than
-    ''' a link. The column on the line above is likewise a plain text column.
-    ''' </summary>
-    Friend WithEvents DataGridViewLinkColumn3 As DataGridViewCheckBoxColumn
+    Friend WithEvents Codigo_asignado As DataGridViewLinkColumn
+    Friend WithEvents Nombre_asignado As DataGridViewTextBoxColumn
+    Friend WithEvents Principal_asignado As DataGridViewCheckBoxColumn
     Friend WithEvents id_res_asignado As DataGridViewTextBoxColumn
     Friend WithEvents correo As DataGridViewTextBoxColumn
     Friend WithEvents Codigo_act As DataGridViewLinkColumn

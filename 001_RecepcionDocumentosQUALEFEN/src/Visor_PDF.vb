@@ -1,5 +1,5 @@
 ''' <summary>
-''' Shows archiv_PDF inside the main window. Closing it resets ver_archivo and deletes the file when
+''' Shows archivo_PDF inside the main window. Closing it resets ver_archivo and deletes the file when
 ''' it was a temporary copy (borrar_archivo = 1 when it opened).
 ''' </summary>
 Public Class Visor_PDF
@@ -8,7 +8,7 @@ Public Class Visor_PDF
     Private temporal As Integer
 
     Private Sub Visor_PDF_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        archivo = archiv_PDF
+        archivo = archivo_PDF
         temporal = borrar_archivo
         Visor.LoadFile(archivo)
     End Sub

@@ -75,7 +75,7 @@ Namespace Recepcion
                                  {f.Fecha_documento.Text, f.TipoDocumento.Text, f.Medio_Recepcion.Text, f.Referencia.Text, f.Objeto.Text, f.Numero_folios.Text, f.anexo_fisicos.Text})
                     Assert.Equal({"NIT", "900", "JUAN PAEZ", "CALLE 1"}, {f.ComboBoxTipoIdentificacion.Text, f.identificacion.Text, f.nombre_completo.Text, f.direccion.Text})
                     Assert.Equal(bd.Consultar("SELECT id_remitente FROM remitentes WHERE identificacion = '900'").Rows(0)(0), Campo(f, "id_remitente_g").GetValue(f))
-                    Assert.Equal(CInt(uno), Recepcion_Documentos_QUALEFEN.Funcionesdb.id_documento_recepcio)
+                    Assert.Equal(CInt(uno), Recepcion_Documentos_QUALEFEN.Funcionesdb.id_documento_recepcion)
                     Dim personas = f.data_asignados.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells(1).Value & "|" & r.Cells(2).Value).ToArray()
                     Assert.Equal({"ANA MARIA PEREZ GOMEZ|True", "LUIS  ROJAS|False"}, personas)
                     Assert.False(f.Referencia.Enabled Or f.TabControl.TabPages(1).Enabled Or f.TabControl.TabPages(2).Enabled Or f.GrabarToolStripMenuItem.Enabled)
@@ -139,7 +139,7 @@ Namespace Recepcion
                     f.ImprimirSToolStripMenuItem.PerformClick()
                     Dim visor = Application.OpenForms.OfType(Of Recepcion_Documentos_QUALEFEN.Visor_PDF)().Single()
                     Assert.Equal("sticker_" & Now.Year & "_1.pdf" & vbCrLf & "1 página(s)", visor.Visor.Text)
-                    Dim sticker = Recepcion_Documentos_QUALEFEN.Funcionesdb.archiv_PDF
+                    Dim sticker = Recepcion_Documentos_QUALEFEN.Funcionesdb.archivo_PDF
                     Dim lector As New iTextSharp.text.pdf.PdfReader(sticker)
                     Dim texto = Text.Encoding.GetEncoding(1252).GetString(lector.GetPageContent(1))
                     lector.Close()

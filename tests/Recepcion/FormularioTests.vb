@@ -131,7 +131,7 @@ Namespace Recepcion
                     Lanzar(f.Linkver, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(f.Linkver.Links(0)))
                     Dim visor = Visores().Single()
                     Assert.Equal(bd.Nombre & ".pdf" & vbCrLf & "3 página(s)", visor.Visor.Text)
-                    Dim copia = Recepcion_Documentos_QUALEFEN.Funcionesdb.archiv_PDF
+                    Dim copia = Recepcion_Documentos_QUALEFEN.Funcionesdb.archivo_PDF
                     Assert.True(IO.File.Exists(copia))
                     f.Close()
                     Assert.Empty(Visores())

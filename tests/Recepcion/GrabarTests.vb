@@ -86,11 +86,11 @@ Namespace Recepcion
                     f.CheckFechaVenci.Checked = True
                     f.fecha_vencimiento.Text = New Date(2024, 4, 1).ToShortDateString()
                     Dim progreso As New List(Of Integer)
-                    AddHandler f.Panel_progeso.Paint, Sub() progreso.Add(f.ProgressBar1.Value)
+                    AddHandler f.Panel_progreso.Paint, Sub() progreso.Add(f.ProgressBar1.Value)
                     f.GrabarToolStripMenuItem.PerformClick()
                     Assert.Empty(d.Mensajes)
                     Assert.Equal({0, 25, 50, 75, 100}, progreso.Distinct().ToArray())
-                    Assert.False(f.Panel_progeso.Visible)
+                    Assert.False(f.Panel_progreso.Visible)
                     Assert.Equal("Radicado No. " & Now.Year & "-1", f.LabelRadicado.Text)
                     Assert.Equal({New Date(2024, 4, 1), Now.Year & "_1"}, bd.Consultar("SELECT fecha_vencimiento, nombre_archivo FROM documento_recepcion WHERE anio = @p0", Now.Year).Rows(0).ItemArray)
                     Assert.False(f.Referencia.Enabled Or f.TipoDocumento.Enabled Or f.Ruta.Enabled Or f.CheckFechaVenci.Enabled Or f.TabControl.TabPages(2).Enabled Or f.GrabarToolStripMenuItem.Enabled)
@@ -164,7 +164,7 @@ Namespace Recepcion
                     editar(IO.Path.Combine(IO.Path.GetTempPath(), bd.Nombre & "-no-existe.pdf"), "REF-9")
                     Assert.StartsWith("No se pudo grabar el documento", d.Mensajes.Single())
                     Assert.Equal("REF-8", bd.Consultar("SELECT referencia FROM documento_recepcion").Rows(0)(0))
-                    Assert.NotEqual(0, Recepcion_Documentos_QUALEFEN.Funcionesdb.id_documento_recepcio)
+                    Assert.NotEqual(0, Recepcion_Documentos_QUALEFEN.Funcionesdb.id_documento_recepcion)
 
                     editar(nuevo, "REF-9")
                     Assert.Equal("REF-9", bd.Consultar("SELECT referencia FROM documento_recepcion").Rows(0)(0))

@@ -113,10 +113,10 @@ Namespace Recepcion
                 Try
                     f.Primer_Nombre.Text = "ANA "
                     f.Primer_apellido.Text = "RUIZ"
-                    f.Segudo_apellido.Text = " "
+                    f.Segundo_apellido.Text = " "
                     Assert.Equal("ANA RUIZ", f.nombre_completo.Text)
                     f.Segundo_nombre.Text = "MARIA"
-                    f.Segudo_apellido.Text = "DIAZ"
+                    f.Segundo_apellido.Text = "DIAZ"
                     Assert.Equal("ANA MARIA RUIZ DIAZ", f.nombre_completo.Text)
                 Finally
                     Cerrar()
