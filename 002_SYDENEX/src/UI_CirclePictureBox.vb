@@ -8,7 +8,7 @@ Imports System.Drawing.Text
 ''' </summary>
 Public Class UI_CirclePictureBox
     Inherits Control
-    Private NRQ As Boolean = False
+    Private _useTransparentBackground As Boolean = False
     Private _x As Integer
     Private _y As Integer
     Private _bufferedGraphics As BufferedGraphics
@@ -266,8 +266,8 @@ Public Class UI_CirclePictureBox
         End Set
     End Property
 
-    Private _Color3 As Color = Color.Tomato
-    Private _Color4 As Integer = 100
+    Private _picBackColor As Color = Color.Tomato
+    Private _picBackColorAlpha As Integer = 100
     ''' <summary>
     ''' Sets the choosen Picture Box Background Color
     ''' </summary>
@@ -275,10 +275,10 @@ Public Class UI_CirclePictureBox
     <Category("Controls UI Properties"), Browsable(True)>
     Public Property PicBackColor As Color
         Get
-            Return _Color3
+            Return _picBackColor
         End Get
         Set(value As Color)
-            _Color3 = value
+            _picBackColor = value
             Refresh()
             Invalidate()
         End Set
@@ -291,7 +291,7 @@ Public Class UI_CirclePictureBox
     <Category("Controls UI Properties"), Browsable(True)>
     Public Property PicBackColorAlpha As Integer
         Get
-            Return _Color4
+            Return _picBackColorAlpha
         End Get
         Set(value As Integer)
             If value > 100 Then
@@ -299,7 +299,7 @@ Public Class UI_CirclePictureBox
             ElseIf value < 0 Then
                 MsgBox("El valor no puede ser menor a 0")
             Else
-                _Color4 = value
+                _picBackColorAlpha = value
                 Refresh()
                 Invalidate()
             End If
@@ -340,10 +340,10 @@ Public Class UI_CirclePictureBox
     <Category("Controls UI Properties"), DefaultValue(False)>
     Property UseTransfarantBackground As Boolean
         Get
-            Return NRQ
+            Return _useTransparentBackground
         End Get
         Set(value As Boolean)
-            NRQ = value
+            _useTransparentBackground = value
             Invalidate()
         End Set
     End Property
@@ -388,7 +388,7 @@ Public Class UI_CirclePictureBox
         ' When UseTransfarantBackground is on, siblings behind this control are painted into a
         ' parent-sized bitmap. The bitmap is drawn at -Left, -Top so they line up under the
         ' control.
-        If NRQ Then
+        If _useTransparentBackground Then
             If Parent IsNot Nothing Then
                 bm = New Bitmap(Parent.Width, Parent.Height)
                 Try
@@ -417,8 +417,8 @@ Public Class UI_CirclePictureBox
         If ColorGradient = False Then
 
             ' Percent to byte: 100 gives 255, and the default 80 gives 204.
-            Dim c = CInt(_Color4 * 2.55)
-            Dim sb2 As SolidBrush = New SolidBrush(Color.FromArgb(c, _Color3))
+            Dim c = CInt(_picBackColorAlpha * 2.55)
+            Dim sb2 As SolidBrush = New SolidBrush(Color.FromArgb(c, _picBackColor))
             g.FillEllipse(sb2, 0, 0, Me.Width, Me.Height)
 
             ' The image is stretched to Width x Height, so its aspect ratio is not kept.
