@@ -383,7 +383,6 @@ Public Class UI_CirclePictureBox
         Dim x As Integer = RadSize / 2
 
         Dim bm As Bitmap
-        Dim bm2 As Graphics = e.Graphics
 
         ' When UseTransfarantBackground is on, siblings behind this control are painted into a
         ' parent-sized bitmap. The bitmap is drawn at -Left, -Top so they line up under the
@@ -403,7 +402,7 @@ Public Class UI_CirclePictureBox
                     e.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
                 Finally
                     If bm IsNot Nothing Then
-                        CType(bm, IDisposable).Dispose()
+                        bm.Dispose()
                     End If
                 End Try
             End If
