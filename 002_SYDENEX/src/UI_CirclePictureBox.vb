@@ -425,18 +425,18 @@ Public Class UI_CirclePictureBox
             g.FillEllipse(t, 0, 0, Width, Height)
 
             If Filter Then
-                Dim p As Integer = CInt(_filterAlpha * 2.55)
-                Dim p1 = Color.FromArgb(p, FilterGradiantRight)
-                Dim p2 = Color.FromArgb(p, FilterGradiantLeft)
+                Dim alpha As Integer = CInt(_filterAlpha * 2.55)
+                Dim p1 = Color.FromArgb(alpha, FilterGradiantRight)
+                Dim p2 = Color.FromArgb(alpha, FilterGradiantLeft)
                 Dim lgbf As Brush = New LinearGradientBrush(Me.ClientRectangle, p1, p2, AngImage + 0.0!)
                 g.FillEllipse(lgbf, 0, 0, Width, Height)
             End If
 
 
             If RadFilter = True Then
-                Dim w As Integer = CInt(RadAlpha * 2.55)
-                Dim n1 = Color.FromArgb(w, RadioGradiantRight)
-                Dim n2 = Color.FromArgb(w, RadioGradiantLeft)
+                Dim alpha As Integer = CInt(RadAlpha * 2.55)
+                Dim n1 = Color.FromArgb(alpha, RadioGradiantRight)
+                Dim n2 = Color.FromArgb(alpha, RadioGradiantLeft)
                 Dim lgbr As Brush = New LinearGradientBrush(Me.ClientRectangle, n1, n2, AngRad + 0.0!)
                 ' The border is drawn last so it covers the edge of the image and the tint.
                 g.DrawEllipse(New Pen(lgbr, CSng(RadSize)), CSng(x), CSng(x), CSng(Width - RadSize), CSng(Height - RadSize))
