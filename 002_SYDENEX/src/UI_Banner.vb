@@ -36,15 +36,15 @@ Public Class UI_Banner : Inherits Control
     <DefaultValue(False), Category("Controls UI Properties")> _
     Public Property UseTransfarantBackground() As Boolean
         Get
-            Return NRQ
+            Return _useTransparentBackground
         End Get
         Set(ByVal value As Boolean)
-            NRQ = value
+            _useTransparentBackground = value
             Invalidate()
         End Set
     End Property
 
-    Private NRQ As Boolean
+    Private _useTransparentBackground As Boolean
 
 
     Public Sub New()
@@ -61,7 +61,7 @@ Public Class UI_Banner : Inherits Control
 
 
         ' A parent with zero width or height makes the Bitmap constructor throw.
-        If NRQ = True AndAlso Parent IsNot Nothing Then
+        If _useTransparentBackground = True AndAlso Parent IsNot Nothing Then
             Using bmp As New Bitmap(Parent.Width, Parent.Height)
                 ' A higher child index means further back in z-order. Only siblings behind this
                 ' control that overlap it are drawn, the furthest back first, so nearer ones paint

@@ -8,16 +8,16 @@ Imports System.Drawing.Text
 Public Class UI_LabelTransparent
     Inherits Label
 
-    Private _useGradientBackground As Boolean
+    Private _useTransparentBackground As Boolean
     <Category("Controls UI Properties")> _
     <DefaultValue(False)>
     <Description("Define si tendra el efecto de transparencia o no.")>
     Public Property UseTransfarantBackground As Boolean
         Get
-            Return _useGradientBackground
+            Return _useTransparentBackground
         End Get
         Set(ByVal value As Boolean)
-            _useGradientBackground = value
+            _useTransparentBackground = value
             Helpers.InitialiceComponentt()
             Invalidate()
         End Set
@@ -35,7 +35,7 @@ Public Class UI_LabelTransparent
     End Sub
 
     Protected Overrides Sub OnPaint(e As PaintEventArgs)
-        If _useGradientBackground Then
+        If _useTransparentBackground Then
             ' If capturing a sibling throws, the rest of this paint is skipped and no text is
             ' drawn.
             Try
