@@ -7,17 +7,17 @@ Imports System.ComponentModel
 Public Class UI_Rebote
     Inherits System.Windows.Forms.Timer
 
-    Private control_0 As System.Windows.Forms.Control
+    Private Contenedor As System.Windows.Forms.Control
     Dim ObjetoRebote As System.Windows.Forms.Control
-    Dim ContainerControl_0 As System.Windows.Forms.ContainerControl
+    Dim ControlPadre As System.Windows.Forms.ContainerControl
 
     <Browsable(True), Category("Controls UI Properties")> _
     Public Property AddControl() As System.Windows.Forms.Control
         Get
-            Return Me.control_0
+            Return Me.Contenedor
         End Get
         Set(ByVal value As System.Windows.Forms.Control)
-            Me.control_0 = value
+            Me.Contenedor = value
         End Set
     End Property
 
@@ -33,19 +33,19 @@ Public Class UI_Rebote
 
     Private Property ParentControl() As System.Windows.Forms.ContainerControl
         Get
-            Return Me.ContainerControl_0
+            Return Me.ControlPadre
         End Get
         Set(ByVal value As System.Windows.Forms.ContainerControl)
-            Me.ContainerControl_0 = value
+            Me.ControlPadre = value
         End Set
     End Property
 
     ''' <summary>
     ''' The handler is added once per instance. AddControl and AddControlAmimation must both be set
-    ''' before the timer is enabled, since be uses them on every tick.
+    ''' before the timer is enabled, since Mover uses them on every tick.
     ''' </summary>
     Sub New()
-        AddHandler MyBase.Tick, AddressOf be
+        AddHandler MyBase.Tick, AddressOf Mover
     End Sub
 
     Public Overrides Property Site() As System.ComponentModel.ISite
@@ -78,21 +78,21 @@ Public Class UI_Rebote
 
     ''' <summary>
     ''' Each tick moves first and tests afterwards, so the control can pass an edge by up to 2 px
-    ''' before turning. The edges are 0 and control_0's size, which bound the path only when the
-    ''' moving control is a child of control_0.
+    ''' before turning. The edges are 0 and Contenedor's size, which bound the path only when the
+    ''' moving control is a child of Contenedor.
     ''' </summary>
-    Private Sub be()
+    Private Sub Mover()
         If rt = 0 Then
             ObjetoRebote.Left += 2
             ObjetoRebote.Top += 2
             If direccion = "↘" Then
                 ' If the bottom and right edges are reached on the same tick, the bottom test
                 ' wins. State 1 then turns left on the next tick.
-                If ObjetoRebote.Top >= control_0.Height - ObjetoRebote.Height Then
+                If ObjetoRebote.Top >= Contenedor.Height - ObjetoRebote.Height Then
                     rt = 1
                     direccion = "↗"
                 Else
-                    If ObjetoRebote.Left >= control_0.Width - ObjetoRebote.Width Then
+                    If ObjetoRebote.Left >= Contenedor.Width - ObjetoRebote.Width Then
                         rt = 3
                         direccion = "↙"
                     End If
@@ -102,7 +102,7 @@ Public Class UI_Rebote
             ObjetoRebote.Left += 2
             ObjetoRebote.Top -= 2
             If direccion = "↗" Then
-                If ObjetoRebote.Left >= control_0.Width - ObjetoRebote.Width Then
+                If ObjetoRebote.Left >= Contenedor.Width - ObjetoRebote.Width Then
                     rt = 2
                     direccion = "↖"
                 Else
@@ -134,7 +134,7 @@ Public Class UI_Rebote
                     rt = 0
                     direccion = "↘"
                 Else
-                    If ObjetoRebote.Top >= control_0.Height - ObjetoRebote.Height Then
+                    If ObjetoRebote.Top >= Contenedor.Height - ObjetoRebote.Height Then
                         ' State 4 moves like state 2 but checks the left edge before the top.
                         rt = 4
                         direccion = "↖"
