@@ -4,9 +4,9 @@ Imports System.ComponentModel.Design
 Public Class UI_TecladoBasico : Inherits Button
 
 #Region "Core UI Properties"
-    Private ContainerControl_0 As ContainerControl
+    Private ParentContainer As ContainerControl
     Private _Focus As _Focused = _Focused.Inactive
-    Private control_0 As Control
+    Private TargetControl As Control
     Private ColorForm As SEE = SEE.Claro
     Private LAB As Label
     ''' <summary>
@@ -111,19 +111,19 @@ Public Class UI_TecladoBasico : Inherits Button
     <[Category]("Controls UI Properties")>
     Public Property AddControl() As Control
         Get
-            Return control_0
+            Return TargetControl
         End Get
         Set(ByVal value As Control)
-            control_0 = value
+            TargetControl = value
         End Set
     End Property
 
     Private Property ParentControl() As ContainerControl
         Get
-            Return ContainerControl_0
+            Return ParentContainer
         End Get
         Set(ByVal value As ContainerControl)
-            ContainerControl_0 = value
+            ParentContainer = value
         End Set
     End Property
 
