@@ -373,39 +373,39 @@ Public Class UI_ShadowPanel
         Dim y As Integer = rect.Y
         Dim width As Integer = rect.Width
         Dim height As Integer = rect.Height
-        Dim arcX As Integer = x + width
-        Dim arcY As Integer = y + height
+        Dim right As Integer = x + width
+        Dim bottom As Integer = y + height
         Dim graphicsPath As New GraphicsPath()
         graphicsPath.StartFigure()
         ' Straight edges run between the arc ends. For (0, 0, 100, 50) and radius 10, the top edge
         ' goes from x 10 to 90 and the sides from y 10 to 40.
-        Dim num3 As Integer = x + radius
-        Dim num4 As Integer = arcX - radius
-        Dim num5 As Integer = y + radius
-        Dim num6 As Integer = arcY - radius
-        Dim num7 As Integer = 0
-        Dim flag As Boolean = radius > 0
-        If flag Then
-            num7 = radius * 2
-            graphicsPath.AddArc(x, y, num7, num7, 180.0F, 90.0F)
+        Dim innerLeft As Integer = x + radius
+        Dim innerRight As Integer = right - radius
+        Dim innerTop As Integer = y + radius
+        Dim innerBottom As Integer = bottom - radius
+        Dim diameter As Integer = 0
+        Dim rounded As Boolean = radius > 0
+        If rounded Then
+            diameter = radius * 2
+            graphicsPath.AddArc(x, y, diameter, diameter, 180.0F, 90.0F)
         End If
-        Dim num8 As Integer = arcY - num7
-        Dim num9 As Integer = arcX - num7
-        graphicsPath.AddLine(num3, y, num4, y)
-        If flag Then
-            graphicsPath.AddArc(num9, y, num7, num7, 270.0F, 90.0F)
+        Dim bottomArcY As Integer = bottom - diameter
+        Dim rightArcX As Integer = right - diameter
+        graphicsPath.AddLine(innerLeft, y, innerRight, y)
+        If rounded Then
+            graphicsPath.AddArc(rightArcX, y, diameter, diameter, 270.0F, 90.0F)
         End If
-        graphicsPath.AddLine(arcX, num5, arcX, num6)
-        If flag Then
-            graphicsPath.AddArc(num9, num8, num7, num7, 0.0F, 90.0F)
+        graphicsPath.AddLine(right, innerTop, right, innerBottom)
+        If rounded Then
+            graphicsPath.AddArc(rightArcX, bottomArcY, diameter, diameter, 0.0F, 90.0F)
         End If
         If Not dropStyle Then
-            graphicsPath.AddLine(num4, arcY, num3, arcY)
+            graphicsPath.AddLine(innerRight, bottom, innerLeft, bottom)
         End If
-        If flag Then
-            graphicsPath.AddArc(x, num8, num7, num7, 90.0F, 90.0F)
+        If rounded Then
+            graphicsPath.AddArc(x, bottomArcY, diameter, diameter, 90.0F, 90.0F)
         End If
-        graphicsPath.AddLine(x, num6, x, num5)
+        graphicsPath.AddLine(x, innerBottom, x, innerTop)
         Return graphicsPath
     End Function
 
