@@ -17,9 +17,9 @@ Public Class UI_ButtonFlat
     Private SF As New StringFormat
     Private R As Rectangle
 
-    Private Focus As Boolean = False
-    Private xx As Integer
-    Private yy As Integer
+    Private Pressed As Boolean = False
+    Private ClickX As Integer
+    Private ClickY As Integer
     Private SizeAnimation As Single = 0
     Private SizeIncNum As Single
     ''' <summary>
@@ -126,10 +126,10 @@ Public Class UI_ButtonFlat
         EnabledBGColor = Color.FromArgb(30, StringColor)
         Refresh()
 
-        xx = e.X
-        yy = e.Y
+        ClickX = e.X
+        ClickY = e.Y
 
-        Focus = True
+        Pressed = True
         AnimationTimer.Start()
         Invalidate()
 
@@ -139,7 +139,7 @@ Public Class UI_ButtonFlat
     Protected Overrides Sub OnMouseUp(ByVal e As System.Windows.Forms.MouseEventArgs)
         MyBase.OnMouseUp(e)
 
-        Focus = False
+        Pressed = False
         AnimationTimer.Start()
         Invalidate()
     End Sub
@@ -228,7 +228,7 @@ Public Class UI_ButtonFlat
         ' Drawn after the clip, so the circle stays inside the rounded shape. It uses the text
         ' colour at alpha 30.
         Using Onda As New SolidBrush(Color.FromArgb(30, StringColor))
-            G.FillEllipse(Onda, xx - SizeAnimation / 2, yy - SizeAnimation / 2, SizeAnimation, SizeAnimation)
+            G.FillEllipse(Onda, ClickX - SizeAnimation / 2, ClickY - SizeAnimation / 2, SizeAnimation, SizeAnimation)
         End Using
 
         Using Letra As New SolidBrush(If(Enabled, StringColor, DisabledStringColor))
@@ -250,7 +250,7 @@ Public Class UI_ButtonFlat
     ' Click = No focus Establece SizeAnimation = 0, invalidate!
 
     Protected Sub AnimationTick(ByVal sender As Object, ByVal e As EventArgs)
-        If Focus Then
+        If Pressed Then
             ' Growth stops once the diameter passes Width + 250. At 143 px wide that is about 94
             ' ticks of about 4.2 px each.
             If SizeAnimation < Width + 250 Then

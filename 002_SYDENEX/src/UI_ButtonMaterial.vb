@@ -19,12 +19,12 @@ Public Class UI_ButtonMaterial
     ''' Layout box for the text. It is reset to the full client area on every size change.
     ''' </summary>
     Private R As Rectangle 'Rectangulo
-    Private Focus As Boolean = False 'Estado Focus Button
+    Private Pressed As Boolean = False 'Estado Pressed Button
     ''' <summary>
     ''' Press point, used as the centre of the circle.
     ''' </summary>
-    Private xx As Integer 'Coordenada X de Click 
-    Private yy As Integer 'Coordenada Y de Click
+    Private ClickX As Integer 'Coordenada X de Click 
+    Private ClickY As Integer 'Coordenada Y de Click
     ''' <summary>
     ''' Diameter of the circle. At 0 nothing visible is drawn.
     ''' </summary>
@@ -166,11 +166,11 @@ Public Class UI_ButtonMaterial
     Protected Overrides Sub OnMouseDown(ByVal e As System.Windows.Forms.MouseEventArgs)
         MyBase.OnMouseDown(e)
 
-        xx = e.X
-        yy = e.Y
+        ClickX = e.X
+        ClickY = e.Y
 
-        Focus = True
-        ' Each tick grows the circle while Focus is True.
+        Pressed = True
+        ' Each tick grows the circle while Pressed is True.
         AnimationTimer.Start()
         Invalidate()
 
@@ -180,8 +180,8 @@ Public Class UI_ButtonMaterial
     Protected Overrides Sub OnMouseUp(ByVal e As System.Windows.Forms.MouseEventArgs)
         MyBase.OnMouseUp(e)
 
-        Focus = False
-        ' The next tick sees Focus False and sets the diameter back to 0.
+        Pressed = False
+        ' The next tick sees Pressed False and sets the diameter back to 0.
         AnimationTimer.Start()
         Invalidate()
     End Sub
@@ -273,7 +273,7 @@ Public Class UI_ButtonMaterial
 
         'Establece y Rellena el area de movimientos del control'
         Using Onda As New SolidBrush(Color.FromArgb(25, Elipse_Color))
-            G.FillEllipse(Onda, xx - SizeAnimation / 2, yy - SizeAnimation / 2, SizeAnimation, SizeAnimation)
+            G.FillEllipse(Onda, ClickX - SizeAnimation / 2, ClickY - SizeAnimation / 2, SizeAnimation, SizeAnimation)
         End Using
 
         'Traduce el texto y establece color y fuente'
@@ -297,7 +297,7 @@ Public Class UI_ButtonMaterial
     'Click No Focus establece SizeAnimation() = Su valor inicial = 0, Invalidate() 
 
     Protected Sub AnimationTick(ByVal sender As Object, ByVal e As System.EventArgs)
-        If Focus Then
+        If Pressed Then
             ' Growth stops once the diameter passes Width + 250.
             If SizeAnimation < Width + 250 Then
                 SizeAnimation += SizeIncNum
