@@ -216,9 +216,9 @@ Public Class UI_GradiantCard
         End Using
         gradient.Dispose()
 
-        Dim x As New StringFormat()
-        x.LineAlignment = StringAlignment.Center
-        x.Alignment = StringAlignment.Near
+        Dim textFormat As New StringFormat()
+        textFormat.LineAlignment = StringAlignment.Center
+        textFormat.Alignment = StringAlignment.Near
 
         vrGraph.PixelOffsetMode = PixelOffsetMode.HighQuality
         vrGraph.TextRenderingHint = System.Drawing.Text.TextRenderingHint.ClearTypeGridFit
@@ -227,20 +227,20 @@ Public Class UI_GradiantCard
         ' control size take effect on the next repaint.
         If _ImageLocation = PocisionImage.Left Then
             Me.Picture.Location = New System.Drawing.Point(5, 5)
-            x.Alignment = StringAlignment.Near
+            textFormat.Alignment = StringAlignment.Near
             ' The title starts 10 pixels past the picture. A 70-pixel picture puts it at x 80.
             Dim rect = New Rectangle(Me.Picture.Width + 10, 6, Me.Width - 4, 25)
             Using F1 As New Font(Font.FontFamily, Font.Size + 4), B1 As New SolidBrush(ForeColor)
-                vrGraph.DrawString(_text1, F1, B1, rect, x)
+                vrGraph.DrawString(_text1, F1, B1, rect, textFormat)
             End Using
         ElseIf _ImageLocation = PocisionImage.Right Then
 
-            x.Alignment = StringAlignment.Near
+            textFormat.Alignment = StringAlignment.Near
             ' At width 320 with a 70-pixel picture, the picture sits at x 240.
             Me.Picture.Location = New System.Drawing.Point(Me.Width - Me.Picture.Width - 10, 5)
             Dim rect = New Rectangle(10, 6, Me.Width - 4, 25)
             Using F1 As New Font(Font.FontFamily, Font.Size + 4), B1 As New SolidBrush(ForeColor)
-                vrGraph.DrawString(_text1, F1, B1, rect, x)
+                vrGraph.DrawString(_text1, F1, B1, rect, textFormat)
             End Using
         Else
             ' At width 320 with a 70-pixel picture, the picture sits at x 125.
@@ -250,29 +250,29 @@ Public Class UI_GradiantCard
             ' near y 97, below the picture.
             Dim D As Integer = CInt(System.Math.Round(Me.Picture.Height * 2.6))
 
-            x.Alignment = StringAlignment.Center
+            textFormat.Alignment = StringAlignment.Center
             Dim rect = New Rectangle(0, 6, Me.Width - 4, D)
 
             Using F1 As New Font(Font.FontFamily, Font.Size + 4), B1 As New SolidBrush(ForeColor)
-                vrGraph.DrawString(_text1, F1, B1, rect, x)
+                vrGraph.DrawString(_text1, F1, B1, rect, textFormat)
             End Using
         End If
 
-        x.Alignment = StringAlignment.Near
+        textFormat.Alignment = StringAlignment.Near
         ' CInt rounds halves to even. At height 170 this row sits at y 85 and is 42 high (42.5
         ' rounds to 42).
         Dim rect1 = New Rectangle(5, CInt(Me.Height / 2), Me.Width - 4, CInt(Me.Height / 4))
         Using F1 As New Font(Font.FontFamily, Font.Size * 2 + 2), B1 As New SolidBrush(ForeColor)
-            vrGraph.DrawString(_text2, F1, B1, rect1, x)
+            vrGraph.DrawString(_text2, F1, B1, rect1, textFormat)
         End Using
 
-        x.Alignment = StringAlignment.Near
+        textFormat.Alignment = StringAlignment.Near
         ' At height 170, 127.5 rounds to y 128.
         Dim rect2 = New Rectangle(5, CInt((Me.Height / 2) + (Me.Height / 4)), Me.Width - 4, CInt(Me.Height / 4))
         Using F1 As New Font(Font.FontFamily, Font.Size + 2), B1 As New SolidBrush(ForeColor)
-            vrGraph.DrawString(_text3, F1, B1, rect2, x)
+            vrGraph.DrawString(_text3, F1, B1, rect2, textFormat)
         End Using
-        x.Dispose()
+        textFormat.Dispose()
 
         ' Keeps the picture on top of the other child controls.
         Me.Picture.BringToFront()
