@@ -187,9 +187,6 @@ Public Class UI_GradiantCard
         Dim vrGraph As Graphics = e.Graphics
         vrGraph.SmoothingMode = SmoothingMode.HighQuality
         vrGraph.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAliasGridFit
-        Dim Shadow, ShadowText As Integer
-
-        Shadow = If(Me.Width > Me.Height, Me.Width, Me.Height)
 
         Dim gradient As Brush
         If Gradiant = True Then
