@@ -14,14 +14,14 @@ Module Helpers
     Friend CenterSF As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
 
     Public Function RoundRec(ByVal Rectangle As Rectangle, ByVal Curve As Integer) As GraphicsPath
-        Dim RoundRect As New GraphicsPath()
-        Dim _i As Integer = Curve * 2
-        RoundRect.AddArc(New Rectangle(Rectangle.X, Rectangle.Y, _i, _i), -180, 90)
-        RoundRect.AddArc(New Rectangle(Rectangle.Width - _i + Rectangle.X, Rectangle.Y, _i, _i), -90, 90)
-        RoundRect.AddArc(New Rectangle(Rectangle.Width - _i + Rectangle.X, Rectangle.Height - _i + Rectangle.Y, _i, _i), 0, 90)
-        RoundRect.AddArc(New Rectangle(Rectangle.X, Rectangle.Height - _i + Rectangle.Y, _i, _i), 90, 90)
-        RoundRect.AddLine(New Point(Rectangle.X, Rectangle.Height - _i + Rectangle.Y), New Point(Rectangle.X, Curve + Rectangle.Y))
-        Return RoundRect
+        Dim path As New GraphicsPath()
+        Dim diameter As Integer = Curve * 2
+        path.AddArc(New Rectangle(Rectangle.X, Rectangle.Y, diameter, diameter), -180, 90)
+        path.AddArc(New Rectangle(Rectangle.Width - diameter + Rectangle.X, Rectangle.Y, diameter, diameter), -90, 90)
+        path.AddArc(New Rectangle(Rectangle.Width - diameter + Rectangle.X, Rectangle.Height - diameter + Rectangle.Y, diameter, diameter), 0, 90)
+        path.AddArc(New Rectangle(Rectangle.X, Rectangle.Height - diameter + Rectangle.Y, diameter, diameter), 90, 90)
+        path.AddLine(New Point(Rectangle.X, Rectangle.Height - diameter + Rectangle.Y), New Point(Rectangle.X, Curve + Rectangle.Y))
+        Return path
     End Function
 
     Public Function RoundRect(ByVal x As Single, ByVal y As Single, ByVal w As Single, ByVal h As Single, Optional ByVal r As Single = 0.3, Optional ByVal TL As Boolean = True, Optional ByVal TR As Boolean = True, Optional ByVal BR As Boolean = True, Optional ByVal BL As Boolean = True) As GraphicsPath
