@@ -36,8 +36,7 @@ Public Class UI_PanelCard
 #Region "Variables"
 
     ''' <summary>
-    ''' Fill of the card body (BackColorText). This is a separate field from _BgColor below, which
-    ''' is the hover overlay.
+    ''' Fill of the card body (BackColorText).
     ''' </summary>
     Dim BgColor As Color = Color.FromArgb(242, 242, 242)
 
@@ -236,14 +235,14 @@ Public Class UI_PanelCard
         MyBase.OnMouseEnter(e)
         ' Percentage to alpha: 30 * 2.55 = 76.5, which becomes 76 when converted to Integer. 100
         ' gives 255, fully opaque black.
-        _BgColor = Color.FromArgb(_coloremphasis * 2.55, 0, 0, 0)
+        _HoverColor = Color.FromArgb(_coloremphasis * 2.55, 0, 0, 0)
         Refresh()
     End Sub
 
     Protected Overrides Sub OnMouseLeave(ByVal e As System.EventArgs)
 
         MyBase.OnMouseLeave(e)
-        _BgColor = Color.Transparent
+        _HoverColor = Color.Transparent
         Refresh()
     End Sub
 
@@ -256,7 +255,7 @@ Public Class UI_PanelCard
     ''' <summary>
     ''' Hover overlay. It stays transparent until the mouse enters.
     ''' </summary>
-    Dim _BgColor As Color = Color.Transparent
+    Dim _HoverColor As Color = Color.Transparent
 
     Dim _PositionImage As PositionImage = PositionImage.Centro
 
@@ -297,7 +296,7 @@ Public Class UI_PanelCard
         ' Paint order matters. The body, thumbnail strip and border come first, then the hover
         ' overlay on the inner rectangle, and text and image last so the overlay does not tint
         ' them.
-        Using B1 As New SolidBrush(BgColor), B2 As New SolidBrush(_thumbnailcolor), P1 As New Pen(_LineColor, _SizeLine), B3 As New SolidBrush(_BgColor)
+        Using B1 As New SolidBrush(BgColor), B2 As New SolidBrush(_thumbnailcolor), P1 As New Pen(_LineColor, _SizeLine), B3 As New SolidBrush(_HoverColor)
             G.FillPath(B1, MainRect)
             G.FillPath(B2, MainThumbnail)
             G.DrawPath(P1, MainRect)
