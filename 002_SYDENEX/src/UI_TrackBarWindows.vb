@@ -149,14 +149,14 @@ Public Class UI_TrackBarWindows
 
     Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
         MyBase.OnMouseDown(e)
-        Dim TrackRec As New Rectangle(New Point(e.Location.X, e.Location.Y), New Size(1, 1))
+        Dim ClickRec As New Rectangle(New Point(e.Location.X, e.Location.Y), New Size(1, 1))
         Dim BarRec As New Rectangle(10, 10, Width - 21, Height - 21)
         ' Hit test for the thumb, a Track.Width-wide column over the full height, centred on the
         ' value position. With Width 280, Value 5 and Maximum 10: 10 + CInt(259 * 0.5) = 140,
         ' minus CInt(11.5) = 12, gives x 128 to 152. Only a press inside this column starts a
         ' drag, so clicking elsewhere on the bar leaves the value unchanged.
-        Dim newlocation As New Rectangle(New Point(BarRec.X + CInt((BarRec.Width * (Value / Maximum))) - CInt((Track.Width / 2 - 1)), 0), New Size(Track.Width, Height))
-        If newlocation.IntersectsWith(TrackRec) Then CaptureMovement = True
+        Dim ThumbRec As New Rectangle(New Point(BarRec.X + CInt((BarRec.Width * (Value / Maximum))) - CInt((Track.Width / 2 - 1)), 0), New Size(Track.Width, Height))
+        If ThumbRec.IntersectsWith(ClickRec) Then CaptureMovement = True
     End Sub
 
     Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
@@ -179,18 +179,18 @@ Public Class UI_TrackBarWindows
             ' screen, centred and 45 px above the cursor.
             NumeroTraackBar.Location = New Point(CInt(MousePosition.X - NumeroTraackBar.Width / 2), MousePosition.Y - 45)
 
-            Dim valid As String = CStr(_Value)
+            Dim valueText As String = CStr(_Value)
             ' The popup widens by 10 px per digit. Values with more than five digits keep the
             ' previous size.
-            If valid.Length = 1 Then
+            If valueText.Length = 1 Then
                 NumeroTraackBar.Size = New Size(20, 30)
-            ElseIf valid.Length = 2 Then
+            ElseIf valueText.Length = 2 Then
                 NumeroTraackBar.Size = New Size(30, 30)
-            ElseIf valid.Length = 3 Then
+            ElseIf valueText.Length = 3 Then
                 NumeroTraackBar.Size = New Size(40, 30)
-            ElseIf valid.Length = 4 Then
+            ElseIf valueText.Length = 4 Then
                 NumeroTraackBar.Size = New Size(50, 30)
-            ElseIf valid.Length = 5 Then
+            ElseIf valueText.Length = 5 Then
                 NumeroTraackBar.Size = New Size(60, 30)
             End If
 
