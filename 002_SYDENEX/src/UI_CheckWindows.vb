@@ -13,8 +13,8 @@ Public Class UI_CheckWindows
     Sub New()
         ' Actualizar runs on every tick once ParentControl is set. It keeps BackColor, which is
         ' also the knob colour, equal to the parent's colour.
-        ti.Interval = 1
-        AddHandler ti.Tick, AddressOf Actualizar
+        RelojFondo.Interval = 1
+        AddHandler RelojFondo.Tick, AddressOf Actualizar
         Me.SetStyle(ControlStyles.SupportsTransparentBackColor, True)
         MyBase.BackColor = Color.Transparent
         Me.Font = New Font("Microsoft Sans Serif", 10.5!)
@@ -41,10 +41,10 @@ Public Class UI_CheckWindows
                                                                     grap.DrawString(MyBase.Text, MyBase.Font, b, New PointF(70, Me.Height / 2 - MyBase.Font.Size / 2 - 3))
                                                                 End Using
 
-                                                                ' Che is the inverse of the state last painted, so
+                                                                ' PintadoDesactivado keeps the state last painted, so
                                                                 ' the knob stays where OnPaint left it while the
                                                                 ' button is held.
-                                                                If Not Che Then
+                                                                If Not PintadoDesactivado Then
                                                                     '//Draw Border
                                                                     Using pathBorderL As GraphicsPath = UI_DrawHelper.CreateRoundRect(43, Me.Height / 2 - 5.5, 10, 10, 5), regionBorderL = New Region(pathBorderL), b As New SolidBrush(If(Enabled, MyBase.BackColor, MyBase.BackColor))
                                                                         grap.FillPath(b, pathBorderL)
@@ -68,7 +68,7 @@ Public Class UI_CheckWindows
     ''' Only OnPaint writes this: True after painting unchecked, False after painting checked. The
     ''' MouseDown drawing reads it.
     ''' </summary>
-    Private Che As Boolean = False
+    Private PintadoDesactivado As Boolean = False
     Private _parentControl As ContainerControl
     <Category("Controls UI Properties")>
     Public Property ColorMouseDown As Color
@@ -103,7 +103,7 @@ Public Class UI_CheckWindows
             Refresh()
         End Set
     End Property
-    Dim ti As Timer = New Timer
+    Dim RelojFondo As Timer = New Timer
     Private ActivadoColor As Color = Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(122, Byte), Integer), CType(CType(204, Byte), Integer))
     Private DesactivadoColor As Color = Color.Black
     Private DowColor As Color = Color.DimGray
@@ -145,7 +145,7 @@ Public Class UI_CheckWindows
             MyBase.BackColor = _parentControl.BackColor
             ' The timer starts only here, because Actualizar reads _parentControl without a null
             ' check.
-            ti.Start()
+            RelojFondo.Start()
             Refresh()
         End Set
     End Property
@@ -212,16 +212,16 @@ Public Class UI_CheckWindows
         '//Draw Background
         Dim pathGround As GraphicsPath = UI_DrawHelper.CreateRoundRect(15, Me.Height / 2 - 10.5, 44, 20, 10)
         Dim regionGround = New Region(pathGround)
-        Dim uneven As GraphicsPath
+        Dim innerTrack As GraphicsPath
         ' The inner track is inset 2 px on every side of the outer one (17 vs 15, 40 vs 44, 16 vs
         ' 20). Filling it with BackColor when unchecked leaves a 2 px outline.
-        Dim uneven2 As Rectangle = New Rectangle(17, Me.Height / 2 - 8, 40, 16)
-        uneven = Helpers.RoundRec(uneven2, 8)
-        Dim regionBorderL1 = New Region(uneven)
+        Dim innerTrackRect As Rectangle = New Rectangle(17, Me.Height / 2 - 8, 40, 16)
+        innerTrack = Helpers.RoundRec(innerTrackRect, 8)
+        Dim regionBorderL1 = New Region(innerTrack)
         ' The track is filled before the knob in both branches, so the knob is never covered.
         If Checked Then
 
-            Che = False
+            PintadoDesactivado = False
             Me.Text = "Activado              "
 
             Using b As New SolidBrush(MyBase.ForeColor)
@@ -239,7 +239,7 @@ Public Class UI_CheckWindows
 
         Else
 
-            Che = True
+            PintadoDesactivado = True
             Me.Text = "Desactivado           "
 
             Using b As New SolidBrush(MyBase.ForeColor)
@@ -250,7 +250,7 @@ Public Class UI_CheckWindows
 
             Using b As New SolidBrush(If(Enabled, ColorDesactivado, ColorDesactivado)), k As New SolidBrush(If(Enabled, MyBase.BackColor, MyBase.BackColor))
                 grap.FillPath(b, pathGround)
-                grap.FillPath(k, uneven)
+                grap.FillPath(k, innerTrack)
                 grap.FillPath(b, pathBorderL)
             End Using
             regionBorderL.Dispose()
@@ -258,7 +258,7 @@ Public Class UI_CheckWindows
         End If
         grap.SetClip(regionGround, CombineMode.Replace)
         regionBorderL1.Dispose()
-        uneven.Dispose()
+        innerTrack.Dispose()
         regionGround.Dispose()
         pathGround.Dispose()
     End Sub
