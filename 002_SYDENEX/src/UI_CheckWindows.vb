@@ -104,7 +104,7 @@ Public Class UI_CheckWindows
         End Set
     End Property
     Dim RelojFondo As Timer = New Timer
-    Private ActivadoColor As Color = Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(122, Byte), Integer), CType(CType(204, Byte), Integer))
+    Private ActivadoColor As Color = Color.FromArgb(0, 122, 204)
     Private DesactivadoColor As Color = Color.Black
     Private DowColor As Color = Color.DimGray
 
