@@ -65,7 +65,7 @@ Partial Public Class TecladoBasico
 
     Private Sub Borrar_Click(sender As Object, e As EventArgs) Handles Borrar.Click
         If Panel4.Visible Then
-            num1 = 0 : num2 = 0 : Resultado = 0 : Operacion = Nothing : re = False
+            num1 = 0 : num2 = 0 : Resultado = 0 : Operacion = Nothing : ResultadoMostrado = False
             PantallaSecundaria.Text = ""
             TXTResultado.Text = "0"
         Else
@@ -87,24 +87,24 @@ Partial Public Class TecladoBasico
     '////////////
     '/////////////Calculadora
     '////////////
-    ' re is True while TXTResultado shows a finished number (after an operator or Igual), which the
-    ' next digit replaces.
+    ' ResultadoMostrado is True while TXTResultado shows a finished number (after an operator or
+    ' Igual), which the next digit replaces.
     Private Sub Numero_Click(sender As Object, e As EventArgs) Handles _
             Button49.Click, Button50.Click, Button51.Click, Button52.Click, Button53.Click, _
             Button54.Click, Button55.Click, Button56.Click, Button57.Click, Button58.Click, _
             Button59.Click
-        If CBool(re) Then TXTResultado.Text = "0" : re = False
+        If CBool(ResultadoMostrado) Then TXTResultado.Text = "0" : ResultadoMostrado = False
         If TXTResultado.Text = "0" AndAlso sender IsNot Button59 Then TXTResultado.Text = ""
         TXTResultado.Text &= sender.Text
     End Sub
 
     Private Sub Operador_Click(sender As Object, e As EventArgs) Handles Sumar.Click, Restar.Click, Multiplicar.Click, Dividir.Click
-        If Operacion <> "" AndAlso Not CBool(re) Then Calcular() Else Resultado = Numero()
+        If Operacion <> "" AndAlso Not CBool(ResultadoMostrado) Then Calcular() Else Resultado = Numero()
         num1 = Resultado
         Operacion = sender.Text
         PantallaSecundaria.Text = num1 & " " & Operacion
         TXTResultado.Text = num1
-        re = True
+        ResultadoMostrado = True
     End Sub
 
     Private Sub Igual_Click(sender As Object, e As EventArgs) Handles Igual.Click
@@ -114,7 +114,7 @@ Partial Public Class TecladoBasico
         TXTResultado.Text = Resultado
         Escribir(TXTResultado.Text)
         Operacion = Nothing
-        re = True
+        ResultadoMostrado = True
     End Sub
 
     ' The numbers are Double, so dividing by zero gives infinity (or NaN for 0 / 0) and no error.

@@ -148,6 +148,6 @@ Partial Public Class TecladoBasico
     ''' </summary>
     Dim Operacion As String
     Dim s
-    Dim re
+    Dim ResultadoMostrado
 
 End Class
