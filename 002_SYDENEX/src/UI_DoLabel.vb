@@ -11,13 +11,13 @@ Public Class UI_DoLabel : Inherits Control
         ' A click or Tab never gives this label focus.
         SetStyle(ControlStyles.Selectable, False)
         Font = New Font("Segoe UI", 11.25, FontStyle.Bold)
-        B1 = New SolidBrush(_Color)
+        Text2Brush = New SolidBrush(_Color)
         DFG.InitialiceComponent()
     End Sub
 
 #Region " Declarations "
     Dim _Value2 As String = "LABEL", _Value1 As String = "UI_", _Color As Color = Color.DodgerBlue, _ShadowColor As Color = Color.Black, _Offset As Double = 1.0R
-    Dim B1 As SolidBrush, B2 As SolidBrush, S1 As SolidBrush
+    Dim Text2Brush As SolidBrush, Text1Brush As SolidBrush, ShadowBrush As SolidBrush
     Dim G As Graphics
     Dim PT1, PT2 As PointF
     Dim SZ1, SZ2 As SizeF
@@ -106,11 +106,11 @@ Public Class UI_DoLabel : Inherits Control
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         ' Brushes are rebuilt on every paint so colour changes show on the next paint. The old ones
-        ' are freed first; B2 and S1 are made by the first paint.
-        B1.Dispose()
-        If B2 IsNot Nothing Then B2.Dispose()
-        If S1 IsNot Nothing Then S1.Dispose()
-        B1 = New SolidBrush(_Color) : B2 = New SolidBrush(MyBase.ForeColor) : S1 = New SolidBrush(_ShadowColor)
+        ' are freed first; Text1Brush and ShadowBrush are made by the first paint.
+        Text2Brush.Dispose()
+        If Text1Brush IsNot Nothing Then Text1Brush.Dispose()
+        If ShadowBrush IsNot Nothing Then ShadowBrush.Dispose()
+        Text2Brush = New SolidBrush(_Color) : Text1Brush = New SolidBrush(MyBase.ForeColor) : ShadowBrush = New SolidBrush(_ShadowColor)
         G = e.Graphics
         G.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
         ' Needed with Opaque set, or earlier frames stay visible behind the text.
@@ -123,9 +123,9 @@ Public Class UI_DoLabel : Inherits Control
         PT2 = New PointF(SZ1.Width + 1.0F, Height \ 2 - SZ1.Height / 2.0F)
         ' The shadow is drawn first so the main text covers it; Offset 1.0 shifts it 1 pixel right
         ' and down.
-        G.DrawString(Text_1, Font, S1, PT1.X + _Offset + 0.0R, PT1.Y + _Offset + 0.0R)
-        G.DrawString(Text_1, Font, B2, PT1)
-        G.DrawString(Text_2, Font, S1, PT2.X + _Offset + 0.0R, PT2.Y + _Offset + 0.0R)
-        G.DrawString(Text_2, Font, B1, PT2)
+        G.DrawString(Text_1, Font, ShadowBrush, PT1.X + _Offset + 0.0R, PT1.Y + _Offset + 0.0R)
+        G.DrawString(Text_1, Font, Text1Brush, PT1)
+        G.DrawString(Text_2, Font, ShadowBrush, PT2.X + _Offset + 0.0R, PT2.Y + _Offset + 0.0R)
+        G.DrawString(Text_2, Font, Text2Brush, PT2)
     End Sub
 End Class
