@@ -120,12 +120,12 @@ Public Class UI_GradientPanel
     Protected Overrides Sub OnPaint(e As PaintEventArgs)
         MyBase.OnPaint(e)
         'BITMAPS
-        Dim bmpBuffer As BufferedGraphicsContext = BufferedGraphicsManager.Current
+        Dim bufferContext As BufferedGraphicsContext = BufferedGraphicsManager.Current
         ' One pixel larger than the control, so this allocation fits within the limit for the
         ' context's in-memory buffer.
-        bmpBuffer.MaximumBuffer = New Size(Width + 1, Height + 1)
+        bufferContext.MaximumBuffer = New Size(Width + 1, Height + 1)
         Dim target As Graphics = CreateGraphics()
-        bufferGraphics = bmpBuffer.Allocate(target, ClientRectangle)
+        bufferGraphics = bufferContext.Allocate(target, ClientRectangle)
         'QUALITY
         bufferGraphics.Graphics.SmoothingMode = SmoothingMode.AntiAlias
         bufferGraphics.Graphics.InterpolationMode = InterpolationMode.HighQualityBilinear
