@@ -18,7 +18,7 @@ Public Class UI_RadioTextBox
     Private _TextColour As Color = Color.DodgerBlue
     Private _BorderColour As Color = Color.DodgerBlue
     Private _Radio As Integer = 12
-    Private _BorderColourTrue As Boolean = False           'ACTIVA EL BORDE
+    Private _Borde As Boolean = False           'ACTIVA EL BORDE
     Private _TextAlign As HorizontalAlignment = HorizontalAlignment.Left                   'ALIENA EL TEXTO
     Private _MaxLength As Integer = 32767                     'MAXIMO DE CARACTERES PERMITIDOS
     Private _BorderSize As Integer = 3          'AJUSTA EL TAMAñO DEL BORDE
@@ -119,10 +119,10 @@ Public Class UI_RadioTextBox
     <Category("Controls UI Properties")> _
     Public Property Borde() As Boolean
         Get
-            Return _BorderColourTrue
+            Return _Borde
         End Get
         Set(ByVal v As Boolean)
-            _BorderColourTrue = v
+            _Borde = v
             Refresh()
         End Set
     End Property
@@ -348,7 +348,7 @@ Public Class UI_RadioTextBox
             Using B1 As New SolidBrush(_BaseColour)
                 .FillPath(B1, GraphicPath)
             End Using
-            If _BorderColourTrue Then
+            If _Borde Then
                 Using B2 As New SolidBrush(_BorderColour), P1 As New Pen(B2, _BorderSize)
                     .DrawPath(P1, GraphicPath)
                 End Using
