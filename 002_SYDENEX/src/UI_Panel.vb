@@ -13,21 +13,21 @@ Public Class UI_Panel
     ''' Angles are in degrees clockwise from the x-axis. 360 draws the same horizontal left-to-right
     ''' gradient as 0, and 90 runs top to bottom.
     ''' </summary>
-    Private _Rotate1 As Single = 360.0F
-    Private _Rotate2 As Single = 90.0F
+    Private _LeftRightAngle As Single = 360.0F
+    Private _TopBottomAngle As Single = 90.0F
 
     Protected Overrides Sub OnPaintBackground(ByVal e As System.Windows.Forms.PaintEventArgs)
         Try
             ' A zero-width or zero-height client area makes the LinearGradientBrush constructor
             ' throw. The Try absorbs that when the panel is collapsed.
-            Using b As New Drawing2D.LinearGradientBrush(Me.ClientRectangle, _LeftColor, _RightColor, _Rotate1)
+            Using b As New Drawing2D.LinearGradientBrush(Me.ClientRectangle, _LeftColor, _RightColor, _LeftRightAngle)
                 e.Graphics.FillRectangle(b, Me.ClientRectangle)
             End Using
 
             ' Painted over the first gradient, so the left/right colours show only where the
             ' top/bottom colours are not opaque. With both alphas at the default 255, the first
             ' fill is fully covered.
-            Using b As New Drawing2D.LinearGradientBrush(Me.ClientRectangle, _TopColor, _BottomColor, _Rotate2)
+            Using b As New Drawing2D.LinearGradientBrush(Me.ClientRectangle, _TopColor, _BottomColor, _TopBottomAngle)
                 e.Graphics.FillRectangle(b, Me.ClientRectangle)
             End Using
 
@@ -62,10 +62,10 @@ Public Class UI_Panel
     <System.ComponentModel.Category("Colours Rotate")>
     Public Property Rotate_Left() As Integer
         Get
-            Return _Rotate2
+            Return _TopBottomAngle
         End Get
         Set(ByVal Value As Integer)
-            _Rotate2 = Value
+            _TopBottomAngle = Value
             Refresh()
         End Set
     End Property
@@ -74,10 +74,10 @@ Public Class UI_Panel
     <System.ComponentModel.Category("Colours Rotate")>
     Public Property Rotate_Top As Integer
         Get
-            Return _Rotate1
+            Return _LeftRightAngle
         End Get
         Set(ByVal Value As Integer)
-            _Rotate1 = Value
+            _LeftRightAngle = Value
             Refresh()
         End Set
     End Property
