@@ -13,8 +13,8 @@ Public Class UI_TecladoBasico : Inherits Button
     ''' Instance field initialisers run after the base Button constructor, so this takes the
     ''' button's inherited default ForeColor.
     ''' </summary>
-    Private TeColor As Color = ForeColor
-    Private NUM_Te As Tec = Tec.KeyBoard
+    Private IconColor As Color = ForeColor
+    Private KeyBoardType As Tec = Tec.KeyBoard
     Private IconSize As Integer = 20
     Private _IntervalShow As Integer = 5
     Private ActiveMode As ColourActive = ColourActive.None
@@ -25,10 +25,10 @@ Public Class UI_TecladoBasico : Inherits Button
     <[Category]("Controls UI Properties")>
     Public Property IconKeyBoardColor() As Color
         Get
-            Return TeColor
+            Return IconColor
         End Get
         Set(ByVal value As Color)
-            TeColor = value
+            IconColor = value
             LAB.ForeColor = value
             DFG.InitialiceComponent()
             Refresh()
@@ -65,10 +65,10 @@ Public Class UI_TecladoBasico : Inherits Button
     <[Category]("Controls UI Properties")>
     Public Property TypeKeyBoard() As Tec
         Get
-            Return NUM_Te
+            Return KeyBoardType
         End Get
         Set(ByVal value As Tec)
-            NUM_Te = value
+            KeyBoardType = value
         End Set
     End Property
 
@@ -158,7 +158,7 @@ Public Class UI_TecladoBasico : Inherits Button
     ''' </summary>
     Public Sub BotonClic()
         ' KeyBoard shows FlowLayoutPanel1 and hides Panel4. Numeric does the reverse.
-        If NUM_Te = Tec.KeyBoard Then
+        If KeyBoardType = Tec.KeyBoard Then
             TecladoBasico.Panel4.Visible = False
             TecladoBasico.FlowLayoutPanel1.Visible = True
         Else
