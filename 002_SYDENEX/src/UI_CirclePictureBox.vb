@@ -380,7 +380,7 @@ Public Class UI_CirclePictureBox
         ' Half the border width, used as the inset for the ring. The pen stroke is centred on the
         ' ellipse, so with RadSize 6 the ellipse sits at (3, 3) with size Width - 6, and the outer
         ' edge of the stroke touches the control bounds.
-        Dim x As Integer = RadSize / 2
+        Dim inset As Integer = RadSize / 2
 
         Dim bm As Bitmap
 
@@ -439,9 +439,9 @@ Public Class UI_CirclePictureBox
                 Dim n2 = Color.FromArgb(alpha, RadioGradiantLeft)
                 Dim lgbr As Brush = New LinearGradientBrush(Me.ClientRectangle, n1, n2, AngRad + 0.0!)
                 ' The border is drawn last so it covers the edge of the image and the tint.
-                g.DrawEllipse(New Pen(lgbr, CSng(RadSize)), CSng(x), CSng(x), CSng(Width - RadSize), CSng(Height - RadSize))
+                g.DrawEllipse(New Pen(lgbr, CSng(RadSize)), CSng(inset), CSng(inset), CSng(Width - RadSize), CSng(Height - RadSize))
             Else
-                g.DrawEllipse(New Pen(RadColor, CSng(RadSize)), CSng(x), CSng(x), CSng(Width - RadSize), CSng(Height - RadSize))
+                g.DrawEllipse(New Pen(RadColor, CSng(RadSize)), CSng(inset), CSng(inset), CSng(Width - RadSize), CSng(Height - RadSize))
             End If
         ElseIf ColorGradient = True Then
             ' Any exception while drawing the moving image is caught and discarded, leaving
