@@ -15,7 +15,7 @@ Public Class UI_ButtonFlat
     Private AnimationTimer As New Timer With {.Interval = 1}
 
     Private SF As New StringFormat
-    Private R As Rectangle
+    Private TextRect As Rectangle
 
     Private Pressed As Boolean = False
     Private ClickX As Integer
@@ -150,10 +150,10 @@ Public Class UI_ButtonFlat
         Invalidate()
     End Sub
 
-    'Cambio  de Tamaño del Control  = Establece R(Rectangulo,xy,(Width y height).
+    'Cambio  de Tamaño del Control  = Establece TextRect(Rectangulo,xy,(Width y height).
     Protected Overrides Sub OnSizeChanged(ByVal e As EventArgs)
         MyBase.OnSizeChanged(e)
-        R = New Rectangle(0, 0, Width, Height)
+        TextRect = New Rectangle(0, 0, Width, Height)
     End Sub
     '____________________________________________________'
 
@@ -232,7 +232,7 @@ Public Class UI_ButtonFlat
         End Using
 
         Using Letra As New SolidBrush(If(Enabled, StringColor, DisabledStringColor))
-            G.DrawString(Text, Font, Letra, R, SF)
+            G.DrawString(Text, Font, Letra, TextRect, SF)
         End Using
         ' SetClip keeps its own copy of the region, so both can go once drawn.
         Reg.Dispose()

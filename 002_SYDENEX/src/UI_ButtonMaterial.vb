@@ -18,7 +18,7 @@ Public Class UI_ButtonMaterial
     ''' <summary>
     ''' Layout box for the text. It is reset to the full client area on every size change.
     ''' </summary>
-    Private R As Rectangle 'Rectangulo
+    Private TextRect As Rectangle
     Private Pressed As Boolean = False 'Estado Pressed Button
     ''' <summary>
     ''' Press point, used as the centre of the circle.
@@ -192,11 +192,11 @@ Public Class UI_ButtonMaterial
         Invalidate()
     End Sub
 
-    'Cambio  de Tamaño del Control  = Establece R = Rectangulo.
+    'Cambio  de Tamaño del Control  = Establece TextRect.
 
     Protected Overrides Sub OnSizeChanged(ByVal e As System.EventArgs)
         MyBase.OnSizeChanged(e)
-        R = New Rectangle(0, 0, Width, Height)
+        TextRect = New Rectangle(0, 0, Width, Height)
     End Sub
 
     '____________________________________________________'
@@ -210,8 +210,8 @@ Public Class UI_ButtonMaterial
         ' during the animation from flickering.
         SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw Or ControlStyles.SupportsTransparentBackColor Or ControlStyles.UserPaint, True)
         MyBase.DoubleBuffered = True
-        ' Changing Size here runs OnSizeChanged and OnResize, so R and SizeIncNum are set before
-        ' the first paint.
+        ' Changing Size here runs OnSizeChanged and OnResize, so TextRect and SizeIncNum are set
+        ' before the first paint.
         Size = New Size(143, 41)
         SF.Alignment = StringAlignment.Center
         SF.LineAlignment = StringAlignment.Center
@@ -278,7 +278,7 @@ Public Class UI_ButtonMaterial
 
         'Traduce el texto y establece color y fuente'
         Using Letra As New SolidBrush(StringColor)
-            G.DrawString(Text, Font, Letra, R, SF)
+            G.DrawString(Text, Font, Letra, TextRect, SF)
         End Using
         ' SetClip keeps its own copy of the region, so both can go once drawn.
         Reg.Dispose()
