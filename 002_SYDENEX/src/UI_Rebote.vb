@@ -70,10 +70,10 @@ Public Class UI_Rebote
     End Property
 
     ''' <summary>
-    ''' rt selects the motion: 0 down-right, 1 up-right, 2 and 4 up-left, 3 down-left. direccion
-    ''' always matches the rt it was set with, so each inner check runs.
+    ''' estado selects the motion: 0 down-right, 1 up-right, 2 and 4 up-left, 3 down-left. direccion
+    ''' always matches the estado it was set with, so each inner check runs.
     ''' </summary>
-    Dim rt As Integer = 0
+    Dim estado As Integer = 0
     Dim direccion As String = "↘"
 
     ''' <summary>
@@ -82,75 +82,75 @@ Public Class UI_Rebote
     ''' moving control is a child of Contenedor.
     ''' </summary>
     Private Sub Mover()
-        If rt = 0 Then
+        If estado = 0 Then
             ObjetoRebote.Left += 2
             ObjetoRebote.Top += 2
             If direccion = "↘" Then
                 ' If the bottom and right edges are reached on the same tick, the bottom test
                 ' wins. State 1 then turns left on the next tick.
                 If ObjetoRebote.Top >= Contenedor.Height - ObjetoRebote.Height Then
-                    rt = 1
+                    estado = 1
                     direccion = "↗"
                 Else
                     If ObjetoRebote.Left >= Contenedor.Width - ObjetoRebote.Width Then
-                        rt = 3
+                        estado = 3
                         direccion = "↙"
                     End If
                 End If
             End If
-        ElseIf rt = 1 Then
+        ElseIf estado = 1 Then
             ObjetoRebote.Left += 2
             ObjetoRebote.Top -= 2
             If direccion = "↗" Then
                 If ObjetoRebote.Left >= Contenedor.Width - ObjetoRebote.Width Then
-                    rt = 2
+                    estado = 2
                     direccion = "↖"
                 Else
                     If ObjetoRebote.Top <= 0 Then
-                        rt = 0
+                        estado = 0
                         direccion = "↘"
                     End If
                 End If
             End If
-        ElseIf rt = 2 Then
+        ElseIf estado = 2 Then
             ObjetoRebote.Left -= 2
             ObjetoRebote.Top -= 2
             If direccion = "↖" Then
                 If ObjetoRebote.Top <= 0 Then
-                    rt = 3
+                    estado = 3
                     direccion = "↙"
                 Else
                     If ObjetoRebote.Left <= 0 Then
-                        rt = 1
+                        estado = 1
                         direccion = "↗"
                     End If
                 End If
             End If
-        ElseIf rt = 3 Then
+        ElseIf estado = 3 Then
             ObjetoRebote.Left -= 2
             ObjetoRebote.Top += 2
             If direccion = "↙" Then
                 If ObjetoRebote.Left <= 0 Then
-                    rt = 0
+                    estado = 0
                     direccion = "↘"
                 Else
                     If ObjetoRebote.Top >= Contenedor.Height - ObjetoRebote.Height Then
                         ' State 4 moves like state 2 but checks the left edge before the top.
-                        rt = 4
+                        estado = 4
                         direccion = "↖"
                     End If
                 End If
             End If
-        ElseIf rt = 4 Then
+        ElseIf estado = 4 Then
             ObjetoRebote.Left -= 2
             ObjetoRebote.Top -= 2
             If direccion = "↖" Then
                 If ObjetoRebote.Left <= 0 Then
-                    rt = 1
+                    estado = 1
                     direccion = "↗"
                 Else
                     If ObjetoRebote.Top <= 0 Then
-                        rt = 3
+                        estado = 3
                         direccion = "↙"
                     End If
                 End If
