@@ -19,7 +19,7 @@ Public Class UI_GradiantCard
     Private _image As System.Drawing.Image = Elipse.ImagenUI
     Private _ImageLocation As PocisionImage = PocisionImage.Left
     Private _ImageSize As New Size(70, 70)
-    Private _angule As Integer = 0I
+    Private _angle As Integer = 0I
     Private _Gradiant As Boolean
     Private _Solid As Color = Color.DarkGray
 
@@ -53,10 +53,10 @@ Public Class UI_GradiantCard
     Public Property TurningGradiant() As Integer
 
         Get
-            Return _angule
+            Return _angle
         End Get
         Set(ByVal value As Integer)
-            _angule = value
+            _angle = value
             Refresh() : Invalidate()
         End Set
     End Property
@@ -192,11 +192,11 @@ Public Class UI_GradiantCard
         If Gradiant = True Then
             ' The angle is in degrees. The constructor throws when ClientRectangle has zero width
             ' or height, so painting needs a non-empty control.
-            gradient = New LinearGradientBrush(ClientRectangle, _color1, _color2, _angule + 0.2F)
+            gradient = New LinearGradientBrush(ClientRectangle, _color1, _color2, _angle + 0.2F)
         Else
             ' Solid mode reuses a gradient brush with the same colour at both ends, which gives a
             ' uniform fill whatever the angle.
-            gradient = New LinearGradientBrush(ClientRectangle, _Solid, _Solid, _angule + 0.2F)
+            gradient = New LinearGradientBrush(ClientRectangle, _Solid, _Solid, _angle + 0.2F)
         End If
 
         Using graphPath As New GraphicsPath()
@@ -245,10 +245,10 @@ Public Class UI_GradiantCard
 
             ' The rectangle is vertically centred, so a height of 70 * 2.6 = 182 centres the title
             ' near y 97, below the picture.
-            Dim D As Integer = CInt(System.Math.Round(Me.Picture.Height * 2.6))
+            Dim titleHeight As Integer = CInt(System.Math.Round(Me.Picture.Height * 2.6))
 
             textFormat.Alignment = StringAlignment.Center
-            Dim rect = New Rectangle(0, 6, Me.Width - 4, D)
+            Dim rect = New Rectangle(0, 6, Me.Width - 4, titleHeight)
 
             Using F1 As New Font(Font.FontFamily, Font.Size + 4), B1 As New SolidBrush(ForeColor)
                 vrGraph.DrawString(_text1, F1, B1, rect, textFormat)
