@@ -11,8 +11,8 @@ Public Class UI_CustomPictureBox
     Private _isElipse As Boolean = True
     Private _filterEnabled As Boolean = False
     Private _filterAlpha As Integer = 100
-    Private _color1 As Color = Color.DodgerBlue           'IZQUIERDA
-    Private _color2 As Color = Color.DodgerBlue           'DERECHA
+    Private _colorLeft As Color = Color.DodgerBlue
+    Private _colorRight As Color = Color.DodgerBlue
 
     <System.ComponentModel.Category("Controls UI Properties")>
     Public Property Image As Image
@@ -68,10 +68,10 @@ Public Class UI_CustomPictureBox
     <System.ComponentModel.Category("Controls UI Properties")>
     Public Property GradiantLeft As Color
         Get
-            Return _color1
+            Return _colorLeft
         End Get
         Set(ByVal value As Color)
-            _color1 = value
+            _colorLeft = value
             Invalidate()
         End Set
     End Property
@@ -79,10 +79,10 @@ Public Class UI_CustomPictureBox
     <System.ComponentModel.Category("Controls UI Properties")>
     Public Property GradiantRight As Color
         Get
-            Return _color2
+            Return _colorRight
         End Get
         Set(ByVal value As Color)
-            _color2 = value
+            _colorRight = value
             Invalidate()
         End Set
     End Property
@@ -112,7 +112,7 @@ Public Class UI_CustomPictureBox
                 End Using
             End If
             If _filterEnabled Then
-                Using lg As New Drawing2D.LinearGradientBrush(rect, Color.FromArgb(_filterAlpha, _color1), Color.FromArgb(_filterAlpha, _color2), 0.0F)
+                Using lg As New Drawing2D.LinearGradientBrush(rect, Color.FromArgb(_filterAlpha, _colorLeft), Color.FromArgb(_filterAlpha, _colorRight), 0.0F)
                     g.FillPath(lg, forma)
                 End Using
             End If
