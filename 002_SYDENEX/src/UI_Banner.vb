@@ -110,9 +110,9 @@ Public Class UI_Banner : Inherits Control
         PolygonPoints.Add(New Point(Height / 10 * 2, Height / 10 * 7))
         PolygonPoints.Add(New Point(Height / 10, Height / 10 * 6))
         PolygonPoints.Add(New Point(0, Height / 10 * 5))
-        Dim bruch As New SolidBrush(BannerColor)
-        e.Graphics.FillPolygon(bruch, PolygonPoints.ToArray)
-        bruch.Dispose()
+        Dim brush As New SolidBrush(BannerColor)
+        e.Graphics.FillPolygon(brush, PolygonPoints.ToArray)
+        brush.Dispose()
 
         ' These match the fill points but pull the right and bottom edges in by 1, so the 1-pixel
         ' outline stays inside the client area instead of being clipped at Width or Height.
@@ -147,13 +147,13 @@ Public Class UI_Banner : Inherits Control
         Dim StringFormat As New StringFormat()
         StringFormat.LineAlignment = StringAlignment.Center
         StringFormat.Alignment = StringAlignment.Center
-        Dim DrawBursh As New SolidBrush(ForeColor)
+        Dim DrawBrush As New SolidBrush(ForeColor)
         ' The text is centered on the whole control, not just the flat middle part.
         Dim NewRect As New RectangleF(0, 0, Width, Height)
         e.Graphics.PixelOffsetMode = PixelOffsetMode.HighQuality
         e.Graphics.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
-        e.Graphics.DrawString(Text, Font, DrawBursh, NewRect, StringFormat)
-        DrawBursh.Dispose()
+        e.Graphics.DrawString(Text, Font, DrawBrush, NewRect, StringFormat)
+        DrawBrush.Dispose()
         StringFormat.Dispose()
     End Sub
 

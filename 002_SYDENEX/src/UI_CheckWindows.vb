@@ -32,7 +32,7 @@ Public Class UI_CheckWindows
                                                             grap.Clear(Parent.BackColor)
                                                             '//Draw Background
                                                             Using pathGround As GraphicsPath = UI_DrawHelper.CreateRoundRect(15, Me.Height / 2 - 10.5, 44, 20, 10), regionGround = New Region(pathGround)
-                                                                Using b As New SolidBrush(If(Enabled, DowColor, DowColor))
+                                                                Using b As New SolidBrush(If(Enabled, DownColor, DownColor))
                                                                     grap.FillPath(b, pathGround)
                                                                 End Using
                                                                 ' Drawing at x 70 leaves an 11 px gap after the
@@ -73,11 +73,11 @@ Public Class UI_CheckWindows
     <Category("Controls UI Properties")>
     Public Property ColorMouseDown As Color
         Get
-            Return DowColor
+            Return DownColor
         End Get
 
         Set(value As Color)
-            DowColor = value
+            DownColor = value
             Refresh()
         End Set
     End Property
@@ -106,7 +106,7 @@ Public Class UI_CheckWindows
     Dim RelojFondo As Timer = New Timer
     Private ActivadoColor As Color = Color.FromArgb(0, 122, 204)
     Private DesactivadoColor As Color = Color.Black
-    Private DowColor As Color = Color.DimGray
+    Private DownColor As Color = Color.DimGray
 
     <Category("Controls UI Properties")>
     Public Overloads Property ForeColor As Color
