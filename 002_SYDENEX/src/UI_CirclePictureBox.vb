@@ -41,11 +41,11 @@ Public Class UI_CirclePictureBox
     End Property
 
     ''' <summary>
-    ''' Activates or Inactivates the Gradient color
+    ''' Activates or Inactivates the parallax image that follows the pointer
     ''' </summary>
     ''' <returns></returns>
     <Description("Color gradient"), Category("Controls UI Properties"), Browsable(True)>
-    Private Property ColorGradient As Boolean
+    Private Property Parallax As Boolean
         Get
             Return _isParallax
         End Get
@@ -318,7 +318,7 @@ Public Class UI_CirclePictureBox
  ControlStyles.ResizeRedraw Or
  ControlStyles.AllPaintingInWmPaint Or
  ControlStyles.OptimizedDoubleBuffer, True)
-        ' Offsets for the double-size image drawn when ColorGradient is on. With the default 100 x
+        ' Offsets for the double-size image drawn when Parallax is on. With the default 100 x
         ' 100 they are -50, -50, which centres the 200 x 200 image.
         _x = -(Width / 2)
         _y = -(Height / 2)
@@ -349,7 +349,7 @@ Public Class UI_CirclePictureBox
     End Property
     ''' <summary>
     ''' Draws onto e.Graphics. The buffered graphics is cleared on every paint but only rendered to
-    ''' the screen in the ColorGradient branch.
+    ''' the screen in the Parallax branch.
     ''' </summary>
     Protected Overrides Sub OnPaint(e As PaintEventArgs)
         MyBase.OnPaint(e)
@@ -413,7 +413,7 @@ Public Class UI_CirclePictureBox
 
         ' Layer order matters: each fill below paints over the previous one inside the same
         ' ellipse.
-        If ColorGradient = False Then
+        If Parallax = False Then
 
             ' Percent to byte: 100 gives 255, and the default 80 gives 204.
             Dim c = CInt(_picBackColorAlpha * 2.55)
@@ -443,7 +443,7 @@ Public Class UI_CirclePictureBox
             Else
                 g.DrawEllipse(New Pen(RadColor, CSng(RadSize)), CSng(inset), CSng(inset), CSng(Width - RadSize), CSng(Height - RadSize))
             End If
-        ElseIf ColorGradient = True Then
+        ElseIf Parallax = True Then
             ' Any exception while drawing the moving image is caught and discarded, leaving
             ' whatever was already painted.
             Try
@@ -465,7 +465,7 @@ Public Class UI_CirclePictureBox
     Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
         MyBase.OnMouseMove(e)
 
-        If ColorGradient = True Then
+        If Parallax = True Then
             ' Mouse X from 0 to Width moves the image origin from -Width to 0. At both ends the
             ' double-size image still covers the whole control.
             _x = e.X - Width
