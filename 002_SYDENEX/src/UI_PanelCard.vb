@@ -319,8 +319,8 @@ Public Class UI_PanelCard
                 G.DrawImage(_image, 4, 4, _ThumbnailSize, _ThumbnailSize)
             ElseIf _PositionImage = PositionImage.Abajo Then
                 ' Bottom alignment: with Height 55 and size 44, y = 55 - 48 = 7.
-                Dim ImageBotton As Integer = Val(Height - Val(_ThumbnailSize + 4))
-                G.DrawImage(_image, 4, ImageBotton, _ThumbnailSize, _ThumbnailSize)
+                Dim ImageBottom As Integer = Val(Height - Val(_ThumbnailSize + 4))
+                G.DrawImage(_image, 4, ImageBottom, _ThumbnailSize, _ThumbnailSize)
             Else
                 ' Centring: 55 / 2 - 44 / 2 = 5.5, which becomes 6 when stored in the Integer.
                 Dim Imagecentre As Integer = Val((Height / 2) - Convert.ToDouble(_ThumbnailSize / 2))
