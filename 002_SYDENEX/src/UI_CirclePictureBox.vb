@@ -8,7 +8,7 @@ Imports System.Drawing.Text
 ''' </summary>
 Public Class UI_CirclePictureBox
     Inherits Control
-    Private NRQ As Boolean = False
+    Private _useTransparentBackground As Boolean = False
     Private _x As Integer
     Private _y As Integer
     Private _bufferedGraphics As BufferedGraphics
@@ -41,11 +41,11 @@ Public Class UI_CirclePictureBox
     End Property
 
     ''' <summary>
-    ''' Activates or Inactivates the Gradient color
+    ''' Activates or Inactivates the parallax image that follows the pointer
     ''' </summary>
     ''' <returns></returns>
     <Description("Color gradient"), Category("Controls UI Properties"), Browsable(True)>
-    Private Property ColorGradient As Boolean
+    Private Property Parallax As Boolean
         Get
             Return _isParallax
         End Get
@@ -266,8 +266,8 @@ Public Class UI_CirclePictureBox
         End Set
     End Property
 
-    Private _Color3 As Color = Color.Tomato
-    Private _Color4 As Integer = 100
+    Private _picBackColor As Color = Color.Tomato
+    Private _picBackColorAlpha As Integer = 100
     ''' <summary>
     ''' Sets the choosen Picture Box Background Color
     ''' </summary>
@@ -275,10 +275,10 @@ Public Class UI_CirclePictureBox
     <Category("Controls UI Properties"), Browsable(True)>
     Public Property PicBackColor As Color
         Get
-            Return _Color3
+            Return _picBackColor
         End Get
         Set(value As Color)
-            _Color3 = value
+            _picBackColor = value
             Refresh()
             Invalidate()
         End Set
@@ -291,7 +291,7 @@ Public Class UI_CirclePictureBox
     <Category("Controls UI Properties"), Browsable(True)>
     Public Property PicBackColorAlpha As Integer
         Get
-            Return _Color4
+            Return _picBackColorAlpha
         End Get
         Set(value As Integer)
             If value > 100 Then
@@ -299,7 +299,7 @@ Public Class UI_CirclePictureBox
             ElseIf value < 0 Then
                 MsgBox("El valor no puede ser menor a 0")
             Else
-                _Color4 = value
+                _picBackColorAlpha = value
                 Refresh()
                 Invalidate()
             End If
@@ -318,7 +318,7 @@ Public Class UI_CirclePictureBox
  ControlStyles.ResizeRedraw Or
  ControlStyles.AllPaintingInWmPaint Or
  ControlStyles.OptimizedDoubleBuffer, True)
-        ' Offsets for the double-size image drawn when ColorGradient is on. With the default 100 x
+        ' Offsets for the double-size image drawn when Parallax is on. With the default 100 x
         ' 100 they are -50, -50, which centres the 200 x 200 image.
         _x = -(Width / 2)
         _y = -(Height / 2)
@@ -340,16 +340,16 @@ Public Class UI_CirclePictureBox
     <Category("Controls UI Properties"), DefaultValue(False)>
     Property UseTransfarantBackground As Boolean
         Get
-            Return NRQ
+            Return _useTransparentBackground
         End Get
         Set(value As Boolean)
-            NRQ = value
+            _useTransparentBackground = value
             Invalidate()
         End Set
     End Property
     ''' <summary>
     ''' Draws onto e.Graphics. The buffered graphics is cleared on every paint but only rendered to
-    ''' the screen in the ColorGradient branch.
+    ''' the screen in the Parallax branch.
     ''' </summary>
     Protected Overrides Sub OnPaint(e As PaintEventArgs)
         MyBase.OnPaint(e)
@@ -380,15 +380,14 @@ Public Class UI_CirclePictureBox
         ' Half the border width, used as the inset for the ring. The pen stroke is centred on the
         ' ellipse, so with RadSize 6 the ellipse sits at (3, 3) with size Width - 6, and the outer
         ' edge of the stroke touches the control bounds.
-        Dim x As Integer = RadSize / 2
+        Dim inset As Integer = RadSize / 2
 
         Dim bm As Bitmap
-        Dim bm2 As Graphics = e.Graphics
 
         ' When UseTransfarantBackground is on, siblings behind this control are painted into a
         ' parent-sized bitmap. The bitmap is drawn at -Left, -Top so they line up under the
         ' control.
-        If NRQ Then
+        If _useTransparentBackground Then
             If Parent IsNot Nothing Then
                 bm = New Bitmap(Parent.Width, Parent.Height)
                 Try
@@ -403,7 +402,7 @@ Public Class UI_CirclePictureBox
                     e.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
                 Finally
                     If bm IsNot Nothing Then
-                        CType(bm, IDisposable).Dispose()
+                        bm.Dispose()
                     End If
                 End Try
             End If
@@ -414,11 +413,11 @@ Public Class UI_CirclePictureBox
 
         ' Layer order matters: each fill below paints over the previous one inside the same
         ' ellipse.
-        If ColorGradient = False Then
+        If Parallax = False Then
 
             ' Percent to byte: 100 gives 255, and the default 80 gives 204.
-            Dim c = CInt(_Color4 * 2.55)
-            Dim sb2 As SolidBrush = New SolidBrush(Color.FromArgb(c, _Color3))
+            Dim c = CInt(_picBackColorAlpha * 2.55)
+            Dim sb2 As SolidBrush = New SolidBrush(Color.FromArgb(c, _picBackColor))
             g.FillEllipse(sb2, 0, 0, Me.Width, Me.Height)
 
             ' The image is stretched to Width x Height, so its aspect ratio is not kept.
@@ -426,25 +425,25 @@ Public Class UI_CirclePictureBox
             g.FillEllipse(t, 0, 0, Width, Height)
 
             If Filter Then
-                Dim p As Integer = CInt(_filterAlpha * 2.55)
-                Dim p1 = Color.FromArgb(p, FilterGradiantRight)
-                Dim p2 = Color.FromArgb(p, FilterGradiantLeft)
+                Dim alpha As Integer = CInt(_filterAlpha * 2.55)
+                Dim p1 = Color.FromArgb(alpha, FilterGradiantRight)
+                Dim p2 = Color.FromArgb(alpha, FilterGradiantLeft)
                 Dim lgbf As Brush = New LinearGradientBrush(Me.ClientRectangle, p1, p2, AngImage + 0.0!)
                 g.FillEllipse(lgbf, 0, 0, Width, Height)
             End If
 
 
             If RadFilter = True Then
-                Dim w As Integer = CInt(RadAlpha * 2.55)
-                Dim n1 = Color.FromArgb(w, RadioGradiantRight)
-                Dim n2 = Color.FromArgb(w, RadioGradiantLeft)
+                Dim alpha As Integer = CInt(RadAlpha * 2.55)
+                Dim n1 = Color.FromArgb(alpha, RadioGradiantRight)
+                Dim n2 = Color.FromArgb(alpha, RadioGradiantLeft)
                 Dim lgbr As Brush = New LinearGradientBrush(Me.ClientRectangle, n1, n2, AngRad + 0.0!)
                 ' The border is drawn last so it covers the edge of the image and the tint.
-                g.DrawEllipse(New Pen(lgbr, CSng(RadSize)), CSng(x), CSng(x), CSng(Width - RadSize), CSng(Height - RadSize))
+                g.DrawEllipse(New Pen(lgbr, CSng(RadSize)), CSng(inset), CSng(inset), CSng(Width - RadSize), CSng(Height - RadSize))
             Else
-                g.DrawEllipse(New Pen(RadColor, CSng(RadSize)), CSng(x), CSng(x), CSng(Width - RadSize), CSng(Height - RadSize))
+                g.DrawEllipse(New Pen(RadColor, CSng(RadSize)), CSng(inset), CSng(inset), CSng(Width - RadSize), CSng(Height - RadSize))
             End If
-        ElseIf ColorGradient = True Then
+        ElseIf Parallax = True Then
             ' Any exception while drawing the moving image is caught and discarded, leaving
             ' whatever was already painted.
             Try
@@ -466,7 +465,7 @@ Public Class UI_CirclePictureBox
     Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
         MyBase.OnMouseMove(e)
 
-        If ColorGradient = True Then
+        If Parallax = True Then
             ' Mouse X from 0 to Width moves the image origin from -Width to 0. At both ends the
             ' double-size image still covers the whole control.
             _x = e.X - Width

@@ -19,7 +19,7 @@ Public Class UI_GradiantCard
     Private _image As System.Drawing.Image = Elipse.ImagenUI
     Private _ImageLocation As PocisionImage = PocisionImage.Left
     Private _ImageSize As New Size(70, 70)
-    Private _angule As Integer = 0I
+    Private _angle As Integer = 0I
     Private _Gradiant As Boolean
     Private _Solid As Color = Color.DarkGray
 
@@ -53,10 +53,10 @@ Public Class UI_GradiantCard
     Public Property TurningGradiant() As Integer
 
         Get
-            Return _angule
+            Return _angle
         End Get
         Set(ByVal value As Integer)
-            _angule = value
+            _angle = value
             Refresh() : Invalidate()
         End Set
     End Property
@@ -187,19 +187,16 @@ Public Class UI_GradiantCard
         Dim vrGraph As Graphics = e.Graphics
         vrGraph.SmoothingMode = SmoothingMode.HighQuality
         vrGraph.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAliasGridFit
-        Dim Shadow, ShadowText As Integer
-
-        Shadow = If(Me.Width > Me.Height, Me.Width, Me.Height)
 
         Dim gradient As Brush
         If Gradiant = True Then
             ' The angle is in degrees. The constructor throws when ClientRectangle has zero width
             ' or height, so painting needs a non-empty control.
-            gradient = New LinearGradientBrush(ClientRectangle, _color1, _color2, _angule + 0.2F)
+            gradient = New LinearGradientBrush(ClientRectangle, _color1, _color2, _angle + 0.2F)
         Else
             ' Solid mode reuses a gradient brush with the same colour at both ends, which gives a
             ' uniform fill whatever the angle.
-            gradient = New LinearGradientBrush(ClientRectangle, _Solid, _Solid, _angule + 0.2F)
+            gradient = New LinearGradientBrush(ClientRectangle, _Solid, _Solid, _angle + 0.2F)
         End If
 
         Using graphPath As New GraphicsPath()
@@ -216,9 +213,9 @@ Public Class UI_GradiantCard
         End Using
         gradient.Dispose()
 
-        Dim x As New StringFormat()
-        x.LineAlignment = StringAlignment.Center
-        x.Alignment = StringAlignment.Near
+        Dim textFormat As New StringFormat()
+        textFormat.LineAlignment = StringAlignment.Center
+        textFormat.Alignment = StringAlignment.Near
 
         vrGraph.PixelOffsetMode = PixelOffsetMode.HighQuality
         vrGraph.TextRenderingHint = System.Drawing.Text.TextRenderingHint.ClearTypeGridFit
@@ -227,20 +224,20 @@ Public Class UI_GradiantCard
         ' control size take effect on the next repaint.
         If _ImageLocation = PocisionImage.Left Then
             Me.Picture.Location = New System.Drawing.Point(5, 5)
-            x.Alignment = StringAlignment.Near
+            textFormat.Alignment = StringAlignment.Near
             ' The title starts 10 pixels past the picture. A 70-pixel picture puts it at x 80.
             Dim rect = New Rectangle(Me.Picture.Width + 10, 6, Me.Width - 4, 25)
             Using F1 As New Font(Font.FontFamily, Font.Size + 4), B1 As New SolidBrush(ForeColor)
-                vrGraph.DrawString(_text1, F1, B1, rect, x)
+                vrGraph.DrawString(_text1, F1, B1, rect, textFormat)
             End Using
         ElseIf _ImageLocation = PocisionImage.Right Then
 
-            x.Alignment = StringAlignment.Near
+            textFormat.Alignment = StringAlignment.Near
             ' At width 320 with a 70-pixel picture, the picture sits at x 240.
             Me.Picture.Location = New System.Drawing.Point(Me.Width - Me.Picture.Width - 10, 5)
             Dim rect = New Rectangle(10, 6, Me.Width - 4, 25)
             Using F1 As New Font(Font.FontFamily, Font.Size + 4), B1 As New SolidBrush(ForeColor)
-                vrGraph.DrawString(_text1, F1, B1, rect, x)
+                vrGraph.DrawString(_text1, F1, B1, rect, textFormat)
             End Using
         Else
             ' At width 320 with a 70-pixel picture, the picture sits at x 125.
@@ -248,31 +245,31 @@ Public Class UI_GradiantCard
 
             ' The rectangle is vertically centred, so a height of 70 * 2.6 = 182 centres the title
             ' near y 97, below the picture.
-            Dim D As Integer = CInt(System.Math.Round(Me.Picture.Height * 2.6))
+            Dim titleHeight As Integer = CInt(System.Math.Round(Me.Picture.Height * 2.6))
 
-            x.Alignment = StringAlignment.Center
-            Dim rect = New Rectangle(0, 6, Me.Width - 4, D)
+            textFormat.Alignment = StringAlignment.Center
+            Dim rect = New Rectangle(0, 6, Me.Width - 4, titleHeight)
 
             Using F1 As New Font(Font.FontFamily, Font.Size + 4), B1 As New SolidBrush(ForeColor)
-                vrGraph.DrawString(_text1, F1, B1, rect, x)
+                vrGraph.DrawString(_text1, F1, B1, rect, textFormat)
             End Using
         End If
 
-        x.Alignment = StringAlignment.Near
+        textFormat.Alignment = StringAlignment.Near
         ' CInt rounds halves to even. At height 170 this row sits at y 85 and is 42 high (42.5
         ' rounds to 42).
         Dim rect1 = New Rectangle(5, CInt(Me.Height / 2), Me.Width - 4, CInt(Me.Height / 4))
         Using F1 As New Font(Font.FontFamily, Font.Size * 2 + 2), B1 As New SolidBrush(ForeColor)
-            vrGraph.DrawString(_text2, F1, B1, rect1, x)
+            vrGraph.DrawString(_text2, F1, B1, rect1, textFormat)
         End Using
 
-        x.Alignment = StringAlignment.Near
+        textFormat.Alignment = StringAlignment.Near
         ' At height 170, 127.5 rounds to y 128.
         Dim rect2 = New Rectangle(5, CInt((Me.Height / 2) + (Me.Height / 4)), Me.Width - 4, CInt(Me.Height / 4))
         Using F1 As New Font(Font.FontFamily, Font.Size + 2), B1 As New SolidBrush(ForeColor)
-            vrGraph.DrawString(_text3, F1, B1, rect2, x)
+            vrGraph.DrawString(_text3, F1, B1, rect2, textFormat)
         End Using
-        x.Dispose()
+        textFormat.Dispose()
 
         ' Keeps the picture on top of the other child controls.
         Me.Picture.BringToFront()
