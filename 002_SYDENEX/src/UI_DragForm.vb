@@ -9,7 +9,7 @@ Public Class UI_DragForm
 
     Dim Form As Form
 
-    Private containerControl_0 As System.Windows.Forms.ContainerControl
+    Private parentContainer As System.Windows.Forms.ContainerControl
 
     Private Declare Sub ReleaseCapture Lib "user32.DLL" ()
     Private Declare Sub SendMessage Lib "user32.DLL" (ByVal hWnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer)
@@ -63,20 +63,20 @@ Public Class UI_DragForm
     <Category("Controls UI Properties"), Description("Define el Form"), Browsable(False)> _
         Property ParentControl() As System.Windows.Forms.ContainerControl
         Get
-            Return Me.containerControl_0
+            Return Me.parentContainer
         End Get
         Set(ByVal value As System.Windows.Forms.ContainerControl)
             Call DFG.InitialiceComponent()
             Try
                 Dim userCtrl As UserControl
                 userCtrl = TryCast(value, UserControl)
-                ' UserControl values are ignored. For any other container, containerControl_0 is
+                ' UserControl values are ignored. For any other container, parentContainer is
                 ' set first. If that container is not a Form, the conversion throws and is
                 ' swallowed, leaving Form unchanged.
                 If userCtrl Is Nothing Then
-                    Me.containerControl_0 = value
+                    Me.parentContainer = value
                     If Not IsNothing(value) Then
-                        Form = Me.containerControl_0
+                        Form = Me.parentContainer
                     End If
                 End If
             Catch ex As Exception
