@@ -79,13 +79,13 @@ Public Class UI_ButtonWindows
                 Me.Size = New Size(40, 24)
                 If Adt = ModeButton.Close Then
                     Me.BackgroundImage = CloseRed
-                    Me.Location = New System.Drawing.Point(containerControl_0.Width - 40, 0)
+                    Me.Location = New System.Drawing.Point(parentContainer.Width - 40, 0)
                 ElseIf Adt = ModeButton.Maximize Then
                     Me.BackgroundImage = MaxPrimer
-                    Me.Location = New System.Drawing.Point(containerControl_0.Width - 80, 0)
+                    Me.Location = New System.Drawing.Point(parentContainer.Width - 80, 0)
                 ElseIf Adt = ModeButton.Minimize Then
                     Me.BackgroundImage = Minimiza
-                    Me.Location = New System.Drawing.Point(containerControl_0.Width - 120, 0)
+                    Me.Location = New System.Drawing.Point(parentContainer.Width - 120, 0)
                 Else
                     Me.BackgroundImage = CloseRed
                 End If
@@ -127,13 +127,13 @@ Public Class UI_ButtonWindows
                 Me.Size = New Size(40, 24)
                 If Adt = ModeButton.Close Then
                     Me.BackgroundImage = CloseRed
-                    Me.Location = New System.Drawing.Point(containerControl_0.Width - 40, 0)
+                    Me.Location = New System.Drawing.Point(parentContainer.Width - 40, 0)
                 ElseIf Adt = ModeButton.Maximize Then
                     Me.BackgroundImage = MaxPrimer
-                    Me.Location = New System.Drawing.Point(containerControl_0.Width - 80, 0)
+                    Me.Location = New System.Drawing.Point(parentContainer.Width - 80, 0)
                 ElseIf Adt = ModeButton.Minimize Then
                     Me.BackgroundImage = Minimiza
-                    Me.Location = New System.Drawing.Point(containerControl_0.Width - 120, 0)
+                    Me.Location = New System.Drawing.Point(parentContainer.Width - 120, 0)
                 Else
                     Me.BackgroundImage = CloseRed
                 End If
@@ -160,19 +160,19 @@ Public Class UI_ButtonWindows
     <Category("Controls UI Properties"), _
     Description("Define the Form")> Public Property ParentControl() As ContainerControl
         Get
-            Return Me.containerControl_0
+            Return Me.parentContainer
         End Get
         Set(ByVal value As ContainerControl)
-            Me.containerControl_0 = value
+            Me.parentContainer = value
             ' Only a Form has a frame to remove. Another ContainerControl, such as a user control
             ' being designed, or Nothing leaves F empty, and the container is kept as it is.
-            Dim F As Form = TryCast(Me.containerControl_0, Form)
+            Dim F As Form = TryCast(Me.parentContainer, Form)
             ' Removes the system frame so these buttons stand in for it. Through Site this also
             ' happens on the form being designed.
             If F IsNot Nothing Then F.FormBorderStyle = FormBorderStyle.None
         End Set
     End Property
-    Private containerControl_0 As ContainerControl
+    Private parentContainer As ContainerControl
     Private _Text As String = ""
     Private Adt As ModeButton
     Private Ady As EstiloDeButton
@@ -290,63 +290,63 @@ Public Class UI_ButtonWindows
             If Adt = ModeButton.Close Or Adt = ModeButton.Null Then
                 ' Late-bound call through Object: any container with a Close method is accepted,
                 ' and an unset ParentControl fails here at run time.
-                Dim C As Object = Me.containerControl_0
+                Dim C As Object = Me.parentContainer
                 C.close()
             ElseIf Adt = ModeButton.Maximize Then
                 ' paso 0 means the form is at its own size and the saved bounds are not in use.
                 ' paso 1 means it fills the screen, and ConWITH, ConHETH, ConLocationX and
                 ' ConLocationY hold the size and place to return to.
                 If paso = 0 Then
-                    ConWITH = Me.containerControl_0.Width
-                    ConHETH = Me.containerControl_0.Height
-                    ConLocationX = Me.containerControl_0.Location.X
-                    ConLocationY = Me.containerControl_0.Location.Y
+                    ConWITH = Me.parentContainer.Width
+                    ConHETH = Me.parentContainer.Height
+                    ConLocationX = Me.parentContainer.Location.X
+                    ConLocationY = Me.parentContainer.Location.Y
                     ' Grows the container to the full bounds of the primary screen at (0, 0)
                     ' instead of changing WindowState, so the form stays Normal. Bounds, not
                     ' WorkingArea, is used, so the size includes the taskbar area.
-                    Me.containerControl_0.Size = New System.Drawing.Size(My.Computer.Screen.Bounds.Width, My.Computer.Screen.Bounds.Height)
-                    Me.containerControl_0.Location = New System.Drawing.Point(0, 0)
+                    Me.parentContainer.Size = New System.Drawing.Size(My.Computer.Screen.Bounds.Width, My.Computer.Screen.Bounds.Height)
+                    Me.parentContainer.Location = New System.Drawing.Point(0, 0)
                     Me.BackgroundImage = MaxSecu
                     paso = 1
                 Else
                     Me.BackgroundImage = MaxPrimer
                     ' Restores from the values saved by the previous maximize click. paso ensures
                     ' they were written before this branch can run.
-                    Me.containerControl_0.Size = New System.Drawing.Size(ConWITH, ConHETH)
-                    Me.containerControl_0.Location = New System.Drawing.Point(ConLocationX, ConLocationY)
+                    Me.parentContainer.Size = New System.Drawing.Size(ConWITH, ConHETH)
+                    Me.parentContainer.Location = New System.Drawing.Point(ConLocationX, ConLocationY)
                     paso = 0
                 End If
             ElseIf Adt = ModeButton.Minimize Then
                 Me.BackgroundImage = Minimiza
                 Dim F As Form
                 ' Minimize needs a Form; this cast fails for any other ContainerControl.
-                F = CType(Me.containerControl_0, Form)
+                F = CType(Me.parentContainer, Form)
                 F.WindowState = System.Windows.Forms.FormWindowState.Minimized
             End If
         Else
             If Adt = ModeButton.Close Or Adt = ModeButton.Null Then
                 Me.Size = New Size(20, 20)
-                Dim C As Object = Me.containerControl_0
+                Dim C As Object = Me.parentContainer
                 C.close()
             ElseIf Adt = ModeButton.Maximize Then
                 Me.Size = New Size(20, 20)
                 If paso = 0 Then
-                    ConWITH = Me.containerControl_0.Width
-                    ConHETH = Me.containerControl_0.Height
-                    ConLocationX = Me.containerControl_0.Location.X
-                    ConLocationY = Me.containerControl_0.Location.Y
-                    Me.containerControl_0.Size = New System.Drawing.Size(My.Computer.Screen.Bounds.Width, My.Computer.Screen.Bounds.Height)
-                    Me.containerControl_0.Location = New System.Drawing.Point(0, 0)
+                    ConWITH = Me.parentContainer.Width
+                    ConHETH = Me.parentContainer.Height
+                    ConLocationX = Me.parentContainer.Location.X
+                    ConLocationY = Me.parentContainer.Location.Y
+                    Me.parentContainer.Size = New System.Drawing.Size(My.Computer.Screen.Bounds.Width, My.Computer.Screen.Bounds.Height)
+                    Me.parentContainer.Location = New System.Drawing.Point(0, 0)
                     paso = 1
                 Else
-                    Me.containerControl_0.Size = New System.Drawing.Size(ConWITH, ConHETH)
-                    Me.containerControl_0.Location = New System.Drawing.Point(ConLocationX, ConLocationY)
+                    Me.parentContainer.Size = New System.Drawing.Size(ConWITH, ConHETH)
+                    Me.parentContainer.Location = New System.Drawing.Point(ConLocationX, ConLocationY)
                     paso = 0
                 End If
             Else
                 Me.Size = New Size(20, 20)
                 Dim F As Form
-                F = CType(Me.containerControl_0, Form)
+                F = CType(Me.parentContainer, Form)
                 F.WindowState = System.Windows.Forms.FormWindowState.Minimized
             End If
         End If
@@ -366,13 +366,13 @@ Public Class UI_ButtonWindows
                 ' Windows slots are right-aligned 40 px apart, which matches the 40 px button
                 ' width. On an 800 px wide form, Close sits at x 760, Maximize at 720 and Minimize
                 ' at 680, all at y 0.
-                Me.Location = New Point(containerControl_0.Width - 40, 0)
+                Me.Location = New Point(parentContainer.Width - 40, 0)
             ElseIf Adt = ModeButton.Maximize Then
                 Me.BackgroundImage = MaxPrimer
-                Me.Location = New Point(containerControl_0.Width - 80, 0)
+                Me.Location = New Point(parentContainer.Width - 80, 0)
             ElseIf Adt = ModeButton.Minimize Then
                 Me.BackgroundImage = Minimiza
-                Me.Location = New Point(containerControl_0.Width - 120, 0)
+                Me.Location = New Point(parentContainer.Width - 120, 0)
             Else
                 ' Null mode gets the Close image but keeps whatever place it already has.
                 Me.BackgroundImage = CloseRed
