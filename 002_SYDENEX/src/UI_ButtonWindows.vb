@@ -17,8 +17,8 @@ Public Class UI_ButtonWindows
     ''' Container width, height and position saved just before a manual maximize and used to restore
     ''' it.
     ''' </summary>
-    Private ConWITH As Integer
-    Private ConHETH As Integer
+    Private ConWidth As Integer
+    Private ConHeight As Integer
     Private ConLocationX As Integer
     Private ConLocationY As Integer
     Public Enum EstiloDeButton As Integer
@@ -294,11 +294,11 @@ Public Class UI_ButtonWindows
                 C.close()
             ElseIf Adt = ModeButton.Maximize Then
                 ' paso 0 means the form is at its own size and the saved bounds are not in use.
-                ' paso 1 means it fills the screen, and ConWITH, ConHETH, ConLocationX and
+                ' paso 1 means it fills the screen, and ConWidth, ConHeight, ConLocationX and
                 ' ConLocationY hold the size and place to return to.
                 If paso = 0 Then
-                    ConWITH = Me.parentContainer.Width
-                    ConHETH = Me.parentContainer.Height
+                    ConWidth = Me.parentContainer.Width
+                    ConHeight = Me.parentContainer.Height
                     ConLocationX = Me.parentContainer.Location.X
                     ConLocationY = Me.parentContainer.Location.Y
                     ' Grows the container to the full bounds of the primary screen at (0, 0)
@@ -312,7 +312,7 @@ Public Class UI_ButtonWindows
                     Me.BackgroundImage = MaxPrimer
                     ' Restores from the values saved by the previous maximize click. paso ensures
                     ' they were written before this branch can run.
-                    Me.parentContainer.Size = New System.Drawing.Size(ConWITH, ConHETH)
+                    Me.parentContainer.Size = New System.Drawing.Size(ConWidth, ConHeight)
                     Me.parentContainer.Location = New System.Drawing.Point(ConLocationX, ConLocationY)
                     paso = 0
                 End If
@@ -331,15 +331,15 @@ Public Class UI_ButtonWindows
             ElseIf Adt = ModeButton.Maximize Then
                 Me.Size = New Size(20, 20)
                 If paso = 0 Then
-                    ConWITH = Me.parentContainer.Width
-                    ConHETH = Me.parentContainer.Height
+                    ConWidth = Me.parentContainer.Width
+                    ConHeight = Me.parentContainer.Height
                     ConLocationX = Me.parentContainer.Location.X
                     ConLocationY = Me.parentContainer.Location.Y
                     Me.parentContainer.Size = New System.Drawing.Size(My.Computer.Screen.Bounds.Width, My.Computer.Screen.Bounds.Height)
                     Me.parentContainer.Location = New System.Drawing.Point(0, 0)
                     paso = 1
                 Else
-                    Me.parentContainer.Size = New System.Drawing.Size(ConWITH, ConHETH)
+                    Me.parentContainer.Size = New System.Drawing.Size(ConWidth, ConHeight)
                     Me.parentContainer.Location = New System.Drawing.Point(ConLocationX, ConLocationY)
                     paso = 0
                 End If
