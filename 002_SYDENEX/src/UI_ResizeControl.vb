@@ -32,15 +32,15 @@ Public Class UI_ResizeControl
             Helpers.InitialiceComponentt()
         End Set
     End Property
-    Private _useGradientBackground As Boolean = False
+    Private _useTransparentBackground As Boolean = False
 
     <DefaultValue(False)>
     Public Property UseTransfarantBackground As Boolean
         Get
-            Return _useGradientBackground
+            Return _useTransparentBackground
         End Get
         Set(ByVal value As Boolean)
-            _useGradientBackground = value
+            _useTransparentBackground = value
             Invalidate()
         End Set
     End Property
@@ -79,7 +79,7 @@ Public Class UI_ResizeControl
         Dim canvas As Graphics
         Dim buffer As Bitmap
         MyBase.OnPaintBackground(e)
-        If _useGradientBackground Then
+        If _useTransparentBackground Then
             With e.Graphics
                 .SmoothingMode = SmoothingMode.AntiAlias
                 .PixelOffsetMode = PixelOffsetMode.HighQuality
@@ -90,7 +90,7 @@ Public Class UI_ResizeControl
                 Dim index As Int32 = Parent.Controls.GetChildIndex(Me)
                 Dim startIndex As Int32 = Parent.Controls.Count - 1
                 Dim pindex As Int32 = index + 1
-                If _useGradientBackground Then
+                If _useTransparentBackground Then
                     If Parent IsNot Nothing Then
                         Try
                             Using bmp As New Bitmap(Parent.Width, Parent.Height)
@@ -118,7 +118,7 @@ Public Class UI_ResizeControl
                     Dim c As Control = Parent.Controls(i)
                     If c.Bounds.IntersectsWith(Bounds) Then
                         If (Not c.Width) = 0 Then
-                            If _useGradientBackground Then
+                            If _useTransparentBackground Then
                                 If Parent IsNot Nothing Then
                                     Try
                                         Using bmp As New Bitmap(Parent.Width, Parent.Height)
