@@ -10,8 +10,8 @@ Public Class UI_Notification
 
     'POSIBLES VALORES Y ATRIBUTOS CONSTRUTOR
     Dim Inicio As Boolean = False
-    Dim So As Boolean = True
-    Dim IMag As Boolean = True
+    Dim EnabledSound As Boolean = True
+    Dim VisibleImage As Boolean = True
     Dim ColorBack As Color = Color.FromArgb(226, 226, 226)
     Dim ImageColorBack As Color = Color.FromArgb(64, 64, 64)
     Dim TitleColor As Color = Color.FromArgb(243, 124, 1)
@@ -33,13 +33,13 @@ Public Class UI_Notification
     Sub New()
         ' The handler takes no arguments; Visual Basic's relaxed delegate conversion lets it
         ' handle Tick anyway.
-        AddHandler Time.Tick, AddressOf es
+        AddHandler Time.Tick, AddressOf Time_Tick
         ' The timer runs for the component's whole lifetime, polling Inicio on every tick rather
         ' than reacting in the EnabledNoti setter.
         Time.Start()
     End Sub
 
-    Private Sub es()
+    Private Sub Time_Tick()
 
         If Inicio = True Then
             ' A fresh Noti is built on every request, so property changes reach only notifications
@@ -50,8 +50,8 @@ Public Class UI_Notification
 
             ' Without an image the whole image panel is hidden, and the image, ellipse and image
             ' colour settings are not applied.
-            If IMag = False Then
-                Noti.Panel1.Visible = IMag
+            If VisibleImage = False Then
+                Noti.Panel1.Visible = VisibleImage
             Else
                 Noti.UI_CustomPictureBox1.Image = Imagen
                 Noti.UI_CustomPictureBox1.Elipse = eli
@@ -68,18 +68,18 @@ Public Class UI_Notification
 
             Noti.Label2.ForeColor = TextColor
             Noti.Label2.Text = Texto2
-            ' GH is in milliseconds, as computed by the CloseInterval setter.
-            Noti.Timer1.Interval = GH
+            ' The CloseInterval setter computes it from the seconds given.
+            Noti.Timer1.Interval = IntervalCloseMs
 
             ' Only the four sun values play anything; any other value stays silent.
-            If So = True Then
-                If su = sun.Asterisk Then
+            If EnabledSound = True Then
+                If Sound = sun.Asterisk Then
                     My.Computer.Audio.PlaySystemSound(System.Media.SystemSounds.Asterisk)
-                ElseIf su = sun.Beep Then
+                ElseIf Sound = sun.Beep Then
                     My.Computer.Audio.PlaySystemSound(System.Media.SystemSounds.Beep)
-                ElseIf su = sun.Exclamation Then
+                ElseIf Sound = sun.Exclamation Then
                     My.Computer.Audio.PlaySystemSound(System.Media.SystemSounds.Exclamation)
-                ElseIf su = sun.Hand Then
+                ElseIf Sound = sun.Hand Then
                     My.Computer.Audio.PlaySystemSound(System.Media.SystemSounds.Hand)
                 End If
 
@@ -150,10 +150,10 @@ Description("Text color")>
    Description("True the image is visible")>
     Property ImageVisible() As Boolean
         Get
-            Return IMag
+            Return VisibleImage
         End Get
         Set(ByVal value As Boolean)
-            IMag = value
+            VisibleImage = value
         End Set
     End Property
     ''' <summary>
@@ -181,17 +181,17 @@ Description("Text color")>
 
         Hand
     End Enum
-    Dim su As sun = sun.Asterisk
+    Dim Sound As sun = sun.Asterisk
 
     <Browsable(True),
 Category("Controls UI Properties"),
 Description("kind of sound")>
     Property TypeSound() As sun
         Get
-            Return su
+            Return Sound
         End Get
         Set(ByVal value As sun)
-            su = value
+            Sound = value
         End Set
     End Property
 
@@ -239,13 +239,13 @@ Description("Interval at which the notification is closed, the value cannot be g
 
             ' Converts seconds to milliseconds. For example, 5 becomes 5000 and the capped 100
             ' becomes 100000.
-            GH = CInt(Val(value * 1000))
+            IntervalCloseMs = CInt(Val(value * 1000))
         End Set
     End Property
     ''' <summary>
     ''' Holds the close interval in milliseconds: 5 seconds until CloseInterval is set.
     ''' </summary>
-    Dim GH As Integer = 5000
+    Dim IntervalCloseMs As Integer = 5000
     <Browsable(True),
     Category("Controls UI Properties"),
 Description("Changes the image")>
@@ -289,10 +289,10 @@ Description("Background color of the notification")>
 Description("Sound for notification")>
     Property SoundEnabled() As Boolean
         Get
-            Return So
+            Return EnabledSound
         End Get
         Set(ByVal value As Boolean)
-            So = value
+            EnabledSound = value
         End Set
     End Property
 
