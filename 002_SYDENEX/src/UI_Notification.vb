@@ -239,7 +239,7 @@ Description("Interval at which the notification is closed, the value cannot be g
 
             ' Converts seconds to milliseconds. For example, 5 becomes 5000 and the capped 100
             ' becomes 100000.
-            IntervalCloseMs = CInt(Val(value * 1000))
+            IntervalCloseMs = value * 1000
         End Set
     End Property
     ''' <summary>
