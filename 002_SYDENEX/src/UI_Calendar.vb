@@ -214,17 +214,17 @@ Public Class UI_Calendar
             Refresh()
         End Set
     End Property
-    Dim FGH As Boolean = True
+    Dim _ButtonTextFormat As Boolean = True
     ''' <summary>
     ''' When True, current- and next-month day numbers are zero-padded to two digits, so "7" becomes
     ''' "07".
     ''' </summary>
     <Category("Appearance Calendar"), Description("")> Public Property ButtonTextFormat() As Boolean
         Get
-            Return FGH
+            Return _ButtonTextFormat
         End Get
         Set(ByVal Value As Boolean)
-            FGH = Value
+            _ButtonTextFormat = Value
             PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
@@ -315,10 +315,10 @@ Public Class UI_Calendar
     ''' </summary>
     <Category("Appearance Calendar")> Public Property ButtonDay() As Color
         Get
-            Return _Button
+            Return _ButtonDay
         End Get
         Set(ByVal Value As Color)
-            _Button = Value
+            _ButtonDay = Value
             Me.Refresh()
             PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
@@ -350,7 +350,7 @@ Public Class UI_Calendar
             ConstructorDiasBotones()
         End Set
     End Property
-    Private _Button As Color = Color.FromArgb(50, 0, 0, 0)
+    Private _ButtonDay As Color = Color.FromArgb(50, 0, 0, 0)
     Private _ButtonRadius As Integer = 5
     Private _BarraMovimientoTextColor As Color = Color.White
     <Category("Appearance Calendar")> Public Property TitleForeColor() As Color
@@ -375,13 +375,13 @@ Public Class UI_Calendar
             Me.Refresh()
         End Set
     End Property
-    Dim ButtonColapce As Boolean = True
+    Dim _ButtonCollapse As Boolean = True
     <Category("Appearance Calendar")> Public Property ButtonCollapse() As Boolean
         Get
-            Return ButtonColapce
+            Return _ButtonCollapse
         End Get
         Set(ByVal Value As Boolean)
-            ButtonColapce = Value
+            _ButtonCollapse = Value
             If Value = True Then
                 ButtonCollapce.Visible = True
             Else
@@ -523,23 +523,23 @@ Public Class UI_Calendar
         Text = 0
         Hour = 1
     End Enum
-    Private _TY As TextHora = TextHora.Text
+    Private _TitleFormat As TextHora = TextHora.Text
     <Category("Appearance Calendar")> Public Property TitleFormat As TextHora
         Get
-            Return _TY
+            Return _TitleFormat
         End Get
         Set(ByVal value As TextHora)
-            _TY = value
+            _TitleFormat = value
             Refresh()
         End Set
     End Property
-    Private _BOO As Boolean = True
+    Private _MoveCalendar As Boolean = True
     <Category("Appearance Calendar")> Public Property MoveCalendar As Boolean
         Get
-            Return _BOO
+            Return _MoveCalendar
         End Get
         Set(ByVal value As Boolean)
-            _BOO = value
+            _MoveCalendar = value
             Refresh()
         End Set
     End Property
@@ -572,7 +572,7 @@ Public Class UI_Calendar
         ' Runs when the left button is pressed on the bar, and only while MoveCalendar is True.
         ' Handle is this control's own window handle.
         AddHandler BarraMovimiento.MouseDown, Sub(sender As Object, e As MouseEventArgs)
-                                                  If _BOO = True And e.Button = MouseButtons.Left Then
+                                                  If _MoveCalendar = True And e.Button = MouseButtons.Left Then
                                                       ReleaseCapture()
                                                       SendMessage(Handle, 274, 61458, 0)
                                                   End If
@@ -767,13 +767,13 @@ Public Class UI_Calendar
             BotonDia.BackColor = Color.Transparent
             BotonDia.ForeColor = _DiaMes
             ' Only the day number is compared with today, so any current-month cell showing
-            ' Now.Day gets the _Button background.
+            ' Now.Day gets the _ButtonDay background.
             If MesAnteriorTextoInicio = Now.Day Then
-                BotonDia.BackColor = _Button
+                BotonDia.BackColor = _ButtonDay
             End If
             BotonDia.FlatAppearance.MouseDownBackColor = _ButtonDownColor
             BotonDia.FlatAppearance.MouseOverBackColor = _ButtonOverColor
-            If FGH = True Then
+            If _ButtonTextFormat = True Then
                 If MesAnteriorTextoInicio.Length = 2 Then
                     BotonDia.Text = MesAnteriorTextoInicio
                 Else
@@ -805,7 +805,7 @@ Public Class UI_Calendar
             BotonDia.FlatAppearance.MouseOverBackColor = _ButtonOverColor
             ' Next-month cells follow the same padding rule as the current month. Previous-month
             ' cells above are never padded.
-            If FGH = True Then
+            If _ButtonTextFormat = True Then
                 If MesAnterior.Length = 2 Then
                     BotonDia.Text = MesAnterior
                 Else
