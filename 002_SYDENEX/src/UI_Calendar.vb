@@ -1132,13 +1132,13 @@ Public Class UI_Calendar
         End If
     End Sub
     ''' <summary>
-    ''' ani is the animation frame, 0 to 6, and FX and FY keep the expanded size. GHY is False while
-    ''' collapsed, which turns off the minimum size in Calendar_Resize.
+    ''' ani is the animation frame, 0 to 6, and AnchoExpandido and AltoExpandido keep the expanded
+    ''' size. Expandido is False while collapsed, which turns off the minimum size in Calendar_Resize.
     ''' </summary>
     Dim ani As Object = 0
-    Dim FX As Object = 0
-    Dim FY As Object = 0
-    Dim GHY As Boolean = True
+    Dim AnchoExpandido As Object = 0
+    Dim AltoExpandido As Object = 0
+    Dim Expandido As Boolean = True
     ''' <summary>
     ''' Runs every 30 ms once the collapse button is clicked, drawing one of seven chevron frames
     ''' per tick, so a full collapse or expand takes seven ticks, about 210 ms. Menu picks the
@@ -1160,10 +1160,10 @@ Public Class UI_Calendar
         Dim ancho As Integer = Val(ButtonCollapce.Height / 2)
         If Menu = 0 Then
             If ani = 0 Then
-                ' FX and FY record the expanded size on the first frame of a collapse. The last
+                ' The expanded size is recorded on the first frame of a collapse. The last
                 ' frame of an expand restores exactly this size.
-                FX = Me.Width
-                FY = Me.Height
+                AnchoExpandido = Me.Width
+                AltoExpandido = Me.Height
                 g.DrawLine(New Pen(_BarraMovimientoTextColor, 3), 10, 22, 21, 10)
                 g.DrawLine(New Pen(_BarraMovimientoTextColor, 3), ancho + 12, 22, 21, 10)
                 ani = 1
@@ -1195,9 +1195,9 @@ Public Class UI_Calendar
                 g.DrawLine(New Pen(_BarraMovimientoTextColor, 3), ancho + 12, 10, 21, 22)
                 ani = 0
                 Menu = 1
-                ' GHY goes False before the height drops below 320. Otherwise Calendar_Resize
+                ' Expandido goes False before the height drops below 320. Otherwise Calendar_Resize
                 ' would clamp the collapsed size straight back to its 240 × 320 minimum.
-                GHY = False
+                Expandido = False
                 BarraMovimiento.Text = Format(Now, "hh:mm:ss") & " " & am
                 BarraMovimiento.TextAlign = ContentAlignment.MiddleRight
                 ' Switching TitleFormat to Hour makes the one-second tick keep writing the clock
@@ -1243,13 +1243,13 @@ Public Class UI_Calendar
                 g.DrawLine(New Pen(_BarraMovimientoTextColor, 3), ancho + 12, 22, 21, 10)
                 ani = 0
                 Menu = 0
-                ' GHY returns to True before the stored size is restored, so the minimum clamp
+                ' Expandido returns to True before the stored size is restored, so the minimum clamp
                 ' applies again from this resize on.
-                GHY = True
+                Expandido = True
                 BarraMovimiento.Text = _text
                 BarraMovimiento.TextAlign = ContentAlignment.MiddleLeft
                 TitleFormat = TextHora.Text
-                Me.Size = New Size(FX, FY)
+                Me.Size = New Size(AnchoExpandido, AltoExpandido)
                 Tim.Stop()
             End If
         End If
@@ -1259,7 +1259,7 @@ Public Class UI_Calendar
         If iconoViejo IsNot Nothing Then iconoViejo.Dispose()
     End Sub
     Private Sub Calendar_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
-        If GHY = True Then
+        If Expandido = True Then
             ' Assigning Width or Height here raises Resize again from inside this handler. The
             ' nested call runs the rest of the layout with the clamped size.
             If Me.Width <= 240 Then
