@@ -726,8 +726,8 @@ Public Class UI_Calendar
         ' Previous-month cells count up to MesPasado. With Numero = 2 and MesPasado = 31, the loop
         ' runs three times and shows 29, 30 and 31.
         Dim MesAnteriorInicio As Integer = MesPasado - Numero
-        Dim MesAnteriorTextoInicio As String
-        Dim MesAnterior As String
+        Dim DiaMesActualTexto As String
+        Dim DiaMesSiguienteTexto As String
         For i As Integer = 0 To Numero
             BotonDia = New Button
             BotonDia.Cursor = Cursors.Hand
@@ -753,7 +753,7 @@ Public Class UI_Calendar
         Next
         ' The counter is a String so that Length can decide the zero padding. The "+ 1" below is
         ' numeric addition through implicit conversion, so "9" becomes "10".
-        MesAnteriorTextoInicio = 1
+        DiaMesActualTexto = 1
         For i As Integer = 0 To DiasDelMes - 1
             BotonDia = New Button
             BotonDia.Cursor = Cursors.Hand
@@ -768,26 +768,26 @@ Public Class UI_Calendar
             BotonDia.ForeColor = _DiaMes
             ' Only the day number is compared with today, so any current-month cell showing
             ' Now.Day gets the _ButtonDay background.
-            If MesAnteriorTextoInicio = Now.Day Then
+            If DiaMesActualTexto = Now.Day Then
                 BotonDia.BackColor = _ButtonDay
             End If
             BotonDia.FlatAppearance.MouseDownBackColor = _ButtonDownColor
             BotonDia.FlatAppearance.MouseOverBackColor = _ButtonOverColor
             If _ButtonTextFormat = True Then
-                If MesAnteriorTextoInicio.Length = 2 Then
-                    BotonDia.Text = MesAnteriorTextoInicio
+                If DiaMesActualTexto.Length = 2 Then
+                    BotonDia.Text = DiaMesActualTexto
                 Else
                     ' Here "+" joins two strings, so "7" becomes "07".
-                    BotonDia.Text = "0" + MesAnteriorTextoInicio
+                    BotonDia.Text = "0" + DiaMesActualTexto
                 End If
             Else
-                BotonDia.Text = MesAnteriorTextoInicio
+                BotonDia.Text = DiaMesActualTexto
             End If
             BotonDia.Font = FontBotones
             PanelBotones.Controls.Add(BotonDia)
-            MesAnteriorTextoInicio = MesAnteriorTextoInicio + 1
+            DiaMesActualTexto = DiaMesActualTexto + 1
         Next
-        MesAnterior = 1
+        DiaMesSiguienteTexto = 1
         ' The previous-month loop made Numero + 1 cells, so these fill the grid up to CantidadDias.
         For i As Integer = 0 To CantidadDias - DiasDelMes - Numero - 2
             BotonDia = New Button
@@ -806,17 +806,17 @@ Public Class UI_Calendar
             ' Next-month cells follow the same padding rule as the current month. Previous-month
             ' cells above are never padded.
             If _ButtonTextFormat = True Then
-                If MesAnterior.Length = 2 Then
-                    BotonDia.Text = MesAnterior
+                If DiaMesSiguienteTexto.Length = 2 Then
+                    BotonDia.Text = DiaMesSiguienteTexto
                 Else
-                    BotonDia.Text = "0" + MesAnterior
+                    BotonDia.Text = "0" + DiaMesSiguienteTexto
                 End If
             Else
-                BotonDia.Text = MesAnterior
+                BotonDia.Text = DiaMesSiguienteTexto
             End If
             BotonDia.Font = FontBotones
             PanelBotones.Controls.Add(BotonDia)
-            MesAnterior = MesAnterior + 1
+            DiaMesSiguienteTexto = DiaMesSiguienteTexto + 1
         Next
     End Sub
     ''' <summary>
