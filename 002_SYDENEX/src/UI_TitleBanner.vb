@@ -192,7 +192,7 @@ Public Class UI_TitleBanner
 
 #Region " TITILEBUNG "
     Dim Form As Form
-    Dim hjj As Panel
+    Dim dragPanel As Panel
 
     <DllImport("user32.DLL", EntryPoint:="ReleaseCapture")>
     Private Shared Sub ReleaseCapture()
@@ -203,7 +203,7 @@ Public Class UI_TitleBanner
     End Sub
 
     ''' <summary>
-    ''' Wired to MouseMove of the bar, the form, pic and hjj in ParentControl. It does nothing while
+    ''' Wired to MouseMove of the bar, the form, pic and dragPanel in ParentControl. It does nothing while
     ''' MoveActive is False, nor while the left button is up, when the move is only a hover. Form
     ''' must already be set, which ParentControl guarantees before it attaches this handler.
     ''' </summary>
@@ -241,7 +241,7 @@ Public Class UI_TitleBanner
 
     Private ConWITH, ConHETH, ConLocationX, ConLocationY As Integer
 
-    Private Forms As Boolean = True
+    Private AwaitingForm As Boolean = True
     Private parentContainer As ContainerControl
 
     ''' <summary>
@@ -298,11 +298,11 @@ Public Class UI_TitleBanner
         End Get
         Set(Value As ContainerControl)
 
-            ' Forms is True only until the first Form is assigned. After that this setter ignores
+            ' AwaitingForm is True only until the first Form is assigned. After that this setter ignores
             ' every later value, including Nothing, and parentContainer keeps that form. Any other
             ' value, such as a user control being designed or Nothing, has no frame to replace and
             ' is ignored.
-            If Forms = True And TypeOf Value Is Form Then
+            If AwaitingForm = True And TypeOf Value Is Form Then
                 parentContainer = Value
                 Form = parentContainer
                 ' The form's own frame is removed because this bar replaces it.
@@ -310,10 +310,10 @@ Public Class UI_TitleBanner
                 AddHandler MouseMove, AddressOf Wellera_Alvatra_UI_Desing
                 AddHandler Form.MouseMove, AddressOf Wellera_Alvatra_UI_Desing
                 AddHandler pic.MouseMove, AddressOf Wellera_Alvatra_UI_Desing
-                AddHandler hjj.MouseMove, AddressOf Wellera_Alvatra_UI_Desing
-                ' Double-clicking the bar area (hjj covers it) toggles between Maximized and
+                AddHandler dragPanel.MouseMove, AddressOf Wellera_Alvatra_UI_Desing
+                ' Double-clicking the bar area (dragPanel covers it) toggles between Maximized and
                 ' Normal. It respects MoveActive in the same way as dragging.
-                AddHandler hjj.MouseDoubleClick, Sub(sender As Object, e As MouseEventArgs)
+                AddHandler dragPanel.MouseDoubleClick, Sub(sender As Object, e As MouseEventArgs)
                                                      If _Active = True Then
                                                          If Form.WindowState = FormWindowState.Maximized Then
                                                              Form.WindowState = FormWindowState.Normal
@@ -324,12 +324,12 @@ Public Class UI_TitleBanner
                                                          End If
                                                      End If
                                                  End Sub
-                AddHandler hjj.MouseUp, Sub(sender As Object, e As MouseEventArgs)
+                AddHandler dragPanel.MouseUp, Sub(sender As Object, e As MouseEventArgs)
                                             timerWindows.Stop()
                                         End Sub
                 ' Cleared before the timer starts. Wellera_Alvatra_Desing_Software returns
                 ' immediately while this is still True.
-                Forms = False
+                AwaitingForm = False
                 ' panel lives in the form's controls, not in this bar's. It is shown only in the
                 ' Mac theme, and Dispose removes it again.
                 Form.Controls.Add(panel)
@@ -402,16 +402,16 @@ Public Class UI_TitleBanner
     Public Sub New()
 
         MyBase.BackColor = _BackColor
-        ' Inicial runs before hjj exists and does not touch it.
+        ' Inicial runs before dragPanel exists and does not touch it.
         Inicial()
 
-        ' hjj fills the whole bar and is added first. The buttons and pic are brought in front of
-        ' it below. Mouse events on the empty bar area reach hjj, which is why double-click and
+        ' dragPanel fills the whole bar and is added first. The buttons and pic are brought in front of
+        ' it below. Mouse events on the empty bar area reach dragPanel, which is why double-click and
         ' drag are wired to it.
-        hjj = New Panel
-        hjj.Dock = DockStyle.Fill
-        hjj.BackColor = Color.Transparent
-        MyBase.Controls.Add(hjj)
+        dragPanel = New Panel
+        dragPanel.Dock = DockStyle.Fill
+        dragPanel.BackColor = Color.Transparent
+        MyBase.Controls.Add(dragPanel)
 
         Font = fonts.Roboto_Medium15
         Dock = DockStyle.Top
@@ -420,7 +420,7 @@ Public Class UI_TitleBanner
         TextAlign = ContentAlignment.TopLeft
 
         MyBase.Controls.Add(MinimizeButton)
-        ' Each BringToFront puts the control above hjj so it stays clickable.
+        ' Each BringToFront puts the control above dragPanel so it stays clickable.
         MinimizeButton.BringToFront()
         MyBase.Controls.Add(MeximizeButton)
         MeximizeButton.BringToFront()
@@ -611,7 +611,7 @@ Public Class UI_TitleBanner
     Public Sub Wellera_Alvatra_Desing_Software()
         ' Returns until ParentControl has been assigned, because Form and parentContainer are
         ' Nothing before that.
-        If Forms = True Then Exit Sub
+        If AwaitingForm = True Then Exit Sub
         ' Copying the form's title into the bar each tick means a change made on the form appears
         ' here within 200 ms.
         MyBase.Text = Form.Text
