@@ -190,7 +190,7 @@ Public Class UI_TitleBanner
     End Sub
 #End Region
 
-#Region " TITILEBUNG "
+#Region " Title Bar "
     Dim Form As Form
     Dim dragPanel As Panel
 
