@@ -376,8 +376,7 @@ Public Class UI_CustomDateTimePicker
         If Height < 20 Then Exit Sub
         TB.Width = Width - 7
         TB.Location = New Point(4, Height - TB.Height)
-        Dim f As New Font(Font.FontFamily, Height - 14, Font.Style)
-        Font = f
+        Font = New Font(Font.FontFamily, Height - 14, Font.Style)
         _Con.Size = New Size(Width, Height)
         MyBase.OnResize(e)
     End Sub
