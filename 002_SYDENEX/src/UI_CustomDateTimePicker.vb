@@ -17,7 +17,7 @@ Public Class UI_CustomDateTimePicker
     Dim StringColor As Color
     Dim DisabledBGColor As Color = ColorTranslator.FromHtml("#b0b2b5")
     Dim TB As DateTimePicker
-    Private _Con As Control
+    Private _Overlay As Control
     Private Lab As Label
     Dim HeSize As Integer = 30
     Dim LS As Integer = 3
@@ -291,16 +291,16 @@ Public Class UI_CustomDateTimePicker
         ' the F4 key that opens its calendar.
         TB.SendToBack()
         MyBase.BackColor = Color.Transparent
-        _Con = New Control
+        _Overlay = New Control
         Size = New Size(250, 22)
 
         ' Clicks land on the overlay, so they are forwarded: the hidden picker gets focus and F4,
         ' the key that opens a DateTimePicker drop-down.
-        AddHandler _Con.Click, Sub()
+        AddHandler _Overlay.Click, Sub()
                                    Me.TB.Focus()
                                    TB.WindowTarget.OnMessage(Message.Create(TB.Handle, &H100, New IntPtr(Keys.F4), IntPtr.Zero))
                                End Sub
-        AddHandler _Con.Paint, Sub(sender As Object, e As PaintEventArgs)
+        AddHandler _Overlay.Paint, Sub(sender As Object, e As PaintEventArgs)
                                    Dim g As Graphics = e.Graphics
 
 
@@ -330,11 +330,11 @@ Public Class UI_CustomDateTimePicker
                                    g.SetClip(_baseRegion, CombineMode.Replace)
                                    ' With Height 22 the font is 8 pt, so the text top is 11 - 6 =
                                    ' 5.
-                                   g.DrawString(TB.Text, Font, New SolidBrush(TColor), 7, _Con.Height / 2 - Val(Font.Size - 2))
+                                   g.DrawString(TB.Text, Font, New SolidBrush(TColor), 7, _Overlay.Height / 2 - Val(Font.Size - 2))
 
                                    ' Storing the shown text here lets the timer below detect when
                                    ' the picker's text changes.
-                                   _Con.Text = TB.Text
+                                   _Overlay.Text = TB.Text
                                    MyBase.Text = TB.Text
 
 
@@ -349,8 +349,8 @@ Public Class UI_CustomDateTimePicker
                                    g.FillPolygon(Bfill, ArrowPoints, FillMode.Alternate)
 
                                End Sub
-        Me.Controls.Add(_Con)
-        _Con.BringToFront()
+        Me.Controls.Add(_Overlay)
+        _Overlay.BringToFront()
 
 
         ' Polls every 100 ms and repaints the overlay only when the picker's text differs from
@@ -358,7 +358,7 @@ Public Class UI_CustomDateTimePicker
         Dim t As New Timer
         t.Interval = 100
         AddHandler t.Tick, Sub()
-                               If Not _Con.Text = TB.Text Then _Con.Refresh()
+                               If Not _Overlay.Text = TB.Text Then _Overlay.Refresh()
                            End Sub
         t.Start()
     End Sub
@@ -377,7 +377,7 @@ Public Class UI_CustomDateTimePicker
         TB.Width = Width - 7
         TB.Location = New Point(4, Height - TB.Height)
         Font = New Font(Font.FontFamily, Height - 14, Font.Style)
-        _Con.Size = New Size(Width, Height)
+        _Overlay.Size = New Size(Width, Height)
         MyBase.OnResize(e)
     End Sub
 End Class
