@@ -12,7 +12,7 @@ Class Graphic
         Dim Bmp As New Bitmap(_Image)
         For y As Integer = 0 To Bmp.Height - 1
             For x As Integer = 0 To Bmp.Width - 1
-                If Not isTransparent(Bmp.GetPixel(x, y)) Then
+                If Not isBlack(Bmp.GetPixel(x, y)) Then
                     Bmp.SetPixel(x, y, Replace)
                 End If
             Next
@@ -24,7 +24,7 @@ Class Graphic
 
         For y As Integer = 0 To Bmp.Height - 1
             For x As Integer = 0 To Bmp.Width - 1
-                If Not isTransparent(Bmp.GetPixel(x, y)) Then
+                If Not isBlack(Bmp.GetPixel(x, y)) Then
                     Bmp.SetPixel(x, y, Replace)
                 End If
             Next
@@ -50,34 +50,34 @@ Class Graphic
                 block(3) = bmp.GetPixel(x + 1, y + 1)
 
                 If block(1) = block(2) Then
-                    If Not isTransparent(block(1)) Then
+                    If Not isBlack(block(1)) Then
 
-                        If isTransparent(block(0)) Then
+                        If isBlack(block(0)) Then
                             Coordinates.Add(New Integer() {x, y})
                         End If
                     End If
                 End If
                 If block(0) = block(3) Then
-                    If Not isTransparent(block(0)) Then
+                    If Not isBlack(block(0)) Then
 
-                        If isTransparent(block(2)) Then
+                        If isBlack(block(2)) Then
                             Coordinates.Add(New Integer() {x, y + 1})
                         End If
                     End If
                 End If
                 If block(0) = block(3) Then
-                    If Not isTransparent(block(0)) Then
+                    If Not isBlack(block(0)) Then
 
-                        If isTransparent(block(1)) Then
+                        If isBlack(block(1)) Then
                             Coordinates.Add(New Integer() {x + 1, y})
                         End If
                     End If
                 End If
 
                 If block(1) = block(2) Then
-                    If Not isTransparent(block(1)) Then
+                    If Not isBlack(block(1)) Then
 
-                        If isTransparent(block(3)) Then
+                        If isBlack(block(3)) Then
                             Coordinates.Add(New Integer() {x + 1, y + 1})
                         End If
                     End If
@@ -100,10 +100,10 @@ Class Graphic
         Return Color.FromArgb((CInt(col1.R) + col2.R) / 2, (CInt(col1.G) + col2.G) / 2, (CInt(col1.B) + col2.B) / 2)
     End Function
     ''' <summary>
-    ''' Only pure black counts, and alpha is ignored. A fully transparent pixel that is not black is
-    ''' treated as opaque.
+    ''' True only for RGB 0,0,0. Alpha is ignored, so a fully transparent pixel that is not black
+    ''' gives False.
     ''' </summary>
-    Private Shared Function isTransparent(col As Color) As Boolean
+    Private Shared Function isBlack(col As Color) As Boolean
         If col.R = 0 Then
             If col.G = 0 Then
                 If col.B = 0 Then
