@@ -16,14 +16,14 @@ Public Class UI_DragForm
     Public Const WM_NCLBUTTONDOWN = &HA1
     Public Const HT_CAPTION = &H2
 
-    Private Est As Boolean = True
+    Private Activo As Boolean = True
     <Category("Controls UI Properties"), Description("Pausa el evento"), Browsable(True)> _
     Public Property Enabled() As Boolean
         Get
-            Return Est
+            Return Activo
         End Get
         Set(ByVal value As Boolean)
-            Est = value
+            Activo = value
             Call Helpers.InitialiceComponentt()
         End Set
     End Property
@@ -90,7 +90,7 @@ Public Class UI_DragForm
         Try
             ' Enabled is read on every event, so turning it off stops dragging without unhooking
             ' any handlers. Only the left button drags: a move with no button pressed is a hover.
-            If Est = True And e.Button = System.Windows.Forms.MouseButtons.Left Then
+            If Activo = True And e.Button = System.Windows.Forms.MouseButtons.Left Then
                 ' Mouse capture is released before the message below starts the move. Errors, such
                 ' as Form never having been set, are swallowed and nothing moves.
                 ReleaseCapture()
