@@ -214,17 +214,17 @@ Public Class UI_Calendar
             Refresh()
         End Set
     End Property
-    Dim FGH As Boolean = True
+    Dim _ButtonTextFormat As Boolean = True
     ''' <summary>
     ''' When True, current- and next-month day numbers are zero-padded to two digits, so "7" becomes
     ''' "07".
     ''' </summary>
     <Category("Appearance Calendar"), Description("")> Public Property ButtonTextFormat() As Boolean
         Get
-            Return FGH
+            Return _ButtonTextFormat
         End Get
         Set(ByVal Value As Boolean)
-            FGH = Value
+            _ButtonTextFormat = Value
             PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
             ConstructorDiasBotones()
@@ -315,10 +315,10 @@ Public Class UI_Calendar
     ''' </summary>
     <Category("Appearance Calendar")> Public Property ButtonDay() As Color
         Get
-            Return _Button
+            Return _ButtonDay
         End Get
         Set(ByVal Value As Color)
-            _Button = Value
+            _ButtonDay = Value
             Me.Refresh()
             PanelBotones.Controls.Cast(Of Control).ToList.ForEach(Sub(b) b.Dispose())
             PanelBotones.Controls.Clear()
@@ -350,7 +350,7 @@ Public Class UI_Calendar
             ConstructorDiasBotones()
         End Set
     End Property
-    Private _Button As Color = Color.FromArgb(50, 0, 0, 0)
+    Private _ButtonDay As Color = Color.FromArgb(50, 0, 0, 0)
     Private _ButtonRadius As Integer = 5
     Private _BarraMovimientoTextColor As Color = Color.White
     <Category("Appearance Calendar")> Public Property TitleForeColor() As Color
@@ -375,13 +375,13 @@ Public Class UI_Calendar
             Me.Refresh()
         End Set
     End Property
-    Dim ButtonColapce As Boolean = True
+    Dim _ButtonCollapse As Boolean = True
     <Category("Appearance Calendar")> Public Property ButtonCollapse() As Boolean
         Get
-            Return ButtonColapce
+            Return _ButtonCollapse
         End Get
         Set(ByVal Value As Boolean)
-            ButtonColapce = Value
+            _ButtonCollapse = Value
             If Value = True Then
                 ButtonCollapce.Visible = True
             Else
@@ -523,23 +523,23 @@ Public Class UI_Calendar
         Text = 0
         Hour = 1
     End Enum
-    Private _TY As TextHora = TextHora.Text
+    Private _TitleFormat As TextHora = TextHora.Text
     <Category("Appearance Calendar")> Public Property TitleFormat As TextHora
         Get
-            Return _TY
+            Return _TitleFormat
         End Get
         Set(ByVal value As TextHora)
-            _TY = value
+            _TitleFormat = value
             Refresh()
         End Set
     End Property
-    Private _BOO As Boolean = True
+    Private _MoveCalendar As Boolean = True
     <Category("Appearance Calendar")> Public Property MoveCalendar As Boolean
         Get
-            Return _BOO
+            Return _MoveCalendar
         End Get
         Set(ByVal value As Boolean)
-            _BOO = value
+            _MoveCalendar = value
             Refresh()
         End Set
     End Property
@@ -572,7 +572,7 @@ Public Class UI_Calendar
         ' Runs when the left button is pressed on the bar, and only while MoveCalendar is True.
         ' Handle is this control's own window handle.
         AddHandler BarraMovimiento.MouseDown, Sub(sender As Object, e As MouseEventArgs)
-                                                  If _BOO = True And e.Button = MouseButtons.Left Then
+                                                  If _MoveCalendar = True And e.Button = MouseButtons.Left Then
                                                       ReleaseCapture()
                                                       SendMessage(Handle, 274, 61458, 0)
                                                   End If
@@ -726,8 +726,8 @@ Public Class UI_Calendar
         ' Previous-month cells count up to MesPasado. With Numero = 2 and MesPasado = 31, the loop
         ' runs three times and shows 29, 30 and 31.
         Dim MesAnteriorInicio As Integer = MesPasado - Numero
-        Dim MesAnteriorTextoInicio As String
-        Dim MesAnterior As String
+        Dim DiaMesActualTexto As String
+        Dim DiaMesSiguienteTexto As String
         For i As Integer = 0 To Numero
             BotonDia = New Button
             BotonDia.Cursor = Cursors.Hand
@@ -753,7 +753,7 @@ Public Class UI_Calendar
         Next
         ' The counter is a String so that Length can decide the zero padding. The "+ 1" below is
         ' numeric addition through implicit conversion, so "9" becomes "10".
-        MesAnteriorTextoInicio = 1
+        DiaMesActualTexto = 1
         For i As Integer = 0 To DiasDelMes - 1
             BotonDia = New Button
             BotonDia.Cursor = Cursors.Hand
@@ -767,27 +767,27 @@ Public Class UI_Calendar
             BotonDia.BackColor = Color.Transparent
             BotonDia.ForeColor = _DiaMes
             ' Only the day number is compared with today, so any current-month cell showing
-            ' Now.Day gets the _Button background.
-            If MesAnteriorTextoInicio = Now.Day Then
-                BotonDia.BackColor = _Button
+            ' Now.Day gets the _ButtonDay background.
+            If DiaMesActualTexto = Now.Day Then
+                BotonDia.BackColor = _ButtonDay
             End If
             BotonDia.FlatAppearance.MouseDownBackColor = _ButtonDownColor
             BotonDia.FlatAppearance.MouseOverBackColor = _ButtonOverColor
-            If FGH = True Then
-                If MesAnteriorTextoInicio.Length = 2 Then
-                    BotonDia.Text = MesAnteriorTextoInicio
+            If _ButtonTextFormat = True Then
+                If DiaMesActualTexto.Length = 2 Then
+                    BotonDia.Text = DiaMesActualTexto
                 Else
                     ' Here "+" joins two strings, so "7" becomes "07".
-                    BotonDia.Text = "0" + MesAnteriorTextoInicio
+                    BotonDia.Text = "0" + DiaMesActualTexto
                 End If
             Else
-                BotonDia.Text = MesAnteriorTextoInicio
+                BotonDia.Text = DiaMesActualTexto
             End If
             BotonDia.Font = FontBotones
             PanelBotones.Controls.Add(BotonDia)
-            MesAnteriorTextoInicio = MesAnteriorTextoInicio + 1
+            DiaMesActualTexto = DiaMesActualTexto + 1
         Next
-        MesAnterior = 1
+        DiaMesSiguienteTexto = 1
         ' The previous-month loop made Numero + 1 cells, so these fill the grid up to CantidadDias.
         For i As Integer = 0 To CantidadDias - DiasDelMes - Numero - 2
             BotonDia = New Button
@@ -805,18 +805,18 @@ Public Class UI_Calendar
             BotonDia.FlatAppearance.MouseOverBackColor = _ButtonOverColor
             ' Next-month cells follow the same padding rule as the current month. Previous-month
             ' cells above are never padded.
-            If FGH = True Then
-                If MesAnterior.Length = 2 Then
-                    BotonDia.Text = MesAnterior
+            If _ButtonTextFormat = True Then
+                If DiaMesSiguienteTexto.Length = 2 Then
+                    BotonDia.Text = DiaMesSiguienteTexto
                 Else
-                    BotonDia.Text = "0" + MesAnterior
+                    BotonDia.Text = "0" + DiaMesSiguienteTexto
                 End If
             Else
-                BotonDia.Text = MesAnterior
+                BotonDia.Text = DiaMesSiguienteTexto
             End If
             BotonDia.Font = FontBotones
             PanelBotones.Controls.Add(BotonDia)
-            MesAnterior = MesAnterior + 1
+            DiaMesSiguienteTexto = DiaMesSiguienteTexto + 1
         Next
     End Sub
     ''' <summary>
@@ -1132,13 +1132,13 @@ Public Class UI_Calendar
         End If
     End Sub
     ''' <summary>
-    ''' ani is the animation frame, 0 to 6, and FX and FY keep the expanded size. GHY is False while
-    ''' collapsed, which turns off the minimum size in Calendar_Resize.
+    ''' ani is the animation frame, 0 to 6, and AnchoExpandido and AltoExpandido keep the expanded
+    ''' size. Expandido is False while collapsed, which turns off the minimum size in Calendar_Resize.
     ''' </summary>
     Dim ani As Object = 0
-    Dim FX As Object = 0
-    Dim FY As Object = 0
-    Dim GHY As Boolean = True
+    Dim AnchoExpandido As Object = 0
+    Dim AltoExpandido As Object = 0
+    Dim Expandido As Boolean = True
     ''' <summary>
     ''' Runs every 30 ms once the collapse button is clicked, drawing one of seven chevron frames
     ''' per tick, so a full collapse or expand takes seven ticks, about 210 ms. Menu picks the
@@ -1160,10 +1160,10 @@ Public Class UI_Calendar
         Dim ancho As Integer = Val(ButtonCollapce.Height / 2)
         If Menu = 0 Then
             If ani = 0 Then
-                ' FX and FY record the expanded size on the first frame of a collapse. The last
+                ' The expanded size is recorded on the first frame of a collapse. The last
                 ' frame of an expand restores exactly this size.
-                FX = Me.Width
-                FY = Me.Height
+                AnchoExpandido = Me.Width
+                AltoExpandido = Me.Height
                 g.DrawLine(New Pen(_BarraMovimientoTextColor, 3), 10, 22, 21, 10)
                 g.DrawLine(New Pen(_BarraMovimientoTextColor, 3), ancho + 12, 22, 21, 10)
                 ani = 1
@@ -1195,9 +1195,9 @@ Public Class UI_Calendar
                 g.DrawLine(New Pen(_BarraMovimientoTextColor, 3), ancho + 12, 10, 21, 22)
                 ani = 0
                 Menu = 1
-                ' GHY goes False before the height drops below 320. Otherwise Calendar_Resize
+                ' Expandido goes False before the height drops below 320. Otherwise Calendar_Resize
                 ' would clamp the collapsed size straight back to its 240 × 320 minimum.
-                GHY = False
+                Expandido = False
                 BarraMovimiento.Text = Format(Now, "hh:mm:ss") & " " & am
                 BarraMovimiento.TextAlign = ContentAlignment.MiddleRight
                 ' Switching TitleFormat to Hour makes the one-second tick keep writing the clock
@@ -1243,13 +1243,13 @@ Public Class UI_Calendar
                 g.DrawLine(New Pen(_BarraMovimientoTextColor, 3), ancho + 12, 22, 21, 10)
                 ani = 0
                 Menu = 0
-                ' GHY returns to True before the stored size is restored, so the minimum clamp
+                ' Expandido returns to True before the stored size is restored, so the minimum clamp
                 ' applies again from this resize on.
-                GHY = True
+                Expandido = True
                 BarraMovimiento.Text = _text
                 BarraMovimiento.TextAlign = ContentAlignment.MiddleLeft
                 TitleFormat = TextHora.Text
-                Me.Size = New Size(FX, FY)
+                Me.Size = New Size(AnchoExpandido, AltoExpandido)
                 Tim.Stop()
             End If
         End If
@@ -1259,7 +1259,7 @@ Public Class UI_Calendar
         If iconoViejo IsNot Nothing Then iconoViejo.Dispose()
     End Sub
     Private Sub Calendar_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
-        If GHY = True Then
+        If Expandido = True Then
             ' Assigning Width or Height here raises Resize again from inside this handler. The
             ' nested call runs the rest of the layout with the clamped size.
             If Me.Width <= 240 Then

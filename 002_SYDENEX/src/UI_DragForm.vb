@@ -9,21 +9,21 @@ Public Class UI_DragForm
 
     Dim Form As Form
 
-    Private containerControl_0 As System.Windows.Forms.ContainerControl
+    Private parentContainer As System.Windows.Forms.ContainerControl
 
     Private Declare Sub ReleaseCapture Lib "user32.DLL" ()
     Private Declare Sub SendMessage Lib "user32.DLL" (ByVal hWnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer)
     Public Const WM_NCLBUTTONDOWN = &HA1
     Public Const HT_CAPTION = &H2
 
-    Private Est As Boolean = True
+    Private Activo As Boolean = True
     <Category("Controls UI Properties"), Description("Pausa el evento"), Browsable(True)> _
     Public Property Enabled() As Boolean
         Get
-            Return Est
+            Return Activo
         End Get
         Set(ByVal value As Boolean)
-            Est = value
+            Activo = value
             Call Helpers.InitialiceComponentt()
         End Set
     End Property
@@ -63,20 +63,20 @@ Public Class UI_DragForm
     <Category("Controls UI Properties"), Description("Define el Form"), Browsable(False)> _
         Property ParentControl() As System.Windows.Forms.ContainerControl
         Get
-            Return Me.containerControl_0
+            Return Me.parentContainer
         End Get
         Set(ByVal value As System.Windows.Forms.ContainerControl)
             Call DFG.InitialiceComponent()
             Try
                 Dim userCtrl As UserControl
                 userCtrl = TryCast(value, UserControl)
-                ' UserControl values are ignored. For any other container, containerControl_0 is
+                ' UserControl values are ignored. For any other container, parentContainer is
                 ' set first. If that container is not a Form, the conversion throws and is
                 ' swallowed, leaving Form unchanged.
                 If userCtrl Is Nothing Then
-                    Me.containerControl_0 = value
+                    Me.parentContainer = value
                     If Not IsNothing(value) Then
-                        Form = Me.containerControl_0
+                        Form = Me.parentContainer
                     End If
                 End If
             Catch ex As Exception
@@ -90,7 +90,7 @@ Public Class UI_DragForm
         Try
             ' Enabled is read on every event, so turning it off stops dragging without unhooking
             ' any handlers. Only the left button drags: a move with no button pressed is a hover.
-            If Est = True And e.Button = System.Windows.Forms.MouseButtons.Left Then
+            If Activo = True And e.Button = System.Windows.Forms.MouseButtons.Left Then
                 ' Mouse capture is released before the message below starts the move. Errors, such
                 ' as Form never having been set, are swallowed and nothing moves.
                 ReleaseCapture()
