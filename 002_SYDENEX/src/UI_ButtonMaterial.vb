@@ -19,7 +19,7 @@ Public Class UI_ButtonMaterial
     ''' Layout box for the text. It is reset to the full client area on every size change.
     ''' </summary>
     Private TextRect As Rectangle
-    Private Pressed As Boolean = False 'Estado Pressed Button
+    Private Pressed As Boolean = False 'Estado presionado del botón
     ''' <summary>
     ''' Press point, used as the centre of the circle.
     ''' </summary>
